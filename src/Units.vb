@@ -1,0 +1,52 @@
+Public Module units
+Enum einheit As Byte
+    without
+
+    micrometer
+    mm
+    cm
+    m
+
+    mil
+    inch
+    ft
+
+    micrometer_s
+    mm_s
+    cm_s
+    m_s
+
+    micrometer_min
+    mm_min
+    cm_min
+    m_min
+
+    mil_s
+    inch_s
+    ft_s
+
+    mil_min
+    inch_min
+    ft_min
+
+    rpm
+    prozent
+    grad
+    int_faktor
+    double_faktor
+    int
+    microsecond
+    s
+    ask
+
+    length_dxf
+    length_stl
+    length
+    length_cnc
+
+    feed
+    feed_cnc
+
+    ende 'Message_Noinfo
+End Enum
+End Module

@@ -1,0 +1,22 @@
+Imports System.Math
+
+
+Public Class Werteliste
+#Region "variables"
+    ''' <summary>
+    ''' Add compares each new value against these starting values.
+    ''' </summary>
+    Public Valie As Double = Double.MinValue, Str_Value As String = "xxxxxxxxxxx", Count As Integer = 0
+#End Region
+#Region "constructor"
+#End Region
+#Region "functions"
+    Public Sub Add(v As Double)
+        ' Each call adds at most one to Count.
+        If (Bedingungen.was_different_d(Valie, v)) Then Count += 1
+    End Sub
+    Public Sub Add(s As String)
+        If (Stringfunktionen.Was_Different(Str_Value, s)) Then Count += 1
+    End Sub
+#End Region
+End Class

@@ -1,0 +1,50 @@
+''' <summary>
+''' Settings of one machining step.
+''' </summary>
+Public Class arbeitsgang
+    Public exec As Boolean = False
+    Public werkzeugnummer As Integer = 0
+
+    Public werkzeugname As String = ""
+
+    Public durchmesser As Single = 0
+    Public kantenradius As Single = 0
+
+    Public Schrittweite As Single = 0
+
+    Public aufmass As Single = 0
+    Public tiefenzustellung As Single = 0
+    Public vorschub As Single = 0
+    Public drehzahl As Single = 0
+
+    Public bezeichnung As String = ""
+
+    Public Strategie As stl_Strategien.stl_strategie = stl_Strategien.stl_strategie.x
+    Public previewpräzision As Single = 0
+
+    Public strengereihenfolge As Boolean = False
+
+    ''' <summary>
+    ''' Diameter plus the allowance on both sides. For example, 6 + 2 * 0.5 = 7, giving a radius of
+    ''' 3.5.
+    ''' </summary>
+    Function berechnungsdurchmesser() As Single
+        Return durchmesser + 2 * aufmass
+    End Function
+
+    Function berechnungsradius() As Single
+        Return berechnungsdurchmesser() / 2
+    End Function
+
+    Function radius() As Single
+        Return durchmesser / 2
+    End Function
+
+    Function Präzision() As Single
+        ' A nonzero previewpräzision overrides the dialog value; 0 means the dialog value is used.
+        If previewpräzision <> 0 Then
+            Return previewpräzision
+        End If
+        Return dialog_3d_3.ud_präzision.value
+    End Function
+End Class

@@ -1,0 +1,109 @@
+Module m_postprozessor
+
+    Public Sub set_postprozessor(name As String)
+        Debug.Print("open pp " & name)
+        modul_einstellungen.steuerung = name
+
+        ' Resource names use underscores where template names have spaces. list_resources reverses
+        ' this.
+        Dim d() As Byte = My.Resources.ResourceManager.GetObject("pp_" & name.Replace(" ", "_"))
+        postprozessor_öffnen(New readfile(d), False)
+    End Sub
+
+    Public Sub postprozessor_speichern(dateiname As String)
+        Dim outtext As String = ""
+        Dim f As New writefile(dateiname)
+        ' This is the format marker. postprozessor_öffnen rejects files without it through
+        ' versioncheck.
+        f.io(6000)
+
+        With mainwindow
+
+            ' Fields are read back by position, so this order must match postprozessor_öffnen
+            ' exactly.
+            f.io(.edt_programmstart_2d.Text)
+            f.io(.edt_programmstart_3d.Text)
+            f.io(.edt_programmende.Text)
+            f.io(.edt_objektstart.Text)
+            f.io(.edt_werkzeugwechsel.Text)
+            f.io(.edt_stop.Text)
+            f.io(.edt_arbeitsgang_3d.Text)
+            ' This empty placeholder keeps the slot that the loader reads into a.
+            f.io(outtext)
+            f.io(.chk_zumdrehen.checked)
+            f.io(.chk_kreise.checked)
+            f.io(.chk_kreis_relativ.checked)
+            f.io(.edt_schnitt_an.Text)
+            f.io(.edt_schnitt_aus.Text)
+            f.io(.edt_dateiendung.Text)
+        End With
+
+        ' Units are stored as single bytes.
+        f.io(CByte(einheiten.länge_cnc))
+        f.io(CByte(einheiten.vorschub_cnc))
+
+        gcode.setup.save(f)
+
+        f.close()
+    End Sub
+
+    Public Function postprozessor_öffnen(f As readfile, calleza As Boolean) As Boolean
+        Dim a As String = ""
+        If Not versioncheck(f, 6000, False) Then Exit Function
+
+        With mainwindow
+            f.io(.edt_programmstart_2d.Text)
+            f.io(.edt_programmstart_3d.Text)
+            f.io(.edt_programmende.Text)
+            f.io(.edt_objektstart.Text)
+            f.io(.edt_werkzeugwechsel.Text)
+            f.io(.edt_stop.Text)
+            f.io(.edt_arbeitsgang_3d.Text)
+            f.io(a)
+            f.io(.chk_zumdrehen.checked)
+            f.io(.chk_kreise.checked)
+            f.io(.chk_kreis_relativ.checked)
+            f.io(.edt_schnitt_an.Text)
+            f.io(.edt_schnitt_aus.Text)
+            f.io(.edt_dateiendung.Text)
+        End With
+
+        f.io(einheiten.länge_cnc)
+        f.io(einheiten.vorschub_cnc)
+        ' The stored units are still read so the stream stays aligned, then they are replaced by
+        ' the program's own units.
+        If calleza Then
+            einheiten.länge_cnc = einheiten.länge_calleza
+            einheiten.vorschub_cnc = einheiten.vorschub_calleza
+
+        End If
+
+        ' Runs after the units are final, so listeners see the loaded values.
+        Events.Unit_Change_Events.Unit_Change()
+        gcode.setup.open(f)
+
+        mainwindow.nc_properties.Refresh()
+        mainwindow.set_einstellungen()
+        f.close()
+    End Function
+
+    Public Function postprozessor_öffnen(dateiname As String) As Boolean
+        If System.IO.File.Exists(dateiname) = False Then Exit Function
+
+        postprozessor_öffnen(New readfile(dateiname), False)
+    End Function
+
+    Function list_resources(prefix As String) As List(Of String)
+        Dim l As New List(Of String)
+        Dim resourceSet As Resources.ResourceSet = My.Resources.ResourceManager.GetResourceSet(Globalization.CultureInfo.InvariantCulture, True, True)
+        For Each resource As DictionaryEntry In resourceSet
+            ' Expects a two-character prefix, because keys are cut after the third character. A
+            ' key shorter than three characters makes Substring throw.
+            If resource.Key.ToString.Substring(0, 3) = prefix & "_" Then l.Add(resource.Key.ToString.Substring(3).Replace("_", " "))
+        Next
+        l.Sort()
+
+        Return l
+    End Function
+
+End Module

@@ -1,0 +1,56 @@
+Partial Class mainwindow
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mainmenu As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnu_file As Calleza.my_MenuItem
+    Friend WithEvents mnu_open As Calleza.my_MenuItem
+    Friend WithEvents Anzeige As System.Windows.Forms.PictureBox
+    Friend WithEvents mnu_save_project As Calleza.my_MenuItem
+    Friend WithEvents Tabs As Calleza.my_Tabcontrol
+    Friend WithEvents tab_workspace As Calleza.my_Tabpage
+    Friend WithEvents tab_setup As Calleza.my_Tabpage
+    Friend WithEvents mnu_save_cnc As Calleza.my_MenuItem
+    Friend WithEvents mnu_view As Calleza.my_MenuItem
+    Friend WithEvents mnu_zoom_in As Calleza.my_MenuItem
+    Friend WithEvents mnu_zoom_out As Calleza.my_MenuItem
+    Friend WithEvents mnu_grid As Calleza.my_MenuItem
+    Friend WithEvents mnu_work_area As Calleza.my_MenuItem
+    Friend WithEvents mnu_save_project_as As Calleza.my_MenuItem
+    Friend WithEvents mn2_edit As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_register As Calleza.my_MenuItem
+    Friend WithEvents tab_einstellungen2 As Calleza.my_Tabcontrol
+    Friend WithEvents tab_basics As Calleza.my_Tabpage
+    Friend WithEvents lst_feed_unit_calleza As Calleza.my_dropdown
+    Friend WithEvents lst_length_unit_drawing As Calleza.my_dropdown
+    Friend WithEvents lst_length_unit_calleza As Calleza.my_dropdown
+    Friend WithEvents tab_programs As Calleza.my_Tabpage
+    Friend WithEvents lst_presets As Calleza.my_liste
+    Friend WithEvents edt_operation_start As Calleza.my_textbox
+    Friend WithEvents edt_tool_change As Calleza.my_textbox
+    Friend WithEvents edt_program_end As Calleza.my_textbox
+    Friend WithEvents chk_z_invert As Calleza.my_checkbox
+    Friend WithEvents edt_cnc_extension As Calleza.my_lbltext
+    Friend WithEvents mnu_auto As Calleza.my_MenuItem
+    Friend WithEvents mnu_tabs As Calleza.my_MenuItem
+    Friend WithEvents mnu_overcut As Calleza.my_MenuItem
+    Friend WithEvents mnu_objects As Calleza.my_MenuItem
+    Friend WithEvents mn2_delete As Calleza.my_MenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mn2_group As Calleza.my_MenuItem
+    Friend WithEvents mn2_ungroup As Calleza.my_MenuItem
+    Friend WithEvents chk_ij_relative As Calleza.my_checkbox
+    Friend WithEvents chk_use_arcs As Calleza.my_checkbox
+    Friend WithEvents mn2_copy As Calleza.my_MenuItem
+    Friend WithEvents mn2_paste As Calleza.my_MenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btn_engraving As Calleza.my_button
+    Friend WithEvents btn_select As Calleza.my_button
+    Friend WithEvents btn_outside As Calleza.my_button
+    Friend WithEvents btn_inside As Calleza.my_button
+    Friend WithEvents btn_preview As Calleza.my_button
+    Friend WithEvents btn_zero As Calleza.my_button
+    Friend WithEvents btn_code As Calleza.my_button
+    Friend WithEvents btn_text As Calleza.my_button
+    Friend WithEvents btn_circular_pocket As Calleza.my_button
+End Class

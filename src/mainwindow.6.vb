@@ -1,0 +1,4 @@
+Partial Public Class mainwindow
+    Inherits Form
+
+End Class

@@ -1,0 +1,56 @@
+Partial Class mainwindow
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents chk_gamepad As my_checkbox
+    Friend WithEvents ud_webcam_shift_y As my_ud
+    Friend WithEvents ud_webcam_shift_x As my_ud
+    Friend WithEvents ct_gamepad_help As my_colortext
+    Friend WithEvents grp_status As my_GroupBox
+    Friend WithEvents lst_start As my_dropdown
+    Friend WithEvents lst_end As my_dropdown
+    Friend WithEvents chk_invert_z As my_checkbox
+    Friend WithEvents chk_invert_y As my_checkbox
+    Friend WithEvents chk_invert_x As my_checkbox
+    Friend WithEvents TabControl3 As my_Tabcontrol
+    Friend WithEvents tab_cnc_overview As my_Tabpage
+    Friend WithEvents tab_cnc_installation As my_Tabpage
+    Friend WithEvents tab_controller_inputs As my_Tabpage
+    Friend WithEvents ct_cnc_overview As my_colortext
+    Friend WithEvents ct_cnc_installation As my_colortext
+    Friend WithEvents tab_cnc_tuning As my_Tabpage
+    Friend WithEvents ct_cnc_tuning As my_colortext
+    Friend WithEvents ct_webcam As my_colortext
+    Friend WithEvents lst_cut_direction As my_dropdown
+    Friend WithEvents lst_z_zero As my_dropdown
+    Friend WithEvents btn_pp_save As my_button
+    Friend WithEvents btn_pp_open As my_button
+    Friend WithEvents lst_controller_preset As my_dropdown
+    Friend WithEvents mnu_count_code As my_MenuItem
+    Friend WithEvents btn_carve As my_button
+    Friend WithEvents btn_thread As my_button
+    Friend WithEvents mnu_admin As my_MenuItem
+    Friend WithEvents btn_transform_move As my_button
+    Friend WithEvents btn_transform_scale As my_button
+    Friend WithEvents btn_shape As my_button
+    Friend WithEvents btn_rectangular As my_button
+    Friend WithEvents btn_group_drill As my_button
+    Friend WithEvents btn_group_select As my_button
+    Friend WithEvents btn_transform_align As my_button
+    Friend WithEvents btn_align_lo As my_button
+    Friend WithEvents btn_align_ru As my_button
+    Friend WithEvents btn_align_rm As my_button
+    Friend WithEvents btn_align_ro As my_button
+    Friend WithEvents btn_align_mu As my_button
+    Friend WithEvents btn_align_mm As my_button
+    Friend WithEvents btn_align_mo As my_button
+    Friend WithEvents btn_align_lu As my_button
+    Friend WithEvents btn_align_lm As my_button
+    Friend WithEvents btn_transform_tile As my_button
+    Friend WithEvents btn_transform_stamp As my_button
+    Friend WithEvents btn_transform_rotate As my_button
+    Friend WithEvents btn_transform_flip_v As my_button
+    Friend WithEvents btn_transform_flip_h As my_button
+    Friend WithEvents mnu_vektorrenderer As my_MenuItem
+    Friend WithEvents mnu_insert As my_MenuItem
+    Friend WithEvents btn_drawing As my_button
+End Class
