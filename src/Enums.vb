@@ -1,12 +1,3 @@
-Public Structure command_struct
-    Dim cmd As kommando
-    Dim x As Int32
-    Dim y As Int32
-    Dim z As Int32
-    Dim F As Double 'Vorschub
-    Dim S As Int32 'Spindel
-End Structure
-
 ''' <summary>
 ''' With none at -1, the others count from 0, Calleza 0 through Ramps 5.
 ''' </summary>
@@ -39,9 +30,4 @@ Public Enum e_probemode
     edge    'sichtpositionieren
     center  'nullpunktsetzen
     angular 'winkeleinstellen
-End Enum
-
-Public Enum kommando As Byte
-    None
-    Move 'Z=0 G0 z=1 G1 z= G82
 End Enum

@@ -1,6 +1,13 @@
 Module Events
 
     ''' <summary>
+    ''' Tells every control showing a value in a unit that the units changed.
+    ''' </summary>
+    Public Sub Unit_Change()
+        Unit_Change_Events.Unit_Change()
+    End Sub
+
+    ''' <summary>
     ''' Shared events: one raise reaches every subscriber in all instances.
     ''' </summary>
     Public Class Unit_Change_Events

@@ -1,7 +1,7 @@
 Public Module Sim
-    Sub complete_simrepaint(ByVal timeout As Boolean)
+    Sub complete_simrepaint(Optional ByVal timeout As Boolean = False)
         If cnc.sim.Count = 0 Then Exit Sub
-        cnc.sim_complete_repaint = True
+        cnc.complete_repaint = True
         neuzeichnen(e_paintoptionen.normal, timeout)
     End Sub
 End Module

@@ -48,5 +48,22 @@ Enum einheit As Byte
     feed_cnc
 
     ende 'Message_Noinfo
+
+    'ältere deutsche Namen derselben Einheiten
+    ohne = without
+    keine = without
+    none = without
+    µm = micrometer
+    µm_s = micrometer_s
+    µm_min = micrometer_min
+    faktor = int_faktor
+    festkommazahl = int
+    µs = microsecond
+    nachfragen = ask
+    länge_dxf = length_dxf
+    länge = length
+    länge_cnc = length_cnc
+    vorschub = feed
+    vorschub_cnc = feed_cnc
 End Enum
 End Module

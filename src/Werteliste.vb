@@ -18,5 +18,19 @@ Public Class Werteliste
     Public Sub Add(s As String)
         If (Stringfunktionen.Was_Different(Str_Value, s)) Then Count += 1
     End Sub
+    ''' <summary>
+    ''' Nimmt v nur auf, wenn das Objekt ausgewählt ist.
+    ''' </summary>
+    Public Sub Add(v As Double, selected As Boolean)
+        If selected Then Add(v)
+    End Sub
+    ''' <summary>
+    ''' Der zuletzt aufgenommene Wert; bei Count = 1 der gemeinsame Wert aller.
+    ''' </summary>
+    Public ReadOnly Property value As Double
+        Get
+            Return Valie
+        End Get
+    End Property
 #End Region
 End Class

@@ -8,6 +8,8 @@ Friend Module _0_konstanten_dateiversionen
     Public Const c_version_postprozessor As Integer = 6000
     Public Const c_version_sprache As Integer = 1000
     Public Const c_version_lizenz As Integer = 1000
+    'Programmversion (Titel, G-Code-Kopf <build>): 7.619 gehört zu den Dateiversionen 7619
+    Public Const c_build As Double = 7.619
 
     'alle Einstellungen wollen wir im Datenverzeichnis haben
     'im Datenverzeichnis sollen die verschiedenen Datenformate unabhängig laufen, deshalb ein Unterordner Calleza/V7
@@ -21,6 +23,8 @@ Friend Module _0_konstanten_dateiversionen
     Public Const f_postprozessor As String = "\postprozessor.pp"
     Public Const f_werkzeuge As String = "\werkzeugliste.dat"
     Public Const f_werkzeuge_standard As String = "\werkzeugliste_standard.dat"
+    Public Const f_gewinde As String = "\gewinde.dat"
+    Public Const f_aktuelles_projekt As String = "\aktuelles_projekt.e8"
     Public dir_exec As String = ""
     Public dir_appdata As String = ""
     Public dir_daten As String = ""
@@ -36,6 +40,18 @@ Friend Module _0_konstanten_dateiversionen
             ' This folder path keeps a trailing backslash, unlike dir_daten, so file names
             ' appended to it must not start with one.
             dir_schriften = check_verzeichnis(dir_daten & c_verzeichnis_schriften)
+            f_e = dir_daten & f_einstellungen
+            f_t = dir_daten & f_werkzeuge
+            f_ts = dir_daten & f_werkzeuge_standard
+            f_pp = dir_daten & f_postprozessor
+            f_l = dir_daten & f_lizenz
+            f_th = dir_daten & f_gewinde
+            f_current_project = dir_daten & f_aktuelles_projekt
+            d_d = dir_daten
+            dir_tools = dir_daten
+            dir_postprocessors = dir_daten
+            dir_cnc_presets = dir_daten
+            dir_projects = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
         Catch ex As Exception
             ' The exception is not rethrown. Folders set before the failing step keep their paths
             ' and the rest stay "".

@@ -47,4 +47,35 @@ Public Class arbeitsgang
         End If
         Return dialog_3d_3.ud_präzision.value
     End Function
+
+    Public Sub New()
+    End Sub
+
+    Public Sub New(ByVal exec As Boolean, ByVal werkzeugnummer As Integer)
+        Me.exec = exec
+        Me.werkzeugnummer = werkzeugnummer
+    End Sub
+
+    ''' <summary>
+    ''' Übernimmt die Werte eines angehakten Arbeitsgangs (dialog_3d_parameters), wie
+    ''' dialog_3d_3.get_arbeitsgangdaten sie setzt: exec wird gesetzt, der Kantenradius ist
+    ''' höchstens der halbe Durchmesser, die Schrittweite kommt in Prozent des Durchmessers.
+    ''' </summary>
+    Public Sub update(ByVal werkzeugnummer As Integer, ByVal werkzeugname As String, ByVal durchmesser As Single, ByVal kantenradius As Single,
+                      ByVal schrittweite_prozent As Single, ByVal tiefenzustellung As Single, ByVal aufmass As Single, ByVal vorschub As Single,
+                      ByVal drehzahl As Single, ByVal strategie As stl_Strategien.stl_strategie, ByVal präzision As Single, ByVal streng As Boolean)
+        exec = True
+        Me.werkzeugnummer = werkzeugnummer
+        Me.werkzeugname = werkzeugname
+        Me.durchmesser = durchmesser
+        Me.kantenradius = max2(kantenradius, durchmesser / 2)
+        Schrittweite = schrittweite_prozent / 100 * durchmesser
+        Me.tiefenzustellung = tiefenzustellung
+        Me.aufmass = aufmass
+        Me.vorschub = vorschub
+        Me.drehzahl = drehzahl
+        Me.Strategie = strategie
+        previewpräzision = präzision
+        strengereihenfolge = streng
+    End Sub
 End Class

@@ -142,6 +142,13 @@ Public Class bytebitmap
 
 	End Sub
 
+	''' <summary>
+	''' fillkreis um den Punkt p (Bildkoordinaten), Radius und Mittelpunkt gerundet.
+	''' </summary>
+	Public Sub fillkreis(ByVal p As punktstruktur, ByVal r As Double, ByVal wert As Byte)
+		fillkreis(CInt(p.x), CInt(p.y), CInt(r), wert)
+	End Sub
+
 	Public Sub clear_kreis_A(ByVal x As Integer, ByVal y As Integer, ByVal r As Integer)
 
 		' Nur zeichnen wenn der gesamte Kreis im Bild liegt.
@@ -389,6 +396,13 @@ weitery2:
 		redim_2d_bytearray(bmp, lx, ly)
 	End Sub
 
+	''' <summary>
+	''' Leeres Bild lx mal ly mit rand Randpixeln, ein Pixel je Einheit.
+	''' </summary>
+	Public Sub New(ByVal lx As Integer, ByVal ly As Integer, ByVal rand As Double)
+		Me.New(lx, ly, rand, 1)
+	End Sub
+
 	Public Sub New(ByVal lx As Integer, ByVal ly As Integer, ByVal rand As Double, ByVal auflösung As Double)
 
 		Me.lx = lx
@@ -611,5 +625,188 @@ weitery2:
 		b.Dispose()
 		bmp_counter += 1
 	End Sub
+
+#Region "Ränder (Schriften, STL-Ebenen)"
+
+	''' <summary>
+	''' Wie get_randpixelliste, aber über das ganze Bild (2 Pixel Abstand zum Bildrand für follow):
+	''' 0-Pixel mit einem 255-Nachbarn werden mit 128 markiert und zurückgegeben.
+	''' </summary>
+	Public Function get_räumrandpixelliste() As List(Of punktstruktur)
+		Dim result As New List(Of punktstruktur)
+		For x As Integer = 2 To lx - 3
+			For y As Integer = 2 To ly - 3
+				If randpixel(x, y) Then
+					result.Add(punkt_create(x, y, 0, 0))
+					bmp(x)(y) = 128
+				End If
+			Next
+		Next
+		Return result
+	End Function
+
+	''' <summary>
+	''' STL-Ebene: 128 = Material dieser Ebene, 0 = frei. Randpixel sind 128-Pixel mit einem
+	''' 0-Nachbarn (4er-Nachbarschaft), 2 Pixel Abstand zum Bildrand für follow.
+	''' </summary>
+	Public Function get_schrupprandpixelliste() As List(Of punktstruktur)
+		Dim result As New List(Of punktstruktur)
+		For x As Integer = 2 To lx - 3
+			For y As Integer = 2 To ly - 3
+				If bmp(x)(y) = 128 AndAlso (bmp(x + 1)(y) = 0 OrElse bmp(x - 1)(y) = 0 OrElse bmp(x)(y + 1) = 0 OrElse bmp(x)(y - 1) = 0) Then
+					result.Add(punkt_create(x, y, 0, 0))
+				End If
+			Next
+		Next
+		Return result
+	End Function
+
+	''' <summary>
+	''' Wie get_schrupprandpixelliste, aber nur Ränder zu einem freien Nachbarn, unter dem das Modell
+	''' liegt (bm2 > Single.MinValue): ausserhalb des Modells gibt es nichts zu schlichten.
+	''' </summary>
+	Public Function get_schlichtrandpixelliste(ByVal bm2()() As Single) As List(Of punktstruktur)
+		Dim result As New List(Of punktstruktur)
+		For x As Integer = 2 To lx - 3
+			For y As Integer = 2 To ly - 3
+				If bmp(x)(y) = 128 AndAlso (freier_modellpixel(bm2, x + 1, y) OrElse freier_modellpixel(bm2, x - 1, y) OrElse _
+				  freier_modellpixel(bm2, x, y + 1) OrElse freier_modellpixel(bm2, x, y - 1)) Then
+					result.Add(punkt_create(x, y, 0, 0))
+				End If
+			Next
+		Next
+		Return result
+	End Function
+
+	Private Function freier_modellpixel(ByVal bm2()() As Single, ByVal x As Integer, ByVal y As Integer) As Boolean
+		Return bmp(x)(y) = 0 AndAlso bm2(x)(y) > Single.MinValue
+	End Function
+
+	''' <summary>
+	''' Markiert die Randpixel mit 255, dem Wert, dem trace folgt.
+	''' </summary>
+	Public Sub markiere_rand(ByVal l As List(Of punktstruktur))
+		For Each p As punktstruktur In l
+			bmp(p.x)(p.y) = 255
+		Next
+	End Sub
+
+	''' <summary>
+	''' Nimmt um jedes Randpixel einen Kreis weg (auf 0), so dass der nächste Rand breite Pixel weiter
+	''' innen liegt; das Randpixel selbst immer.
+	''' </summary>
+	Public Sub entferne_rand(ByVal l As List(Of punktstruktur), ByVal breite As Single)
+		Dim r As Integer = CInt(breite) - 1
+		For Each p As punktstruktur In l
+			bmp(p.x)(p.y) = 0
+			For dx As Integer = -r To r
+				For dy As Integer = -r To r
+					If dx * dx + dy * dy <= r * r AndAlso p.x + dx >= 0 AndAlso p.y + dy >= 0 AndAlso p.x + dx < lx AndAlso p.y + dy < ly Then
+						bmp(p.x + dx)(p.y + dy) = 0
+					End If
+				Next
+			Next
+		Next
+	End Sub
+
+	''' <summary>
+	''' Verfolgt die mit markiere_rand markierten Pixel (255) zu Konturen und hängt sie an
+	''' stl.rohkonturen an, in mm: (Pixel - rand) * präzision. Schruppen: alle Punkte auf Höhe z;
+	''' schlichten: auf der Fräserhöhe bm2 des Pixels. Konturen bis 5 Punkte und solche, die nicht
+	''' länger als durchmesser sind, entfallen.
+	''' </summary>
+	Public Sub trace(ByVal bm2()() As Single, ByVal l As List(Of punktstruktur), ByVal z As Single, ByVal präzision As Single, ByVal schlichten As Boolean, ByVal durchmesser As Single)
+		For Each startpunkt As punktstruktur In l
+			If bmp(startpunkt.x)(startpunkt.y) <> 255 Then Continue For
+			bmp(startpunkt.x)(startpunkt.y) = 0
+
+			' Erst in die eine Richtung, dann vom Start aus in die andere.
+			Dim vorwärts As c_kontur = verfolge(startpunkt)
+			Dim kontur As c_kontur = verfolge(startpunkt).umdrehen
+			kontur.add(startpunkt, False)
+			kontur.add(vorwärts, False)
+			If kontur.count <= 5 Then Continue For
+			If abstand_2d(kontur.first, kontur.last) < 3 Then kontur.add(kontur.first, False)
+
+			For i As Integer = 0 To kontur.count - 1
+				If schlichten Then
+					kontur.punkte(i).z = bm2(kontur.punkte(i).x)(kontur.punkte(i).y)
+				Else
+					kontur.punkte(i).z = z
+				End If
+			Next
+			kontur.shift_scalexy(punkt_create(-rand, -rand, 0, 0), präzision)
+			If kontur.länge > durchmesser Then stl.rohkonturen.Add(kontur)
+		Next
+	End Sub
+
+	''' <summary>
+	''' Folgt ab p den 255-Pixeln, bis keiner mehr anschliesst; besuchte Pixel werden 0.
+	''' </summary>
+	Private Function verfolge(ByVal p As punktstruktur) As c_kontur
+		Dim result As New c_kontur
+		Do
+			p = follow(p, 255)
+			If p.x = 0 Then Return result
+			bmp(p.x)(p.y) = 0
+			result.add(p, False)
+		Loop
+	End Function
+
+#End Region
+
+#Region "V-Carve"
+
+	''' <summary>
+	''' Prüfbild der V-Carve: farbe_teil (128) = zu schnitzende Fläche, farbe_carve (64) = schon von
+	''' einem Kreis abgedeckt, 0 = ausserhalb. Koordinaten sind Pixel.
+	''' </summary>
+	Public Function inside(ByVal p As punktstruktur) As Boolean
+		Return getpixel(p) <> 0
+	End Function
+
+	Public Function abgedeckt(ByVal p As punktstruktur) As Boolean
+		Return getpixel(p) = farbe_carve
+	End Function
+
+	''' <summary>
+	''' True, wenn die Strecke von p1 bis vor p2 ganz in der Fläche liegt (p2 liegt auf dem Rand).
+	''' </summary>
+	Public Function verbindbar(ByVal p1 As punktstruktur, ByVal p2 As punktstruktur) As Boolean
+		Dim n As Integer = ceiling(abstand_2d(p1, p2))
+		For i As Integer = 0 To n - 1
+			If Not inside(punkt_create(p1.x + (p2.x - p1.x) * i / n, p1.y + (p2.y - p1.y) * i / n, 0, 0)) Then Return False
+		Next
+		Return True
+	End Function
+
+	''' <summary>
+	''' Linienbild: zeichnet die Strecke mit 255, Pixel ausserhalb des Bildes entfallen.
+	''' </summary>
+	Public Sub drawline(ByVal p1 As punktstruktur, ByVal p2 As punktstruktur)
+		Dim n As Integer = ceiling(abstand_2d(p1, p2))
+		For i As Integer = 0 To n
+			Dim t As Double = 0
+			If n > 0 Then t = i / n
+			Dim x As Integer = p1.x + (p2.x - p1.x) * t
+			Dim y As Integer = p1.y + (p2.y - p1.y) * t
+			If x >= 0 AndAlso y >= 0 AndAlso x < lx AndAlso y < ly Then bmp(x)(y) = 255
+		Next
+	End Sub
+
+	''' <summary>
+	''' Linienbild: True, wenn eine schon gezeichnete Linie p oder eines seiner 8 Nachbarpixel trifft.
+	''' </summary>
+	Public Function doppelkontur_gründlich(ByVal p As punktstruktur) As Boolean
+		For dx As Integer = -1 To 1
+			For dy As Integer = -1 To 1
+				If getpixel(punkt_create(p.x + dx, p.y + dy, 0, 0)) = 255 Then Return True
+			Next
+		Next
+		Return False
+	End Function
+
+#End Region
+
 
 End Class

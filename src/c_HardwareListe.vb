@@ -45,3 +45,28 @@ Public Class c_Hardwareliste
     End Property
 
 End Class
+
+''' <summary>
+''' One board of the hardware list. The resource text holds its fields separated by ";": German
+''' name, English name, two other names, and the firmware (an e_fw name); missing fields stay empty
+''' and the firmware none.
+''' </summary>
+Public Class c_Hardwareinfo
+    Public Firmware As e_fw = e_fw.none
+    Public Name_DE As String = ""
+    Public Name_EN As String = ""
+    Public Altname1 As String = ""
+    Public Altname2 As String = ""
+
+    Sub New()
+    End Sub
+
+    Sub New(ByVal resource As String)
+        Dim felder() As String = (resource & "").Split(";"c)
+        If felder.Length > 0 Then Name_DE = felder(0).Trim
+        If felder.Length > 1 Then Name_EN = felder(1).Trim
+        If felder.Length > 2 Then Altname1 = felder(2).Trim
+        If felder.Length > 3 Then Altname2 = felder(3).Trim
+        If felder.Length > 4 AndAlso [Enum].IsDefined(GetType(e_fw), felder(4).Trim) Then Firmware = [Enum].Parse(GetType(e_fw), felder(4).Trim)
+    End Sub
+End Class

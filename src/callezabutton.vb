@@ -4,7 +4,7 @@ Imports System.Drawing.Drawing2D
 ''' Picture-box button that switches between four prebuilt images: active, inactive, highlight (on
 ''' hover) and disabled.
 ''' </summary>
-Friend Class callezabutton
+Public Class callezabutton
     Inherits PictureBox
 
     Public aktiv As Boolean = False
@@ -26,7 +26,7 @@ Friend Class callezabutton
         Dim highlightbrush As LinearGradientBrush = New LinearGradientBrush(asd1, asd2, Color.White, Color.SkyBlue)
 
         Dim renderer As New vectorrenderer(bilderliste.get_vectorimage(my_resourcefile), "")
-        Dim displaytext As String = sprache.translate(Me.Name, Nothing, True, True)
+        Dim displaytext As String = anzeigetext()
 
         ' A non-empty alternativtext takes precedence over the translation.
         If alternativtext <> "" Then displaytext = alternativtext
@@ -39,6 +39,13 @@ Friend Class callezabutton
         set_pic()
     End Sub
 
+
+    ''' <summary>
+    ''' The button text: the translation of the Name.
+    ''' </summary>
+    Protected Overridable Function anzeigetext() As String
+        Return sprache.translate(Me.Name, Nothing, True, True)
+    End Function
 
     Private Function create_image(ByVal brush As LinearGradientBrush, ByVal stift As Pen, ByVal renderer As vectorrenderer, ByVal text As String, ByVal my_aktiv As Boolean, ByVal is_deaktiviert As Boolean) As Bitmap
         ' Drawn at drawscale times the size, then scaled down for smoother edges. For example, a
@@ -163,7 +170,7 @@ Friend Class callezabutton
         Me.Location = New Point(andockposition.x, andockposition.y + y)
     End Sub
 
-    Public Sub upd(ByVal status As [Enum])
+    Public Overridable Sub upd(ByVal status As [Enum])
         ' The dock point lies 5 pixels right of the button at mid-height. For example, a button at
         ' (10,100) sized 50x40 gives (65,120).
         If Me.Name.Contains(status.ToString) Then andockposition = punkt_create(Me.Location.X + Me.Width + 5, Me.Location.Y + Me.Height / 2, 0, 0)

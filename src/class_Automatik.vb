@@ -24,6 +24,14 @@ Public Class class_Automatik
         tk.clear()
     End Sub
 
+    ''' <summary>
+    ''' Shows at the cursor the contour a click would take.
+    ''' </summary>
+    Public Sub preview(punkt As stuct_punkt.punktstruktur)
+        automatik(punkt, False)
+        neuzeichnen(e_paintoptionen.normal, True)
+    End Sub
+
     Public Sub automatik(punkt As stuct_punkt.punktstruktur, Optional zauberstabmodus As Boolean = False)
 
         'abbruchbedingungen automatik:

@@ -13,7 +13,12 @@ Public Class class_konturen
 
     Public punkte(0) As punktstruktur
 
-    Public count As Integer
+    Public Property count As Integer
+
+    ''' <summary>
+    ''' Konturtyp, den die Kontur beim Speichern mitnimmt (save, New(readfile), New(binaryfile)).
+    ''' </summary>
+    Public typ As enumerationen.kt
 
     ''' <summary>
     ''' Keeps at least two free slots after count, so punkte(count) and punkte(count + 1) can be
@@ -772,5 +777,133 @@ Public Class class_konturen
             gcode.g01(punkte(i), z, True)
         Next
     End Sub
+
+    Public Sub New()
+    End Sub
+
+    ''' <summary>
+    ''' Kontur aus den übergebenen Punkten, ohne Prüfung (wie copy).
+    ''' </summary>
+    Public Sub New(ByVal ParamArray punktliste() As punktstruktur)
+        For Each p As punktstruktur In punktliste
+            add(p, False)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Dieselbe Kontur aus s_punkt-Werten (c_minmax).
+    ''' </summary>
+    Public Sub New(ByVal ParamArray punktliste() As s_punkt)
+        For Each p As punktstruktur In punktliste
+            add(p, False)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Liest, was save geschrieben hat: typ, dann die Punkte wie read.
+    ''' </summary>
+    Public Sub New(ByVal r As Calleza.readfile)
+        typ = CType(r.readint32(), enumerationen.kt)
+        read(r)
+    End Sub
+
+    ''' <summary>
+    ''' Dieselbe Reihenfolge wie save: typ, Anzahl, Punkte.
+    ''' </summary>
+    Public Sub New(ByVal f As binaryfile)
+        Dim t As Integer
+        f.IO_I(t)
+        typ = CType(t, enumerationen.kt)
+        Dim n As Integer
+        f.IO_I(n)
+        ReDim punkte(n + 1)
+        For i = 0 To n - 1
+            f.io(punkte(i))
+        Next
+        count = n
+    End Sub
+
+    ''' <summary>
+    ''' Punkt i der Kontur (punkte(i)).
+    ''' </summary>
+    Public Property p(ByVal i As Integer) As punktstruktur
+        Get
+            Return punkte(i)
+        End Get
+        Set(ByVal value As punktstruktur)
+            punkte(i) = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Schreibt typ und dann die Punkte wie write.
+    ''' </summary>
+    Sub save(ByVal w As Calleza.writefile)
+        w.io(CInt(typ))
+        write(w)
+    End Sub
+
+    ''' <summary>
+    ''' Skaliert x und y aller Punkte um den Faktor f, bezogen auf center; z und r bleiben.
+    ''' </summary>
+    Sub scale_me_xy(ByVal f As Double, ByVal center As punktstruktur)
+        For i = 0 To count - 1
+            punkte(i).x = center.x + (punkte(i).x - center.x) * f
+            punkte(i).y = center.y + (punkte(i).y - center.y) * f
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Füllt die Fläche der Kontur in g; die Punkte sind schon Bildkoordinaten.
+    ''' </summary>
+    Sub to_bitmap(ByVal g As Drawing.Graphics, ByVal b As Drawing.Brush)
+        If count < 3 Then Exit Sub
+        Dim pts(count - 1) As Drawing.PointF
+        For i = 0 To count - 1
+            pts(i) = New Drawing.PointF(CSng(punkte(i).x), CSng(punkte(i).y))
+        Next
+        g.FillPolygon(b, pts)
+    End Sub
+
+    ''' <summary>
+    ''' Neue Kontur mit Punkten im Abstand schrittweite entlang der Kontur, ab der Position start;
+    ''' z und r werden zwischen den Eckpunkten mit interpoliert. Mit schliessen läuft sie über die
+    ''' Strecke vom letzten zum ersten Punkt weiter. Der letzte Punkt kommt immer dazu.
+    ''' </summary>
+    Function interpolationskontur(ByVal schrittweite As Double, ByVal start As Double, ByVal schliessen As Boolean) As class_konturen
+        Dim result As New class_konturen
+        Dim quelle As class_konturen = Me
+        If schliessen AndAlso count > 1 Then
+            quelle = copy()
+            quelle.add(first, False)
+        End If
+        If quelle.count = 0 Then Return result
+        If quelle.count = 1 OrElse schrittweite <= 0 Then
+            result.add(quelle.first, False)
+            Return result
+        End If
+
+        Dim pos As Double = start
+        Dim a As Double = 0
+        For i = 0 To quelle.count - 2
+            Dim p1 As punktstruktur = quelle.punkte(i)
+            Dim p2 As punktstruktur = quelle.punkte(i + 1)
+            Dim l As Double = abstand_2d(p1, p2)
+            While pos <= a + l
+                Dim f As Double = 0
+                If l > 0 Then f = (pos - a) / l
+                Dim pn As punktstruktur = p1
+                pn.x = p1.x + (p2.x - p1.x) * f
+                pn.y = p1.y + (p2.y - p1.y) * f
+                pn.z = p1.z + (p2.z - p1.z) * f
+                pn.r = p1.r + (p2.r - p1.r) * f
+                result.add(pn, False)
+                pos += schrittweite
+            End While
+            a += l
+        Next
+        If result.count = 0 OrElse Not punkt_vergleich(result.last, quelle.last) Then result.add(quelle.last, False)
+        Return result
+    End Function
 
 End Class

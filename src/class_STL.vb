@@ -30,6 +30,41 @@ Public Module stlmodul
         Public p3 As punktstruktur
         Public n As punktstruktur
     End Class
+
+    ''' <summary>
+    ''' Lage der Vorschau im Anzeigefeld: preview_bmp legt sie mit dem Raster der Höhenkarte an
+    ''' (Präzision Modelleinheiten je Pixel, rand Pixel Rand). Das Bild steht mittig im Feld
+    ''' (ImageLayout.Center), Zeile 0 der Höhenkarte unten.
+    ''' </summary>
+    Public Class stl_vorschau
+        Public präzision As Single
+        Public rand As Integer
+        Public lx As Integer
+        Public ly As Integer
+
+        Public Sub New(ByVal bitmap As stl_bitmap)
+            präzision = bitmap.Präzision
+            rand = bitmap.rand
+            lx = bitmap.lx
+            ly = bitmap.ly
+        End Sub
+
+        Public Function screen2x(ByVal x As Integer) As Single
+            Return (x - (mainwindow.Anzeige.Width - lx) \ 2 - rand) * präzision
+        End Function
+
+        Public Function screen2y(ByVal y As Integer) As Single
+            Return (ly - 1 - (y - (mainwindow.Anzeige.Height - ly) \ 2) - rand) * präzision
+        End Function
+
+        ''' <summary>
+        ''' Pixel im Vorschaubild zu einem Modellpunkt, die Umkehrung von screen2x/screen2y ohne die
+        ''' Mittenverschiebung.
+        ''' </summary>
+        Public Function punkt2bild(ByVal p As punktstruktur) As Point
+            Return New Point(CInt(p.x / präzision) + rand, ly - 1 - (CInt(p.y / präzision) + rand))
+        End Function
+    End Class
 End Module
 
 Public Class class_stl
@@ -48,6 +83,62 @@ Public Class class_stl
 
     Public rohkonturen As New List(Of class_konturen)
     Public progkonturen As New List(Of class_konturen)
+
+    ''' <summary>
+    ''' Rand des Arbeitsbereichs (ud_margin in dialog_3d_parameters).
+    ''' </summary>
+    Public border As Single = 0
+    Public preview As stl_vorschau
+    ''' <summary>
+    ''' Haltestege am Block, Modellpunkte aus Klicks im Modus STL_BLOCK.
+    ''' </summary>
+    Public tabs As New List(Of punktstruktur)
+
+    ''' <summary>
+    ''' Rechnet die Vorschau auf 80 % des Anzeigefelds neu und zeigt sie mit den Haltestegen als
+    ''' Hintergrund des Felds, wenn anzeigen gesetzt ist.
+    ''' </summary>
+    Public Sub create_preview(ByVal anzeigen As Boolean)
+        vorschau = preview_bmp(mainwindow.Anzeige.Width * 0.8, mainwindow.Anzeige.Height * 0.8)
+        Using g As Graphics = Graphics.FromImage(vorschau)
+            For Each t As punktstruktur In tabs
+                Dim bp As Point = preview.punkt2bild(t)
+                g.FillEllipse(Brushes.OrangeRed, bp.X - 4, bp.Y - 4, 8, 8)
+            Next
+        End Using
+        If anzeigen Then mainwindow.Anzeige.BackgroundImage = vorschau
+    End Sub
+
+    Public Sub add_tab(ByVal p As punktstruktur)
+        tabs.Add(p)
+        create_preview(True)
+    End Sub
+
+    ''' <summary>
+    ''' Nimmt die Vorschau aus dem Anzeigefeld, bevor ein Modus mit der Zeichnung (Nullpunkt,
+    ''' Maske) beginnt; das Modell bleibt.
+    ''' </summary>
+    Public Sub exit_STL()
+        mainwindow.Anzeige.BackgroundImage = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Legt das Modell als Zeichnung an, auf der der Nullpunkt gefangen wird: die Kanten des
+    ''' Modells als Rechteck, mit complete jede Dreieckskante in der XY-Ebene.
+    ''' </summary>
+    Public Sub to_dxf(ByVal complete As Boolean)
+        dxf.reset()
+        If complete Then
+            For Each v As vertex In original
+                dxf.add_line(punkt_create(v.p1.x, v.p1.y), punkt_create(v.p2.x, v.p2.y))
+                dxf.add_line(punkt_create(v.p2.x, v.p2.y), punkt_create(v.p3.x, v.p3.y))
+                dxf.add_line(punkt_create(v.p3.x, v.p3.y), punkt_create(v.p1.x, v.p1.y))
+            Next
+        Else
+            dxf.create_rectangle(0, 0, 0, 0, size.x, size.y)
+        End If
+        dxf.create_dxfmatrix()
+    End Sub
 
 
     Public Function extrahierekoordinaten(ByRef s As String) As punktstruktur
@@ -130,7 +221,7 @@ Public Class class_stl
     End Sub
 
     Public Sub import(ByVal dateiname As String)
-        modus = progmode.STL
+        modus = progmode.STL_PREVIEW
         reset()
         fräsobjekte.items.Clear()
         dxf.reset()
@@ -200,7 +291,7 @@ Public Class class_stl
             End If
         End If
         normalisieren()
-        dialog_3d_1.Show(mainwindow)
+        mainwindow.modus_start(progmode.STL_PREVIEW)
     End Sub
 
     Public Function read_bin(ByVal br As System.IO.BinaryReader) As punktstruktur
@@ -220,7 +311,8 @@ Public Class class_stl
         ag.durchmesser = size.x / 50.0
         ag.bezeichnung = "preview"
         Dim fräser As New stl_fräser(ag)
-        Dim bitmap As New stl_bitmap(fräser, ag)
+        Dim bitmap As New stl_bitmap(fräser, ag, 0)
+        preview = New stl_vorschau(bitmap)
         Dim rgb_bmp As New rgb_bitmap(bitmap.lx, bitmap.ly)
         For x As Integer = 0 To bitmap.lx - 1
             For y As Integer = 0 To bitmap.ly - 1
@@ -256,11 +348,11 @@ Public Class class_stl
         mainwindow.Anzeige.BackgroundImage = Nothing
         If (schruppen.exec = False) AndAlso (schlichten.exec = False) Then Exit Sub
         nagscreen(progs_created)
-        If savefiledialog(filter.nc_programm, projekt_verzeichnis, projekt_namensvorschlag, "." & mainwindow.edt_dateiendung.Text) Then
+        If savefiledialog(filter.nc_programm, projekt_verzeichnis, projekt_namensvorschlag, "." & pp.dateiendung) Then
             ' Machine Z is measured down from gesamthöhe. With size.z 20 and versenken 2, a point
             ' at z 15 is sent as depth 22 - 15 = 7.
             gesamthöhe = size.z + versenken
-            gcode.t = New writetext(mainwindow.dlg_dateispeichern.FileName, encoders.ASCII)
+            gcode.t = New writetext(dlg_file_save.FileName, encoders.ASCII)
             gcode.reset()
 
             ' 0, 1 and 2 put the origin at the low edge, the centre or the high edge of the model.
@@ -325,7 +417,7 @@ Public Class class_stl
                 ' A tool change is written only after roughing; otherwise progstart already wrote
                 ' the finishing tool.
                 If schruppen.exec Then
-                    gcode.write_multiline(gcode.parse_werkzeugstring_3d(mainwindow.edt_arbeitsgang_3d.Text, schlichten))
+                    gcode.write_multiline(gcode.parse_werkzeugstring_3d(pp.txt_object, schlichten))
                     gcode.nc_toolchange_3d(schlichten)
                     g_sicher()
                 End If
@@ -348,8 +440,8 @@ Public Class class_stl
     End Sub
 
     Public Sub progstart(ByVal arbeitsgang As arbeitsgang)
-        gcode.write_multiline(gcode.parse_werkzeugstring_3d(mainwindow.edt_programmstart_3d.Text, arbeitsgang))
-        gcode.write_multiline(gcode.parse_werkzeugstring_3d(mainwindow.edt_arbeitsgang_3d.Text, arbeitsgang))
+        gcode.write_multiline(gcode.parse_werkzeugstring_3d(pp.txt_start, arbeitsgang))
+        gcode.write_multiline(gcode.parse_werkzeugstring_3d(pp.txt_object, arbeitsgang))
         gcode.nc_toolchange_3d(arbeitsgang)
         g_sicher()
         gcode.sim.Clear()
@@ -357,7 +449,7 @@ Public Class class_stl
     End Sub
 
     Public Sub progend()
-        gcode.write_multiline(gcode.parse_werkzeugstring_3d(mainwindow.edt_programmende.Text, schlichten))
+        gcode.write_multiline(gcode.parse_werkzeugstring_3d(pp.txt_end, schlichten))
         ' The simulation opens only if code was written and the run was not cancelled.
         If (gcode.fräsprogrammlänge > 0.0F) AndAlso (Not abbrechen) Then
             modus = progmode.SIM
@@ -365,7 +457,7 @@ Public Class class_stl
             scr.zoom = smaller(mainwindow.Anzeige.Height / stl.size.y * 0.75, mainwindow.Anzeige.Width / stl.size.x * 0.75)
             dialog_vorschau.anzeigen()
         Else
-            mainwindow.aufräumen()
+            unblock()
         End If
     End Sub
 
@@ -547,7 +639,7 @@ Public Class class_stl
             End If
             ' Contours with 10 points or fewer are not milled but are still marked done.
             If kontur.count > 10 Then
-                Dim k2 As class_konturen = kontur.stl_anfahroptimieren(gcode.lastline.p).simplify(bitmap.Präzision)
+                Dim k2 As class_konturen = kontur.stl_anfahroptimieren(gcode.lastline.p).simplify(bitmap.Präzision, 1000000)
                 bitmap.positionieren(k2.first)
                 For p As Integer = 0 To k2.count - 1
                     g01(k2.punkte(p))
@@ -571,7 +663,7 @@ Public Class class_stl
             bitmap.extract_schrupplevel(prevlevel, schruppen.Schrittweite)
             Dim kontur As class_konturen = find_nearest_rohkontur(False)
             While Not (kontur Is Nothing)
-                Dim k2 As class_konturen = kontur.stl_anfahroptimieren(gcode.lastline.p).simplify(bitmap.Präzision)
+                Dim k2 As class_konturen = kontur.stl_anfahroptimieren(gcode.lastline.p).simplify(bitmap.Präzision, 1000000)
                 bitmap.positionieren(k2.first)
                 For j As Integer = 0 To k2.count - 1
                     g01(k2.punkte(j))

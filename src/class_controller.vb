@@ -26,7 +26,7 @@ Public Class class_controller
     ''' <summary>
     ''' Indexed by etaste, so the order must follow that enum.
     ''' </summary>
-    Public tasten As Windows.Forms.Keys() = {Keys.NumPad8, Keys.NumPad9, Keys.NumPad6, Keys.NumPad3, Keys.NumPad2, Keys.NumPad1, Keys.NumPad4, Keys.NumPad7, Keys.Prior, Keys.[Next], Keys.ShiftKey, Keys.ControlKey, Keys.F12}
+    Public tasten As Windows.Forms.Keys() = {Keys.NumPad8, Keys.NumPad9, Keys.NumPad6, Keys.NumPad3, Keys.NumPad2, Keys.NumPad1, Keys.NumPad4, Keys.NumPad7, Keys.Prior, Keys.[Next], Keys.ShiftKey, Keys.ControlKey, Keys.F12, Keys.None, Keys.None, Keys.None, Keys.None, Keys.None, Keys.None, Keys.None}
 
     ''' <summary>
     ''' The order matches etaste oben to runter, index for index.
@@ -133,7 +133,7 @@ Public Class class_controller
     ''' fmax are left as they are.
     ''' </summary>
     Sub trägheit_init()
-        Dim trägheit As New split_punkt(mainwindow.ud_trägheit_x.value, mainwindow.ud_trägheit_y.value, mainwindow.ud_trägheit_z.value)
+        Dim trägheit As New split_punkt(mainwindow.ud_inertia_x.value, mainwindow.ud_inertia_y.value, mainwindow.ud_inertia_z.value)
         For Each achse As axis In [Enum].GetValues(GetType(axis))
             For Each zone As abstand In [Enum].GetValues(GetType(abstand))
                 For i = 0 To feed2ramp_cnc(fmax(achse))
@@ -182,7 +182,7 @@ Public Class class_controller
         f.io(Me.F)
         f.io(Me.S)
         f.io(tasten)
-        f.io(mainwindow.edt_webcampfad.Text)
+        f.io(mainwindow.edt_webcam_path.Text)
         f.io(controller.endschalterstatus)
     End Sub
 
@@ -192,7 +192,7 @@ Public Class class_controller
         f.io(Me.F)
         f.io(Me.S)
         f.io(tasten)
-        f.io(mainwindow.edt_webcampfad.Text)
+        f.io(mainwindow.edt_webcam_path.Text)
         f.io(controller.endschalterstatus)
     End Sub
 
@@ -205,14 +205,14 @@ Public Class class_controller
 
     Sub get_config()
         With mainwindow
-            STEPS_REV = .ud_schritte_umdrehung.value
-            UNITS_REV = .ud_weg_umdrehung.value
-            BESCHLEUNIGUNGSDISTANZ = .ud_beschleunigungsdistanz.value
-            Fmax(0) = .ud_max_f_x.value
-            Fmax(1) = .ud_max_f_y.value
-            Fmax(2) = .ud_max_f_z.value
-            f_min_cnc = .ud_min_f_cnc.value
-            f_min_manual = .ud_min_f_manual.value
+            STEPS_REV = .ud_steps_rev_x.value
+            UNITS_REV = .ud_distance_rev_x.value
+            BESCHLEUNIGUNGSDISTANZ = .ud_acceleration_distance.value
+            Fmax(0) = .ud_max_feed_x.value
+            Fmax(1) = .ud_max_feed_y.value
+            Fmax(2) = .ud_max_feed_z.value
+            f_min_cnc = .ud_min_feed.value
+            f_min_manual = .ud_min_feed.value
         End With
     End Sub
 
@@ -245,14 +245,14 @@ Public Class class_controller
             Me.fmax(2) = Me.buffer_i32(52).s32
             Me.f_min_cnc = Me.buffer_i32(56).s32
             Me.f_min_manual = Me.buffer_i32(60).s32
-            .ud_schritte_umdrehung.value = Me.steps_rev
-            .ud_weg_umdrehung.value = Me.units_rev
-            .ud_beschleunigungsdistanz.value = Me.beschleunigungsdistanz
-            .ud_max_f_x.value = Me.fmax(0)
-            .ud_max_f_y.value = Me.fmax(1)
-            .ud_max_f_z.value = Me.fmax(2)
-            .ud_min_f_cnc.value = Me.f_min_cnc
-            .ud_min_f_manual.value = Me.f_min_manual
+            .ud_steps_rev_x.value = Me.steps_rev
+            .ud_distance_rev_x.value = Me.units_rev
+            .ud_acceleration_distance.value = Me.beschleunigungsdistanz
+            .ud_max_feed_x.value = Me.fmax(0)
+            .ud_max_feed_y.value = Me.fmax(1)
+            .ud_max_feed_z.value = Me.fmax(2)
+            .ud_min_feed.value = Me.f_min_cnc
+            .ud_min_feed.value = Me.f_min_manual
         End With
         Return result
 
@@ -286,6 +286,13 @@ Public Class class_controller
 
     Function steps2mm(ByVal steps As Integer) As Single
         Return steps / Me.steps_rev * Me.units_rev
+    End Function
+
+    ''' <summary>
+    ''' One steps_rev and units_rev serve all axes here, so the axis changes nothing.
+    ''' </summary>
+    Function steps2mm(ByVal steps As Integer, ByVal achse As axis) As Single
+        Return steps2mm(steps)
     End Function
 
     ''' <summary>
@@ -501,7 +508,7 @@ Public Class class_controller
                     ' itself for each part.
                     controller_freigeben()
                     If openfiledialog(filter.ncdaten, "") Then
-                        controller.serie(mainwindow.dlg_dateiöffnen.FileName)
+                        controller.serie(dlg_file_open.FileName)
                     End If
             End Select
         Next
@@ -707,17 +714,17 @@ Public Class class_controller
         postprozessor_öffnen(New readfile(My.Resources.pp_Calleza), True)
         Application.DoEvents()
         Me.get_config()
-        If mainwindow.lst_anschlüsse.textbox.Text = "" Then hinweisbox("setup_no_port", Nothing) : Exit Sub
-        If Not check_port(mainwindow.lst_anschlüsse.textbox.Text) Then hinweisbox("cnc_port_not_found", strlist(mainwindow.lst_anschlüsse.textbox.Text, "", "")) : Exit Sub
+        If mainwindow.lst_ports.Text = "" Then hinweisbox("setup_no_port", Nothing) : Exit Sub
+        If Not check_port(mainwindow.lst_ports.Text) Then hinweisbox("cnc_port_not_found", strlist(mainwindow.lst_ports.Text, "", "")) : Exit Sub
 
-        Me.port = mainwindow.lst_anschlüsse.textbox.Text
+        Me.port = mainwindow.lst_ports.Text
 
         ' The ramp tables are built into the HEX file, so they must be current before create_hex.
         ramp_create()
 
         Dim hexfile As String = create_hex()
 
-        Me.port = mainwindow.lst_anschlüsse.textbox.Text
+        Me.port = mainwindow.lst_ports.Text
         ' The bootloader runs at 115200 baud; init reconnects afterwards at c_baudrate.
         If Not init_usb(port, 115200) Then Exit Sub
         Me.add_statusline("setup_bootloader_connect")
@@ -768,7 +775,7 @@ Public Class class_controller
             port = ""
             hinweisbox("setup_fail", Nothing)
         Else
-            If Not dialog_positionsanzeige.Visible Then dialog_positionsanzeige.Show()
+            If Not dialog_controller.Visible Then dialog_controller.Show()
         End If
     End Sub
 
@@ -801,14 +808,14 @@ Public Class class_controller
 
         ' The order of these eight values must match the offsets Identify reads back (32 to 60 of
         ' its reply).
-        i32_2_buffer(i32_create(mainwindow.ud_schritte_umdrehung.value), 0 + 0)
-        i32_2_buffer(i32_create(mainwindow.ud_weg_umdrehung.value), 0 + 4)
-        i32_2_buffer(i32_create(mainwindow.ud_beschleunigungsdistanz.value), 0 + 8)
-        i32_2_buffer(i32_create(mainwindow.ud_max_f_x.value), 0 + 12)
-        i32_2_buffer(i32_create(mainwindow.ud_max_f_y.value), 0 + 16)
-        i32_2_buffer(i32_create(mainwindow.ud_max_f_z.value), 0 + 20)
-        i32_2_buffer(i32_create(mainwindow.ud_min_f_cnc.value), 0 + 24)
-        i32_2_buffer(i32_create(mainwindow.ud_min_f_manual.value), 0 + 28)
+        i32_2_buffer(i32_create(mainwindow.ud_steps_rev_x.value), 0 + 0)
+        i32_2_buffer(i32_create(mainwindow.ud_distance_rev_x.value), 0 + 4)
+        i32_2_buffer(i32_create(mainwindow.ud_acceleration_distance.value), 0 + 8)
+        i32_2_buffer(i32_create(mainwindow.ud_max_feed_x.value), 0 + 12)
+        i32_2_buffer(i32_create(mainwindow.ud_max_feed_y.value), 0 + 16)
+        i32_2_buffer(i32_create(mainwindow.ud_max_feed_z.value), 0 + 20)
+        i32_2_buffer(i32_create(mainwindow.ud_min_feed.value), 0 + 24)
+        i32_2_buffer(i32_create(mainwindow.ud_min_feed.value), 0 + 28)
         ' The 32 settings bytes go out as two records, at 1504 and 1520, which lie back to back.
         write_hex_line(0, configinfoaddress, test, True)
         write_hex_line(16, 1520, test, True)
@@ -955,8 +962,8 @@ Public Class class_controller
 
         If tastatur.GetAsyncKeyState(tasten(etaste.Hotkey)) Then
 
-            If Not dialog_positionsanzeige.Visible Then dialog_positionsanzeige.Show(mainwindow)
-            dialog_positionsanzeige.tastaturstatus(True)
+            If Not dialog_controller.Visible Then dialog_controller.Show(mainwindow)
+            dialog_controller.tastaturstatus(True)
         End If
         t_keyboard.Enabled = False
         If controller_modus(controllermodes.tastatur) Then
@@ -967,7 +974,7 @@ Public Class class_controller
             End If
         End If
 
-        If controller_frei() AndAlso dialog_positionsanzeige.tastatur_aktiv Then
+        If controller_frei() AndAlso dialog_controller.tastatur_aktiv Then
             ' Only the first held direction key in etaste order starts a jog.
             For Taste As etaste = etaste.oben To etaste.runter
                 If tastatur.GetAsyncKeyState(tasten(Taste)) <> 0 AndAlso controller_lock(controllermodes.tastatur) Then
@@ -1003,8 +1010,8 @@ Public Class class_controller
         Dim f_prozent As Single = 1.0F
         Select Case geschwindigkeitsstufe
             Case 0 : Return f_min_manual
-            Case 1 : f_prozent = mainwindow.ud_mittelschnell.value / 100.0F
-            Case 2 : f_prozent = mainwindow.ud_schnell.value / 100.0F
+            Case 1 : f_prozent = mainwindow.ud_speed_2.value / 100.0F
+            Case 2 : f_prozent = mainwindow.ud_speed_3.value / 100.0F
         End Select
         Dim speedvektor As New split_punkt
         For Each a As axis In [Enum].GetValues(GetType(axis))
@@ -1262,7 +1269,7 @@ Public Class class_controller
             ' lastaddierwerte and lastvektor are used, not the new ones. Every multiple of 256
             ' crossed in gesamtaddition is one axis step. For example, 10 steps at add value 128
             ' take the sum from 0 to 1280 and move the position by 5.
-            For e = 0 To 2
+            For e As Integer = 0 To 2
                 vorher = floor(CSng(gesamtaddition.dp(e) / 256))
                 gesamtaddition.dp(e) += schritte * lastaddierwerte(e)
                 nachher = floor(CSng(gesamtaddition.dp(e) / 256))
@@ -1481,18 +1488,18 @@ Public Class class_controller
     End Sub
 
     Sub refresh_portlist()
-        With mainwindow.lst_anschlüsse
+        With mainwindow.lst_ports
             .clear()
 
             For Each portname As String In System.IO.Ports.SerialPort.GetPortNames
                 .add(portname, 0, "")
                 ' Sets enabled when the saved port is present; enabled is not cleared here.
                 If portname = Me.port Then
-                    mainwindow.lst_anschlüsse.textbox.Text = Me.port
+                    mainwindow.lst_ports.Text = Me.port
                     Me.enabled = True
                 End If
             Next
-            If .count = 0 Then .add(sprache.translate("no_port", Nothing, True, True), 0, "")
+            If System.IO.Ports.SerialPort.GetPortNames.Length = 0 Then .add(sprache.translate("no_port", Nothing, True, True), 0, "")
             .add(sprache.translate("portlist_refresh", Nothing, True, True), 0, "")
         End With
     End Sub
@@ -1723,7 +1730,7 @@ Public Class class_controller
     End Sub
 
     Function webcamverschiebung() As punktstruktur
-        Return punkt_create(mainwindow.ud_webcamverschiebung_x.value, mainwindow.ud_webcamverschiebung_y.value, 0, 0)
+        Return punkt_create(mainwindow.ud_webcam_shift_x.value, mainwindow.ud_webcam_shift_y.value, 0, 0)
     End Function
 
     ''' <summary>
@@ -1735,7 +1742,7 @@ Public Class class_controller
 
         einmesspunkt = punkt_create(Me.pos.p_mm.x, Me.pos.p_mm.y, Me.pos.p_mm.z, tools.g(te.durchmesser, -1) / 2)
         Dim webcam_off As punktstruktur = punkt_create(0.0F)
-        If dialog_positionsanzeige.btn_webcam.aktiv Then webcam_off = webcamverschiebung()
+        If dialog_controller.btn_webcam.aktiv Then webcam_off = webcamverschiebung()
         einmesspunkt = punkt_plus(einmesspunkt, webcam_off)
 
         For Each p In Me.messpunkte 'Doppelte messpunkte ignorieren
@@ -1889,11 +1896,11 @@ Public Class class_controller
     Sub nc_reset()
         Arbeitsmodusmodul.arbeitsmodusstarten(Arbeitsmodusmodul.am.selektieren, False)
         nc_data.Clear()
-        dialog_positionsanzeige.dg_nc.Rows.Clear()
+        dialog_controller.dg_nc.Rows.Clear()
         bereich = New minmax
         Me.aktuellerwinkel = 0
         max_z = Single.MinValue
-        modul_mainwindow.modus = progmode.CNC
+        m_modus.modus = progmode.CNC
         last = New c_nc_data
     End Sub
 
@@ -1933,7 +1940,7 @@ Public Class class_controller
             zeilenvorgaenge = zeilenvorgaenge.Replace("MSG", "")
             Dim new_row As New DataGridViewRow
             alle_vorgänge.Add(new_row)
-            new_row.CreateCells(dialog_positionsanzeige.dg_nc, zeilennummer, zeile)
+            new_row.CreateCells(dialog_controller.dg_nc, zeilennummer, zeile)
             ' Every occurrence of a known letter is read together with the number that follows it.
             For k As Integer = 0 To zeilenvorgaenge.Length - 1
                 Select Case zeilenvorgaenge(k)
@@ -1984,11 +1991,11 @@ Public Class class_controller
 
             zeilennummer += 1
         End While
-        dialog_positionsanzeige.dg_nc.Rows.AddRange(alle_vorgänge.ToArray)
+        dialog_controller.dg_nc.Rows.AddRange(alle_vorgänge.ToArray)
         cncfile.close()
         Me.aktuelle_programmzeile = 0
         Me.calc_breakpositions()
-        If Not dialog_positionsanzeige.Visible Then dialog_positionsanzeige.Show(mainwindow)
+        If Not dialog_controller.Visible Then dialog_controller.Show(mainwindow)
     End Sub
 
     Sub g23(ByVal X As Single, ByVal Y As Single, ByVal Z As Single, ByVal i As Single, ByVal j As Single, ByVal uhrzeigersinn As Boolean, ByVal f As Single, ByVal s As Single, ByVal zeile As Integer)
@@ -2236,7 +2243,7 @@ skip_checks:
     ''' zeroed.
     ''' </summary>
     Sub nullen(ByVal achse As axis)
-        If dialog_positionsanzeige.btn_webcam.aktiv Then
+        If dialog_controller.btn_webcam.aktiv Then
             If achse = axis.X Then set_pos(achse, -webcamverschiebung().x)
             If achse = axis.Y Then set_pos(achse, -webcamverschiebung().y)
         Else
@@ -2256,7 +2263,7 @@ skip_checks:
     ''' direction: a 6 mm tool probing in +X sets X to -3.
     ''' </summary>
     Sub antastabstand(ByVal achse As axis)
-        If dialog_positionsanzeige.btn_webcam.aktiv Then
+        If dialog_controller.btn_webcam.aktiv Then
             If achse = axis.X Then set_pos(achse, -webcamverschiebung().x)
             If achse = axis.Y Then set_pos(achse, -webcamverschiebung().y)
         Else
@@ -2288,8 +2295,8 @@ skip_checks:
 
     Sub prog_start()
         If controller_lock(controllermodes.programm) Then
-            dialog_positionsanzeige.btn_programmstart.aktiv = True
-            dialog_positionsanzeige.btn_programmstart.set_pic()
+            dialog_controller.btn_programmstart.aktiv = True
+            dialog_controller.btn_programmstart.set_pic()
             start_prog(aktuelle_programmzeile)
             controller_freigeben()
         End If
@@ -2297,8 +2304,8 @@ skip_checks:
 
     Sub prog_stop()
         Me.prog_anhalten = True
-        dialog_positionsanzeige.btn_programmstart.aktiv = False
-        dialog_positionsanzeige.btn_programmstart.set_pic()
+        dialog_controller.btn_programmstart.aktiv = False
+        dialog_controller.btn_programmstart.set_pic()
     End Sub
 
     Sub startstop()
@@ -2333,7 +2340,7 @@ skip_checks:
 
         set_rpm(nc_data(ende).S)
         spindel_on()
-        warten(mainwindow.ud_s_delay.value * 1000)
+        warten(mainwindow.ud_spindle_delay.value * 1000)
 
         With nc_data(ende)
             ' Lifts to the highest Z in the program first if below it, then moves XY, then lowers
@@ -2352,17 +2359,17 @@ skip_checks:
                 spindel_off()
                 F = old_f
                 set_rpm(old_s)
-                hinweisbox("cnc_progpause", strlist(CStr(aktuelle_programmzeile + 1), CStr(dialog_positionsanzeige.dg_nc.Rows(aktuelle_programmzeile + 1).Cells(1).Value), ""))
+                hinweisbox("cnc_progpause", strlist(CStr(aktuelle_programmzeile + 1), CStr(dialog_controller.dg_nc.Rows(aktuelle_programmzeile + 1).Cells(1).Value), ""))
                 aktuelle_programmzeile += 2
-                dialog_positionsanzeige.btn_programmstart.aktiv = False
-                dialog_positionsanzeige.btn_programmstart.set_pic()
+                dialog_controller.btn_programmstart.aktiv = False
+                dialog_controller.btn_programmstart.set_pic()
                 Exit Sub
             End If
             ' Queued moves run first, so the new speed applies from this line on.
             If nc_data(ende).S <> nc_data(ende - 1).S Then
                 run(True)
                 set_rpm(nc_data(ende).S)
-                warten(mainwindow.ud_s_delay.value * 1000)
+                warten(mainwindow.ud_spindle_delay.value * 1000)
             End If
             ende = fahre_segment(ende)
         End While
@@ -2372,8 +2379,8 @@ skip_checks:
         If aktuelle_programmzeile = letztezeile Then
             aktuelle_programmzeile = 0
         End If
-        dialog_positionsanzeige.btn_programmstart.aktiv = False
-        dialog_positionsanzeige.btn_programmstart.set_pic()
+        dialog_controller.btn_programmstart.aktiv = False
+        dialog_controller.btn_programmstart.set_pic()
 
         F = old_f
         set_rpm(old_s)
@@ -2428,7 +2435,7 @@ skip_checks:
     ''' </summary>
     Function endschaltermaske_manuell(ByVal fahrrichtung As split_punkt) As Byte
         Dim maske As Byte = 0
-        If Not mainwindow.chk_fehlereingang.checked Then set_bit(maske, 7)
+        If Not mainwindow.chk_in7.checked Then set_bit(maske, 7)
         set_bit(maske, 6)
         If tastatur.GetAsyncKeyState(Keys.F11) <> 0 Then Return c_size_befehlsspeicher
         Select Case endschalterstatus
@@ -2451,7 +2458,7 @@ skip_checks:
     ''' </summary>
     Function endschaltermaske_cnc() As Byte
         Dim maske As Byte = 0
-        If Not mainwindow.chk_fehlereingang.checked Then set_bit(maske, 7)
+        If Not mainwindow.chk_in7.checked Then set_bit(maske, 7)
         set_bit(maske, 6)
         If tastatur.GetAsyncKeyState(Keys.F11) <> 0 Then Return c_size_befehlsspeicher
         Select Case endschalterstatus
@@ -2475,28 +2482,31 @@ skip_checks:
     Function endschalterlogik() As Byte
         Dim logik As Byte = 0
         With mainwindow
-            If .Logik_D8.checked Then set_bit(logik, 0)
-            If .Logik_D9.checked Then set_bit(logik, 1)
-            If .Logik_D10.checked Then set_bit(logik, 2)
-            If .Logik_D11.checked Then set_bit(logik, 3)
-            If .Logik_D12.checked Then set_bit(logik, 4)
-            If .Logik_D13.checked Then set_bit(logik, 5)
-            If .chk_fehlereingang_logik.checked Then set_bit(logik, 7)
+            If .chk_in_invert_0.checked Then set_bit(logik, 0)
+            If .chk_in_invert_1.checked Then set_bit(logik, 1)
+            If .chk_in_invert_2.checked Then set_bit(logik, 2)
+            If .chk_in_invert_3.checked Then set_bit(logik, 3)
+            If .chk_in_invert_4.checked Then set_bit(logik, 4)
+            If .chk_in_invert_5.checked Then set_bit(logik, 5)
+            If .chk_in_invert_7.checked Then set_bit(logik, 7)
         End With
         Return logik
     End Function
 
     Function pullups() As Byte
         Dim pullup As Byte = 0
-        With mainwindow
-            If .Pullup_D8.checked Then set_bit(pullup, 0)
-            If .Pullup_D9.checked Then set_bit(pullup, 1)
-            If .Pullup_D10.checked Then set_bit(pullup, 2)
-            If .Pullup_D11.checked Then set_bit(pullup, 3)
-            If .Pullup_D12.checked Then set_bit(pullup, 4)
-            If .Pullup_D13.checked Then set_bit(pullup, 5)
-            If .chk_fehlereingang_pullup.checked Then set_bit(pullup, 7)
-        End With
+        ' The main window has no pull-up boxes any more (the inputs are set by chk_in/chk_in_invert),
+        ' so the pull-ups stay on, as open_maschine_preset sets them by default.
+        pullup = &HBF
+        'With mainwindow
+        '    If .Pullup_D8.checked Then set_bit(pullup, 0)
+        '    If .Pullup_D9.checked Then set_bit(pullup, 1)
+        '    If .Pullup_D10.checked Then set_bit(pullup, 2)
+        '    If .Pullup_D11.checked Then set_bit(pullup, 3)
+        '    If .Pullup_D12.checked Then set_bit(pullup, 4)
+        '    If .Pullup_D13.checked Then set_bit(pullup, 5)
+        '    If .chk_fehlereingang_pullup.checked Then set_bit(pullup, 7)
+        'End With
         Return pullup
     End Function
 
@@ -2507,7 +2517,7 @@ skip_checks:
     Sub config(ByVal endschaltermaske As Byte)
         send_command(cmd.Config)
         send_byte(endschaltermaske)
-        send_byte(mainwindow.ud_impulsbreite.value * 2)
+        send_byte(dialog_controllereinstellungen.ud_pulselength.value * 2)
         send_byte(endschalterlogik())
         send_byte(pullups())
         schlafen(100)
@@ -2519,7 +2529,7 @@ skip_checks:
     ''' </summary>
     Sub config_dirbits()
         With mainwindow
-            If Not .chk_x_drehen.checked Then
+            If Not .chk_invert_x.checked Then
                 dirbits_for(0) = 0
                 dirbits_back(0) = 1
             Else
@@ -2527,7 +2537,7 @@ skip_checks:
                 dirbits_back(0) = 0
             End If
 
-            If Not .chk_y_drehen.checked Then
+            If Not .chk_invert_y.checked Then
                 dirbits_for(1) = 0
                 dirbits_back(1) = 2
             Else
@@ -2535,7 +2545,7 @@ skip_checks:
                 dirbits_back(1) = 0
             End If
 
-            If Not .chk_z_drehen.checked Then
+            If Not .chk_invert_z.checked Then
                 dirbits_for(2) = 0
                 dirbits_back(2) = 4
             Else
@@ -2585,7 +2595,7 @@ skip_checks:
         While gesamtfortschritt < max_slot_laenge - 2 * slot_safezone - länge_dateiname
             If Not controller_lock(controllermodes.programm) Then Exit Sub
             spindel_off()
-            warten(mainwindow.ud_s_delay.value * 1000)
+            warten(mainwindow.ud_spindle_delay.value * 1000)
             move_rel(0, 0, mm2steps(dicke), 10000)
             move_rel(mm2steps(sicherheit_z), mm2steps(max_slot_laenge + abfahrsicherheit_z - gesamtfortschritt + slotposition), 0, 10000)
             move_rel(0, 0, mm2steps(-dicke + abfahrsicherheit), 10000)
@@ -2595,7 +2605,7 @@ skip_checks:
             move_rel(0, mm2steps(1), 0, 10000)
             move_rel(0, 0, mm2steps(dicke - abfahrsicherheit), 10000)
             spindel_on()
-            warten(mainwindow.ud_s_delay.value * 1000)
+            warten(mainwindow.ud_spindle_delay.value * 1000)
             move_rel(-pos.dp(axis.X), -pos.dp(axis.Y), 0, 10000)
             move_rel(0, 0, -pos.dp(axis.Z), 10000)
             ' The lock is released before open and prog_start, which take it again.
@@ -2613,14 +2623,14 @@ skip_checks:
     ''' The speed is clamped to the min to max range before mapping to 0 to 255.
     ''' </summary>
     Function rpm2pwm(ByVal rpm As Single) As Byte
-        rpm = limit2(rpm, mainwindow.ud_min_s.value, mainwindow.ud_max_s.value)
-        Return prozent(rpm, mainwindow.ud_min_s.value, mainwindow.ud_max_s.value, 255)
+        rpm = limit2(rpm, mainwindow.ud_min_rpm.value, mainwindow.ud_max_rpm.value)
+        Return prozent(rpm, mainwindow.ud_min_rpm.value, mainwindow.ud_max_rpm.value, 255)
     End Function
     ''' <summary>
     ''' Inverse of rpm2pwm: 128 with a range of 0 to 24000 gives 12047.
     ''' </summary>
     Function pwm2rpm(ByVal pwm As Byte) As Single
-        Return pwm / 255 * (mainwindow.ud_max_s.value - mainwindow.ud_min_s.value) + mainwindow.ud_min_s.value
+        Return pwm / 255 * (mainwindow.ud_max_rpm.value - mainwindow.ud_min_rpm.value) + mainwindow.ud_min_rpm.value
     End Function
 
 
@@ -2638,7 +2648,7 @@ skip_checks:
     ''' </summary>
     Sub set_rpm(ByVal rpm As Single)
         If Not unlock(, True) Then Exit Sub
-        Me.S = limit2(rpm, mainwindow.ud_min_s.value, mainwindow.ud_max_s.value)
+        Me.S = limit2(rpm, mainwindow.ud_min_rpm.value, mainwindow.ud_max_rpm.value)
         Me.send_command(cmd.Spindle_speed)
         Me.send_byte(rpm2pwm(rpm))
     End Sub
@@ -2679,7 +2689,7 @@ skip_checks:
             usb.BaudRate = baudrate
             usb.Parity = System.IO.Ports.Parity.None
             usb.DataBits = 8
-            usb.StopBits = IO.Ports.StopBits.One
+            usb.StopBits = System.IO.Ports.StopBits.One
             usb.Open()
             Return True
         Catch ex As Exception
@@ -2732,7 +2742,7 @@ skip_checks:
         If Gamepad IsNot Nothing Then Gamepad.t_gamepad.Stop()
         If Not enabled Then Exit Sub
         enabled = False
-        dialog_positionsanzeige.Close()
+        dialog_controller.Close()
         If message <> "" Then ts_hinweisbox(message, parameter)
 
     End Sub
@@ -2774,6 +2784,8 @@ skip_checks:
         Me.bytes_to_read = bytestoread
         send_command(command)
         While Not Me.read_complete
+            ' Mono never raises DataReceived, so the waiting side reads the reply itself.
+            If usb.IsOpen AndAlso usb.BytesToRead >= Me.bytes_to_read Then USB_receive(usb, Nothing) : Continue While
             System.Threading.Thread.Sleep(10)
             timeout -= 1
             If timeout = 0 Then
@@ -2913,6 +2925,235 @@ skip_checks:
     ''' </summary>
     Public Const c_ramp_max_steps As Integer = (c_ramp_memory / c_ramp_entry_ength) - 1
 
+#End Region
+
+#Region "Neuere Aufrufer"
+
+    ''' <summary>
+    ''' The main window's gamepad checkbox sets the pad here; it is the same pad init creates, so
+    ''' shutdown stops its timer too.
+    ''' </summary>
+    Public Property joystick As c_Gamepad
+        Get
+            Return Gamepad
+        End Get
+        Set(value As c_Gamepad)
+            Gamepad = value
+        End Set
+    End Property
+
+    Function addierwert(ByVal achsvektor As Integer, ByVal gesamtvektor As Integer) As Integer
+        Return controller_addierwert(achsvektor, gesamtvektor)
+    End Function
+
+    ''' <summary>
+    ''' Reads the settings the controller was flashed with back into the fields and the form
+    ''' (Identify), and rebuilds the ramps from them.
+    ''' </summary>
+    Sub restore()
+        If Not enabled Then hinweisbox("hw_cnc_disabled", Nothing) : Exit Sub
+        If Not controller_lock(controllermodes.statuscheck) Then Exit Sub
+        Dim version As String = Identify()
+        If version.Contains("Calleza Control") Then ramp_create()
+        controller_freigeben()
+    End Sub
+
+    Public webcam As New c_webcam
+
+    ''' <summary>
+    ''' The webcam program and the margins of its picture, from the controller tab: margin 0 left,
+    ''' 1 right, 2 top, 3 bottom.
+    ''' </summary>
+    Class c_webcam
+        Public ReadOnly Property prog As String
+            Get
+                Return mainwindow.edt_webcam_path.Text
+            End Get
+        End Property
+
+        Public Function margin(ByVal index As Integer) As Integer
+            Select Case index
+                Case 0 : Return mainwindow.ud_border_left.value
+                Case 1 : Return mainwindow.ud_border_right.value
+                Case 2 : Return mainwindow.ud_border_top.value
+                Case Else : Return mainwindow.ud_border_bottom.value
+            End Select
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' Pin layouts of the boards: the lines of the overview text and the names of the eight input
+    ''' pins (X1 X2 Y1 Y2 Z1 Z2 Sensor Fehler, as Eingangspins); "NC" marks an input the board
+    ''' lacks.
+    ''' </summary>
+    Public Layout_Calleza As String() = {"D0: Dir X", "D1: Dir Y", "D2: Dir Z", "D3: Step X", "D4: Step Y", "D5: Step Z", "D8-D13: X1 X2 Y1 Y2 Z1 Z2"}
+    Public Layout_GRBL As String() = {"D2: Step X", "D3: Step Y", "D4: Step Z", "D5: Dir X", "D6: Dir Y", "D7: Dir Z", "D8: Enable", "D9: Limit X", "D10: Limit Y", "D11: Limit Z", "D12: Spindle", "A5: Probe"}
+    Public Layout_GRBL_Safe As String() = {"D2: Step X", "D3: Step Y", "D4: Step Z", "D5: Dir X", "D6: Dir Y", "D7: Dir Z", "D8: Enable", "D9: Limit X", "D10: Limit Y", "D12: Limit Z", "D11: Spindle PWM", "A5: Probe"}
+    Public Layout_GRBL_PWM As String() = {"D2: Step X", "D3: Step Y", "D4: Step Z", "D5: Dir X", "D6: Dir Y", "D7: Dir Z", "D8: Enable", "D9: Limit X", "D10: Limit Y", "D12: Limit Z", "D11: Spindle PWM", "D13: Spindle Dir", "A5: Probe"}
+    Public Layout_GRBL_Laser As String() = {"D2: Step X", "D3: Step Y", "D4: Step Z", "D5: Dir X", "D6: Dir Y", "D7: Dir Z", "D8: Enable", "D9: Limit X", "D10: Limit Y", "D12: Limit Z", "D11: Laser PWM", "A5: Probe"}
+    Public Layout_Ramps As String() = {"X: D54 Step, D55 Dir, D38 Enable", "Y: D60 Step, D61 Dir, D56 Enable", "Z: D46 Step, D48 Dir, D62 Enable", "Endstops: D3 D2 D14 D15 D18 D19"}
+    Public Inputpins_Calleza As String() = {"D8", "D9", "D10", "D11", "D12", "D13", "NC", "NC"}
+    Public Inputpins_GRBL As String() = {"D9", "NC", "D10", "NC", "D11", "NC", "A5", "NC"}
+    Public Inputpins_GRBL_Safe As String() = {"D9", "NC", "D10", "NC", "D12", "NC", "A5", "NC"}
+    Public Inputpins_Ramps As String() = {"D3", "D2", "D14", "D15", "D18", "D19", "NC", "NC"}
+
+#Region "Antasten"
+
+    Public probemode As e_probemode = e_probemode.none
+    Public probepoints As New List(Of s_punkt)
+    Public surface As c_surface
+
+    Sub set_probemode(ByVal mode As e_probemode)
+        probemode = mode
+        probepoints.Clear()
+    End Sub
+
+    ''' <summary>
+    ''' Stores the current position in mm, with the webcam offset while the webcam is active; r
+    ''' carries the probe radius as in add_messpunkt.
+    ''' </summary>
+    Sub add_probe_point(ByVal radius As Single)
+        Dim p As punktstruktur = punkt_create(Me.pos.p_mm.x, Me.pos.p_mm.y, Me.pos.p_mm.z, radius)
+        If dialog_controller.btn_webcam.aktiv Then p = punkt_plus(p, webcamverschiebung())
+        probepoints.Add(p)
+    End Sub
+
+    ''' <summary>
+    ''' Makes p the origin of X and Y and moves the stored probe points with it.
+    ''' </summary>
+    Sub shift_to_zero(ByVal p As s_punkt)
+        Dim verschiebung As punktstruktur = p
+        shift_xy(verschiebung)
+        For i = 0 To probepoints.Count - 1
+            probepoints(i) = punkt_minus(probepoints(i), verschiebung)
+        Next
+        neuzeichnen()
+    End Sub
+
+    ''' <summary>
+    ''' One text per point for the help text, "-" for a point not yet probed.
+    ''' </summary>
+    Function list_probepoints(ByVal anzahl As Integer) As List(Of String)
+        Dim result As New List(Of String)
+        For i = 0 To anzahl - 1
+            If i < probepoints.Count Then
+                result.Add(point2text(probepoints(i)))
+            Else
+                result.Add("-")
+            End If
+        Next
+        Return result
+    End Function
+
+    Sub listpoint(ByVal p As s_punkt, ByVal fehlt As Boolean, ByVal liste As List(Of String))
+        If fehlt Then
+            liste.Add("-")
+        Else
+            liste.Add(point2text(p))
+        End If
+    End Sub
+
+    Function point2text(ByVal p As punktstruktur) As String
+        Return "X " & Format(p.x, "0.000") & "  Y " & Format(p.y, "0.000")
+    End Function
+
+    ''' <summary>
+    ''' Moves one axis in 0.1 mm steps until the probe input (Eingangspins.Sensor, cleared =
+    ''' active) reports contact or max_mm is travelled. Returns True on contact.
+    ''' </summary>
+    Function probe(ByVal achse As axis, ByVal richtung As Integer, ByVal feed As Single, ByVal max_mm As Single) As Boolean
+        Dim schritt As New split_punkt
+        schritt.dp(achse) = mm2steps(0.1F) * Math.Sign(richtung)
+        For i = 0 To CInt(max_mm / 0.1F)
+            If Not enabled Then Return False
+            If get_schalterstatus(Eingangspins.Sensor) Then Return True
+            move_rel(schritt.X, schritt.Y, schritt.Z, feed)
+            Application.DoEvents()
+        Next
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Probes the chosen axes against a touch block: Z downwards, then X and Y towards the block.
+    ''' The touched axis gets the block height (Z) or the tool radius before the block face (X,
+    ''' Y), and the tool lifts off again. The controller has no A axis, so a is not probed.
+    ''' </summary>
+    Sub autozero(ByVal radius As Single, ByVal tastblock_tiefe As Single, ByVal x As Boolean, ByVal y As Boolean, ByVal z As Boolean, ByVal a As Boolean)
+        If Not enabled Then hinweisbox("hw_cnc_disabled", Nothing) : Exit Sub
+        If Not controller_lock(controllermodes.programm) Then Exit Sub
+        If z AndAlso probe(axis.Z, -1, f_min_cnc, 50) Then
+            set_pos(axis.Z, tastblock_tiefe)
+            move_rel_mm(0, 0, 2, f_min_cnc)
+        End If
+        If x AndAlso probe(axis.X, +1, f_min_cnc, 50) Then
+            set_pos(axis.X, -radius)
+            move_rel_mm(-2, 0, 0, f_min_cnc)
+        End If
+        If y AndAlso probe(axis.Y, +1, f_min_cnc, 50) Then
+            set_pos(axis.Y, -radius)
+            move_rel_mm(0, -2, 0, f_min_cnc)
+        End If
+        controller_freigeben()
+    End Sub
+
+    ''' <summary>
+    ''' The heights probed over a grid; scanning is True while scan_surface runs.
+    ''' </summary>
+    Class c_surface
+        Public scanning As Boolean = False
+        Public raster As Single
+        Public punkte As New List(Of punktstruktur)
+    End Class
+
+    ''' <summary>
+    ''' Probes the area of the loaded program (or the current point alone) row by row at the grid
+    ''' distance: down at probe_speed until contact, record the height, lift by retract, and move
+    ''' on at scan_speed. dialog_surface.escape stops the scan.
+    ''' </summary>
+    Sub scan_surface(ByVal raster As Single, ByVal retract As Single, ByVal probe_speed As Single, ByVal scan_speed As Single)
+        If Not enabled Then hinweisbox("hw_cnc_disabled", Nothing) : Exit Sub
+        If raster <= 0 Then Exit Sub
+        If Not controller_lock(controllermodes.programm) Then Exit Sub
+        surface = New c_surface
+        surface.scanning = True
+        surface.raster = raster
+        Dim start As punktstruktur = pos.p_mm
+        Dim breite As Single = 0
+        Dim höhe As Single = 0
+        If nc_data.Count > 0 Then
+            breite = bereich.max.x - bereich.min.x
+            höhe = bereich.max.y - bereich.min.y
+        End If
+        For iy = 0 To CInt(Math.Floor(höhe / raster))
+            For ix = 0 To CInt(Math.Floor(breite / raster))
+                If dialog_surface.escape OrElse Not enabled Then Exit For
+                xy_abs(mm2steps(start.x + ix * raster), mm2steps(start.y + iy * raster), scan_speed)
+                If probe(axis.Z, -1, probe_speed, 50) Then
+                    surface.punkte.Add(pos.p_mm)
+                End If
+                move_rel_mm(0, 0, retract, scan_speed)
+            Next
+            If dialog_surface.escape OrElse Not enabled Then Exit For
+        Next
+        controller_freigeben()
+    End Sub
+
+#End Region
+
+#End Region
+
+#Region "Analogeingänge"
+    Public ADCs As New c_adc_einstellungen
+    Public State As New c_adc_zustand
+
+    ''' <summary>
+    ''' A raw reading (fraction of 65536 of Vref) in the user's unit, through the input's two-point
+    ''' calibration.
+    ''' </summary>
+    Public Function Raw2User(ByVal raw As Integer, ByVal index As Integer) As Double
+        Dim volt As Double = raw / 65536 * ADCs.Vref(index)
+        Return ADCs.W1(index) + (volt - ADCs.V1(index)) * (ADCs.W2(index) - ADCs.W1(index)) / (ADCs.V2(index) - ADCs.V1(index))
+    End Function
 #End Region
 
 End Class

@@ -154,7 +154,7 @@ Public Class class_dxf
             If item_s = "" Then Continue For
 
             item_n = str_bis(item_s, "("c, False).ToLower
-            item_f = str2s(split_svg_params(str_von(item_s, "("c, False, False)))
+            item_f = split_svg_params(str_von(item_s, "("c, False, False)).ConvertAll(Function(v) s2d(v))
 
             hg2.items.Add(New svg_matrix(item_n, item_f))
         Next this
@@ -373,6 +373,18 @@ Public Class class_dxf
         Return bereich
     End Function
 
+    'Bereich und Mitte der markierten Linien
+    Function get_bereich() As minmax
+        Dim bereich As New minmax
+        For i As Integer = 0 To z_lines - 1
+            If lines(i).markiert Then bereich.check(lines(i))
+        Next i
+        Return bereich
+    End Function
+    Function selektionsmitte() As punktstruktur
+        Return get_bereich().mitte
+    End Function
+
     Function getdxfmittelpunkt() As punktstruktur
         Dim bereich As minmax
         bereich = get_dxf_bereich()
@@ -403,7 +415,7 @@ Public Class class_dxf
     Function nearest_linienpunkt(ByVal punkt As punktstruktur) As punktstruktur
         Dim linie As linienstruktur
         Dim dist1, dist2 As Single
-        linie = lines(dxf.matrix.nearest_line(punkt).index)
+        linie = lines(dxf.matrix.nearest_line(punkt, False).index)
 
         dist1 = CSng(abstand_2d(linie.p1, punkt))
         dist2 = CSng(abstand_2d(linie.p2, punkt))
@@ -544,7 +556,7 @@ Public Class class_dxf
 
     Public Sub markiere_nearest_object(ByVal punkt As punktstruktur, ByVal maximalabstand As Single)
         Dim index As nearest_line_structure
-        index = dxf.matrix.nearest_line(punkt)
+        index = dxf.matrix.nearest_line(punkt, False)
         If index.abstand < maximalabstand Then
             lines(index.index).markiert = True
             If controlkey() Then
@@ -590,7 +602,7 @@ Public Class class_dxf
     End Function
 
     Sub paint(ByVal e As Graphics)
-        If mainwindow.mnu_dxfausblenden.Checked Then Exit Sub
+        If dxf_ausgeblendet Then Exit Sub
         If scr.zoom < 50.0# Then
             For i As Integer = 0 To z_lines - 1
                 If lines(i).paint Then
@@ -607,6 +619,10 @@ Public Class class_dxf
                 drawline(e, Pens.Black, lines(i).p1, lines(i).p2)
             Next i
         End If
+
+        For i As Integer = 0 To z_lines - 1
+            If lines(i).markiert Then drawline(e, Pens.Blue, lines(i).p1, lines(i).p2)
+        Next i
 
         If punktsammler.modus = pm.konturpunkt OrElse punktsammler.modus = pm.dreipunkt Then
             For z As Integer = 0 To z_lines - 1
@@ -706,7 +722,7 @@ weiter:
         Me.reset()
 
         Dim s As New read_text(dateiname, encoders.ascii)
-        If s.failed Then Exit Sub
+        If s.invalid Then Exit Sub
         Do Until s.eof()
             Dim temp As String
             temp = s.readline()
@@ -786,7 +802,7 @@ weiter:
         Me.reset()
         importeinheit = dialog_dxf_einheit.get_unit
         Dim s As New read_text(dateiname, encoders.ascii)
-        If s.failed Then Exit Sub
+        If s.invalid Then Exit Sub
         Do Until s.eof()
             dxf_file.Add(s.readline().ToUpper(EN_US).Trim)
         Loop
@@ -850,7 +866,7 @@ weiter:
     Sub import_polyline(ByVal lwpolyline As Boolean)
         Dim layer As Integer
         Dim geschlossen As Boolean
-        Dim radius As Double
+        Dim radius As punktstruktur
         Dim zeile As Integer
         Dim punkt, kreismittelpunkt As punktstruktur
 
@@ -1256,6 +1272,138 @@ weiter:
         Return layers.Count - 1
     End Function
 
+    Public Function count_selected() As Integer
+        Dim count As Integer = 0
+        For i As Integer = 0 To z_lines - 1
+            If lines(i).markiert Then count += 1
+        Next i
+        Return count
+    End Function
+
+    ''' <summary>
+    ''' Markiert das Objekt der nächsten Linie im Fangradius; ohne Shift ersetzt ein nicht markiertes Objekt die Markierung.
+    ''' True, wenn eine Linie getroffen wurde.
+    ''' </summary>
+    Public Function select_nearest(ByVal punkt As punktstruktur) As Boolean
+        Dim index As Integer = -1
+        Dim minimum As Double = 25 / scr.zoom
+        For i As Integer = 0 To z_lines - 1
+            If iflower(abstand_punkt_linie(lines(i), punkt), minimum) Then index = i
+        Next i
+        m_transform.transform_id = "Line " & index
+        If index = -1 Then
+            deselect_all()
+            Return False
+        End If
+        If Not lines(index).markiert AndAlso Not shiftkey() Then deselect_all()
+        For i As Integer = 0 To z_lines - 1
+            If i = index OrElse (lines(index).objekt > -1 AndAlso lines(i).objekt = lines(index).objekt) Then lines(i).markiert = True
+        Next i
+        Return True
+    End Function
+
+    Public Sub select_area(ByVal bereich As bereichsstruktur, ByVal unselect As Boolean)
+        Dim mmx As New minmax
+        mmx.check(bereich.p1)
+        mmx.check(bereich.p2)
+        If unselect Then deselect_all()
+        For i As Integer = 0 To z_lines - 1
+            If mmx.inside(lines(i)) Then lines(i).markiert = True
+        Next i
+        fräsobjekte.paint_select_area = True
+    End Sub
+
+    ''' <summary>
+    ''' Wendet f auf die markierten Linien und einmal auf den Mittelpunkt jeder ihrer Ellipsen an; gibt diese Ellipsen zurück.
+    ''' </summary>
+    Private Function transform_selected(ByVal f As Func(Of punktstruktur, punktstruktur)) As List(Of class_ellipse)
+        Dim result As New List(Of class_ellipse)
+        For i As Integer = 0 To z_lines - 1
+            If lines(i).markiert Then
+                lines(i).p1 = f(lines(i).p1)
+                lines(i).p2 = f(lines(i).p2)
+                If lines(i).ellipse > -1 AndAlso Not result.Contains(ellipsen(lines(i).ellipse)) Then result.Add(ellipsen(lines(i).ellipse))
+            End If
+        Next i
+        For Each e As class_ellipse In result
+            e.p = f(e.p)
+        Next
+        create_dxfmatrix()
+        Return result
+    End Function
+
+    Public Sub shift_selected(ByVal x As Double, ByVal y As Double)
+        Dim verschiebung As punktstruktur = punkt_create(x, y)
+        transform_selected(Function(p) punkt_plus(p, verschiebung))
+        neuzeichnen()
+    End Sub
+
+    ''' <summary>
+    ''' Dreht die markierten Linien um den Transformationsmittelpunkt, Winkel in Grad (positiv gegen den Uhrzeigersinn).
+    ''' </summary>
+    Public Sub rotate_selected(ByVal winkel As Double)
+        Dim rm As New rotationsmatrix(winkel, m_transform.transform_center)
+        For Each e As class_ellipse In transform_selected(AddressOf rm.rotate)
+            e.sa += winkel
+            e.ea += winkel
+        Next
+        neuzeichnen()
+    End Sub
+
+    ''' <summary>
+    ''' Spiegelt (Faktor -1) oder skaliert die markierten Linien um die Selektionsmitte.
+    ''' </summary>
+    Public Sub mirror_selected(ByVal x As Double, ByVal y As Double)
+        Dim mitte As punktstruktur = selektionsmitte()
+        For Each e As class_ellipse In transform_selected(Function(p) punkt_mirror_scale(p, mitte, x, y))
+            e.d *= Math.Abs(x)
+            If x < 0 Then Swap(e.sa, e.ea) : mirror_angle_v(e.sa) : mirror_angle_v(e.ea)
+            If y < 0 Then Swap(e.sa, e.ea) : mirror_angle_h(e.sa) : mirror_angle_h(e.ea)
+        Next
+        neuzeichnen()
+    End Sub
+
+    Public Sub scale_selected(ByVal faktor As Double)
+        mirror_selected(faktor, faktor)
+    End Sub
+
+    ''' <summary>
+    ''' Kopiert die markierten Linien (mit ihren Ellipsen) so, dass ihre Mitte auf punkt liegt; die Kopien sind neue Objekte.
+    ''' </summary>
+    Public Sub stamp(ByVal punkt As punktstruktur)
+        Dim mitte As punktstruktur = selektionsmitte()
+        Dim verschiebung As punktstruktur = punkt_create(punkt.x - mitte.x, punkt.y - mitte.y)
+        Dim neuesobjekt As Integer = 1
+        Dim neueellipsen As New Dictionary(Of Integer, Integer)
+        Dim anzahl As Integer = z_lines
+        For i As Integer = 0 To anzahl - 1
+            iflarger(lines(i).objekt + 1, neuesobjekt)
+        Next i
+        For i As Integer = 0 To anzahl - 1
+            If lines(i).markiert Then
+                Dim linie As linienstruktur = lines(i)
+                linie.p1 = punkt_plus(linie.p1, verschiebung)
+                linie.p2 = punkt_plus(linie.p2, verschiebung)
+                linie.objekt += neuesobjekt
+                linie.markiert = False
+                If linie.ellipse > -1 Then
+                    If Not neueellipsen.ContainsKey(linie.ellipse) Then
+                        Dim e As class_ellipse = ellipsen(linie.ellipse).copy
+                        e.p = punkt_plus(e.p, verschiebung)
+                        ellipsen.Add(e)
+                        neueellipsen.Add(linie.ellipse, ellipsen.Count - 1)
+                    End If
+                    linie.ellipse = neueellipsen(linie.ellipse)
+                End If
+                lines(z_lines) = linie
+                z_lines += 1
+                If z_lines >= UBound(lines) - 1 Then ReDim Preserve lines(UBound(lines) + 5000)
+            End If
+        Next i
+        create_dxfmatrix()
+        neuzeichnen()
+    End Sub
+
     Public Class splinereader
         Public Grad As Double
         Public Knoten(), Gewichte() As Double
@@ -1432,7 +1580,7 @@ weiter:
                 N(j, j) = saved
             Next j
             For j = 0 To CInt(Grad)
-                basisfunktionen(j) = N(j, CInt(Grad))
+                basisfunktionen.SetValue(N(j, CInt(Grad)), j)
             Next j
         End Function
 

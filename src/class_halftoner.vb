@@ -39,10 +39,14 @@ Public Class class_halftoner
 
 
     'Bild aus Datei laden
+    Sub New(dateiname As String)
+        load(dateiname)
+    End Sub
+
     Sub load(dateiname As String)
         modus = progmode.PIC
 
-        block()
+        mainwindow.blockieren()
 
         Dim bmp As New Bitmap(dateiname)
         bmp.RotateFlip(RotateFlipType.RotateNoneFlipY)

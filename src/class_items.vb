@@ -67,6 +67,14 @@ Public Class class_items
     Public räumeintauchpunkt As stuct_punkt.punktstruktur
     Public räumlinien As New List(Of struct_linie.linienstruktur)
     Public räumwinkel As Single = 90
+    ''' <summary>
+    ''' Gewindedaten eines Gewinde-Items (aus dialog_threads).
+    ''' </summary>
+    Public gewinde As c_gewinde
+    ''' <summary>
+    ''' Ausgeblendete Items werden nicht gezeichnet (Menü Items ausblenden/einblenden).
+    ''' </summary>
+    Public ausgeblendet As Boolean = False
 
     Public Sub add_anbindungen(ByVal punkt As stuct_punkt.punktstruktur)
         Dim anbindung As Single = offset.punktposition_prozentual(punkt, False)
@@ -84,7 +92,7 @@ Public Class class_items
 
         Me.anbindungen.Add(anbindung)
         Me.neuberechnen(False, True, False)
-        modul_paint.neuzeichnen()
+        modul_paint_funktionen.neuzeichnen()
     End Sub
 
     Public Function create_anbindungsliste() As List(Of Single)
@@ -448,7 +456,7 @@ Public Class class_items
         Return temp
     End Function
 
-    Public Sub neuberechnen(ByVal berechne_offset As Boolean, ByVal berechne_segmente As Boolean, ByVal berechne_räumen As Boolean)
+    Public Sub neuberechnen(Optional ByVal berechne_offset As Boolean = True, Optional ByVal berechne_segmente As Boolean = True, Optional ByVal berechne_räumen As Boolean = True)
         area = Nothing
 
         If typ_ohne_offsetberechnung() Then
@@ -1405,6 +1413,7 @@ Public Class class_items
     End Sub
 
     Public Sub paint_räumkontur(ByVal e As Graphics)
+        If ausgeblendet Then Exit Sub
         ' The pen width equals the swept width. Selected items get an extra thin white line along
         ' the centre.
         Dim mp As Pen = modul_paint_funktionen.createpen(modul_mainwindow.tools.g(te.durchmesser, Me.werkzeug) + modul_mainwindow.tools.wirbeldurchmesser(Me.werkzeug), Me)

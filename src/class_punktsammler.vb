@@ -17,6 +17,32 @@ Public Class class_punktsammler
         schritt = 0
     End Sub
 
+    ''' <summary>
+    ''' On a change of working mode: drops a half-collected point, the mode stays.
+    ''' </summary>
+    Public Sub am_reset()
+        punkt_gültig = False
+        schritt = 0
+    End Sub
+
+    ''' <summary>
+    ''' True while a point of several clicks (three points, intersection) is only partly collected.
+    ''' </summary>
+    Public Function zwischenschritt() As Boolean
+        Return schritt > 0
+    End Function
+
+    ''' <summary>
+    ''' The grid runs through the work zero point.
+    ''' </summary>
+    Function get_rasterverschiebung() As stuct_punkt.punktstruktur
+        Return nullpunkt
+    End Function
+
+    Public Function gültig() As Boolean
+        Return punkt_gültig
+    End Function
+
     Public Sub mausmove(p As stuct_punkt.punktstruktur)
 
         Select Case modus

@@ -1,4 +1,4 @@
-Public Class class_sprache
+Public Class c_sprache
 
     Public tabelle As New List(Of spracheintrag) ' Tabelle
     Public code As String = "" ' Der Sprachcode
@@ -113,14 +113,14 @@ Public Class class_sprache
         Dim L As Integer = get_index(id)
         ' The English lookup is called with fallback False, so it cannot fall back again.
         If L = -1 Then
-            If fallback Then Return englisch.translate(id, parameter, translate_klammern, False)
+            If fallback Then Return basissprache.translate(id, parameter, translate_klammern, False)
         End If
         If L = -1 AndAlso Not fallback Then Return ""
 
         Dim s As String = tabelle(L).value
         ' With fallback False, an empty value continues and returns "".
         If s = "" Then
-            If fallback Then Return englisch.translate(id, parameter, translate_klammern, False)
+            If fallback Then Return basissprache.translate(id, parameter, translate_klammern, False)
         End If
         ' Brackets are resolved before parameters, so <n> placeholders from inserted texts are
         ' also filled. Example: parameter {"5"} turns "<1> mm" into "5 mm".
@@ -182,6 +182,17 @@ Public Class class_sprache
     End Sub
 
     Public Sub change(ByVal id As String, ByVal änderung As String, Optional ByVal senden As Boolean = True)
+        ' Eigene Übersetzung des Users: Eintrag setzen (neu, falls es die ID noch nicht gibt),
+        ' mit senden gleich in die Sprachdatei des Users (languagefile) speichern.
+        If id Is Nothing OrElse id = "" Then Exit Sub
+        Dim L As Integer = get_index(id)
+        If L = -1 Then
+            tabelle.Add(New spracheintrag With {.id = id})
+            L = tabelle.Count - 1
+        End If
+        tabelle(L).value = änderung
+        tabelle(L).useredit = True
+        If senden Then save()
     End Sub
 
 
@@ -194,7 +205,7 @@ Public Class class_sprache
         sprachname = info.text
         set_sprache(sprachcode)
         ' After the table is loaded, the main window is translated again.
-        My.Forms.mainwindow.übersetzen()
+        My.Forms.mainwindow.translate()
     End Sub
 
 #End Region

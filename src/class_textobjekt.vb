@@ -14,6 +14,7 @@ Public Class class_textobjekt
     Public zeilenabstand As Single ' Abstand zwischen 2 Zeilen
     Public is_italic As Boolean ' Is Italic
     Public is_bold As Boolean ' is Bold
+    Public kontur As New c_kontur ' Punkt oder Kontur, an dem der Text steht
 
 
     ''' <summary>
@@ -121,7 +122,30 @@ Public Class class_textobjekt
             .zeilenabstand = zeilenabstand
             .is_italic = is_italic
             .is_bold = is_bold
+            .kontur = kontur
 
         End With
     End Function
+
+    ''' <summary>
+    ''' Neuer Text am geklickten Punkt oder an einer Kontur; seine Nummer ist der nächste Platz in
+    ''' fräsobjekte.texte.
+    ''' </summary>
+    Public Sub New(ByVal kontur As c_kontur)
+        Me.New(fräsobjekte.texte.Count)
+        Me.kontur = kontur
+    End Sub
+
+    ''' <summary>
+    ''' Übernimmt den Text und schreibt ihn mit der Schrift neu als temporäre Fräsobjekte: Basispunkt
+    ''' ist der erste Punkt der Kontur, eine Kontur aus mehreren Punkten gibt die Zeilenbreite vor
+    ''' (ihre Länge, wie c_arranger).
+    ''' </summary>
+    Public Sub update(ByVal text As String)
+        Me.text = text
+        If kontur.count > 0 Then basispunkt = kontur.first
+        If kontur.count > 1 Then zeilenbreite = kontur.länge
+        schrifttypen.textobjekt = Me
+        schrift.textausgeben(False)
+    End Sub
 End Class

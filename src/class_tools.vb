@@ -10,12 +10,14 @@ Public Class class_tools
     ''' List position is the identity that items reference through werkzeug. Any reorder or removal
     ''' must renumber the items.
     ''' </summary>
-    Public tools As List(Of tool_item_class)
+    Public tools As List(Of c_toolitem)
     Public aktuelleswerkzeug As Integer
 
     Sub New()
-        tools = New List(Of tool_item_class)
+        tools = New List(Of c_toolitem)
         aktuelleswerkzeug = 0
+        ' Units and limits of the values the tool list shows and takes (modul_tools.tp).
+        init_te_properties_and_presets()
     End Sub
 
 
@@ -42,8 +44,7 @@ Public Class class_tools
         Dim version As Integer = f.readint32
         If Not hinzufügen Then tools.Clear()
         For i As Integer = 0 To f.readint32 - 1
-            Dim t As New tool_item_class
-            t.open(f, version)
+            Dim t As New c_toolitem(f, version)
             Dim used As Boolean = f.readboolean
             ' When appending, only tools flagged as used are taken, and an equal tool already in
             ' the list is reused instead of added. übersetzungstabelle maps each index in the file
@@ -75,7 +76,7 @@ Public Class class_tools
     End Sub
 
     Public Sub save(ByVal f As writefile, Optional ByVal selectedonly As Boolean = False)
-        f.io(7600)
+        f.io(8000)
         f.io(tools.Count)
         For i As Integer = 0 To tools.Count - 1
             tools(i).save(f)
@@ -104,7 +105,7 @@ Public Class class_tools
     ''' </summary>
     ''' <remarks>end</remarks>
     Public Sub create_first_tool()
-        Dim t As New tool_item_class
+        Dim t As New c_toolitem
         ' Diameter is always stored in mm. 1/8 inch = 3.175 mm.
         If Inch Then
             t.name = sprache.translate("n_fräser", Nothing, True, True) & " 1/8"""
@@ -441,5 +442,155 @@ Public Class class_tools
         If g(te.floop, tool) > 0 Then Return g(te.durchmesser, tool) / 2
         Return 0
     End Function
+
+    ''' <summary>
+    ''' Newer callers (tool list window, thread list) reach the same list by guid instead of index.
+    ''' </summary>
+    Public ReadOnly Property items As List(Of c_toolitem)
+        Get
+            Return tools
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The guid of the current tool; setting it selects that tool.
+    ''' </summary>
+    Public Property tool As String
+        Get
+            Return tools(check_tool(aktuelleswerkzeug)).guid
+        End Get
+        Set(value As String)
+            auswählen(check_tool(guid2index(value)))
+        End Set
+    End Property
+
+    Public Sub init_tool_list()
+        If tools.Count = 0 Then create_first_tool()
+        auswählen(0)
+    End Sub
+
+    Public Sub select_index(ByVal index As Integer)
+        auswählen(check_tool(index))
+    End Sub
+
+    ''' <summary>
+    ''' Replaces the whole list by the file's tools.
+    ''' </summary>
+    Public Sub replace(ByVal dateiname As String)
+        open(dateiname)
+    End Sub
+
+    Public Function guid2index(ByVal guid As String) As Integer
+        ' An empty or unknown guid means the current tool.
+        For i As Integer = 0 To tools.Count - 1
+            If tools(i).guid = guid Then Return i
+        Next
+        Return check_tool(-1)
+    End Function
+
+    Public Function index2guid(ByVal index As Integer) As String
+        If index < 0 OrElse index > tools.Count - 1 Then Return ""
+        Return tools(index).guid
+    End Function
+
+    Public Function exists(ByVal guid As String) As Boolean
+        For Each t As c_toolitem In tools
+            If t.guid = guid Then Return True
+        Next
+        Return False
+    End Function
+
+    Public Sub delete(ByVal guid As String)
+        ' The last tool stays, so the list always has a current tool.
+        If tools.Count < 2 Then Exit Sub
+        delete(guid2index(guid))
+    End Sub
+
+    Public Function g(ByVal eigenschaft As e_tp, ByVal guid As String) As Double
+        Return get_value(tools(guid2index(guid)), eigenschaft)
+    End Function
+
+    Public Function to_str(ByVal eigenschaft As e_tp, ByVal index As Integer, ByVal append_unit As Boolean) As String
+        Return to_str(eigenschaft, index2guid(index), append_unit)
+    End Function
+
+    Public Function to_str(ByVal eigenschaft As e_tp, ByVal guid As String, ByVal append_unit As Boolean) As String
+        Dim t As c_toolitem = tools(guid2index(guid))
+        Select Case eigenschaft
+            Case e_tp.guid : Return t.guid
+            Case e_tp.name : Return t.name
+            Case Else : Return s2str(get_value(t, eigenschaft), tp(eigenschaft).unit, "", append_unit, False)
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' Sets a value of the current tool from the text typed in the tool list, held to the
+    ''' property's range (modul_tools.tp).
+    ''' </summary>
+    Public Sub from_str(ByVal eigenschaft As e_tp, ByVal wert As String)
+        Dim t As c_toolitem = tools(check_tool(-1))
+        If eigenschaft = e_tp.guid Then Exit Sub
+        If eigenschaft = e_tp.name Then t.name = wert : Exit Sub
+        Dim v As Double = str2s(wert, tp(eigenschaft).unit, tp(eigenschaft).standard)
+        If v < tp(eigenschaft).min Then v = tp(eigenschaft).min
+        If v > tp(eigenschaft).max Then v = tp(eigenschaft).max
+        Select Case eigenschaft
+            Case e_tp.number : t.nummer = v
+            Case e_tp.diameter : t.durchmesser = v
+            Case e_tp.tip_angle : t.spitzenwinkel = v
+            Case e_tp.edge_radius : t.edge_radius = v
+            Case e_tp.depth_per_pass : t.zustellung = v
+            Case e_tp.plunge_angle : t.eintauchwinkel = v
+            Case e_tp.feedrate : t.lvorschub = v
+            Case e_tp.plunge_feedrate : t.zvorschub = v
+            Case e_tp.rpm : t.drehzahl = v
+            Case e_tp.stepover : t.räumzustellung = v
+            Case e_tp.loop_stepover : t.floop = v
+            Case e_tp.loop_width : t.loop_width = v
+            Case e_tp.loop_oscillation : t.loop_oscillation = v
+        End Select
+        ' Diameter, stepover and loops change the paths made with this tool.
+        fräsobjekte.neuberechnen(True, True, True, False, check_tool(-1))
+    End Sub
+
+    Private Function get_value(ByVal t As c_toolitem, ByVal eigenschaft As e_tp) As Double
+        Select Case eigenschaft
+            Case e_tp.number : Return t.nummer
+            Case e_tp.diameter : Return t.durchmesser
+            Case e_tp.tip_angle : Return t.spitzenwinkel
+            Case e_tp.edge_radius : Return t.edge_radius
+            Case e_tp.depth_per_pass : Return t.zustellung
+            Case e_tp.plunge_angle : Return t.eintauchwinkel
+            Case e_tp.feedrate : Return t.lvorschub
+            Case e_tp.plunge_feedrate : Return t.zvorschub
+            Case e_tp.rpm : Return t.drehzahl
+            Case e_tp.stepover : Return t.räumzustellung
+            Case e_tp.loop_stepover : Return t.floop
+            Case e_tp.loop_width : Return t.loop_width
+            Case e_tp.loop_oscillation : Return t.loop_oscillation
+            Case Else : Return 0
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' Sorts by up to four properties, the first deciding first; the items keep their tools.
+    ''' </summary>
+    Public Sub sort(ByVal e1 As e_tp, ByVal e2 As e_tp, ByVal e3 As e_tp, ByVal e4 As e_tp)
+        Dim reihenfolge() As e_tp = {e1, e2, e3, e4}
+        prepare_sort()
+        tools.Sort(Function(x As c_toolitem, y As c_toolitem)
+                       For Each e As e_tp In reihenfolge
+                           Dim c As Integer
+                           If e = e_tp.name Then
+                               c = String.Compare(x.name, y.name)
+                           Else
+                               c = get_value(x, e).CompareTo(get_value(y, e))
+                           End If
+                           If c <> 0 Then Return c
+                       Next
+                       Return 0
+                   End Function)
+        nacharbeit_sort()
+    End Sub
 
 End Class

@@ -24,6 +24,59 @@ Public Class class_units
     Public länge_cnc As units.einheit = units.einheit.mm
     Public vorschub_calleza As units.einheit = units.einheit.mm_min
     Public vorschub_cnc As units.einheit = units.einheit.mm_min
+    Public länge_stl As units.einheit = units.einheit.nachfragen
+
+    ''' <summary>
+    ''' Die neueren englischen Namen der Einstellungen oben.
+    ''' </summary>
+    Public Property length_dxf As units.einheit
+        Get
+            Return länge_dxf
+        End Get
+        Set(value As units.einheit)
+            länge_dxf = value
+        End Set
+    End Property
+    Public Property length_stl As units.einheit
+        Get
+            Return länge_stl
+        End Get
+        Set(value As units.einheit)
+            länge_stl = value
+        End Set
+    End Property
+    Public Property length_calleza As units.einheit
+        Get
+            Return länge_calleza
+        End Get
+        Set(value As units.einheit)
+            länge_calleza = value
+        End Set
+    End Property
+    Public Property length_cnc As units.einheit
+        Get
+            Return länge_cnc
+        End Get
+        Set(value As units.einheit)
+            länge_cnc = value
+        End Set
+    End Property
+    Public Property feed_calleza As units.einheit
+        Get
+            Return vorschub_calleza
+        End Get
+        Set(value As units.einheit)
+            vorschub_calleza = value
+        End Set
+    End Property
+    Public Property feed_cnc As units.einheit
+        Get
+            Return vorschub_cnc
+        End Get
+        Set(value As units.einheit)
+            vorschub_cnc = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' Lookups read einheiten(enum value), so each entry's index must equal the numeric value of
@@ -47,14 +100,14 @@ Public Class class_units
         einheiten(7) = init_einheit(units.einheit.ft, 5, 2.54, 12 * 25.4)
 
         einheiten(8) = init_einheit(units.einheit.µm_s, 0, 1.0, 1 / 1000)
-        einheiten(10) = init_einheit(units.einheit.mm_s, 1, 1.0, 1.0)
-        einheiten(9) = init_einheit(units.einheit.cm_s, 2, 1.0, 10)
+        einheiten(9) = init_einheit(units.einheit.mm_s, 1, 1.0, 1.0)
+        einheiten(10) = init_einheit(units.einheit.cm_s, 2, 1.0, 10)
         einheiten(11) = init_einheit(units.einheit.m_s, 3, 1.0, 1000)
 
         einheiten(12) = init_einheit(units.einheit.µm_min, 0, 1.0, 1 / 1000 / 60)
         ' Feeds convert to mm/s. For example, 1200 mm/min times 1/60 gives 20 mm/s.
-        einheiten(14) = init_einheit(units.einheit.mm_min, 0, 1.0, 1.0 / 60)
-        einheiten(13) = init_einheit(units.einheit.cm_min, 1, 1.0, 10.0 / 60)
+        einheiten(13) = init_einheit(units.einheit.mm_min, 0, 1.0, 1.0 / 60)
+        einheiten(14) = init_einheit(units.einheit.cm_min, 1, 1.0, 10.0 / 60)
         einheiten(15) = init_einheit(units.einheit.m_min, 2, 1.0, 1000.0 / 60)
         einheiten(16) = init_einheit(units.einheit.mil_s, 0, 1.0, 0.0254)
         einheiten(17) = init_einheit(units.einheit.inch_s, 2, 1.0, 25.4)
@@ -69,8 +122,8 @@ Public Class class_units
         einheiten(25) = init_einheit(units.einheit.faktor, 0, 1.0, 1.0)
         einheiten(26) = init_einheit(units.einheit.faktor, 2, 1.0, 1.0)
         einheiten(27) = init_einheit(units.einheit.int, 0, 1.0, 1.0)
-        einheiten(28) = init_einheit(units.einheit.s, 1, 1.0, 1.0)
-        einheiten(29) = init_einheit(units.einheit.µs, 1, 1.0, 1.0)
+        einheiten(29) = init_einheit(units.einheit.s, 1, 1.0, 1.0)
+        einheiten(28) = init_einheit(units.einheit.µs, 1, 1.0, 1.0)
         einheiten(30) = init_einheit(units.einheit.nachfragen, 0, 1.0, 1.0)
     End Sub
 
@@ -112,6 +165,7 @@ Public Class class_units
             Case units.einheit.länge_cnc : translate_unit = länge_cnc
             Case units.einheit.vorschub : translate_unit = vorschub_calleza
             Case units.einheit.vorschub_cnc : translate_unit = vorschub_cnc
+            Case units.einheit.length_stl : translate_unit = länge_stl
         End Select
     End Function
 

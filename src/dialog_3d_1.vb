@@ -1,9 +1,9 @@
-Public Class dialog_3d_1
+Public Class dialog_3d_preview
 
     Dim abbrechen As Boolean = True
 
     Private Sub dialog_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If abbrechen Then mainwindow.aufräumen()
+        If abbrechen Then modus_start(progmode.DXF)
     End Sub
 
     Private Sub dialog_3d_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -11,6 +11,21 @@ Public Class dialog_3d_1
         lst_arbeitsbereich.set_index(0)
         create_preview()
 
+    End Sub
+
+    ''' <summary>
+    ''' Each start of the preview mode begins a new preparation, which closing cancels.
+    ''' </summary>
+    Public Sub init_me()
+        abbrechen = True
+    End Sub
+
+    ''' <summary>
+    ''' Shows the model again, e.g. when the parameters dialog steps back.
+    ''' </summary>
+    Public Sub init_preview()
+        init_me()
+        create_preview()
     End Sub
 
     Sub create_preview()

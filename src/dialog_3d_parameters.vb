@@ -134,6 +134,15 @@ Public Class dialog_3d_parameters
     End Sub
 
 
+    ''' <summary>
+    ''' Shows the model's current work area, margin and strategies each time the mode starts.
+    ''' </summary>
+    Public Sub init_me()
+        set_arbeitsbereich()
+        ud_margin.value = stl.border
+        update_strategiebuttons()
+    End Sub
+
     Sub start_zero(ByVal complete As Boolean)
         stl.to_dxf(complete)
         stl.exit_STL()

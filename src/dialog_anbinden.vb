@@ -2,7 +2,7 @@
 ''' Every field change re-applies tabs to the selected contours right away, so the drawing previews
 ''' the result while the dialog is open.
 ''' </summary>
-Public Class dialog_anbinden
+Public Class dialog_tabs
     Private Sub dialog_anbinden_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         aktualisieren()
     End Sub

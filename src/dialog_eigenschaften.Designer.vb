@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class dialog_eigenschaften
+Partial Class dialog_properties
     Inherits my_dialog
 
     'Dialog overrides dispose to clean up the component list.
@@ -22,7 +22,7 @@ Partial Class dialog_eigenschaften
     'Das Bearbeiten mit dem Code-Editor ist nicht möglich.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(dialog_eigenschaften))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(dialog_properties))
         Me.ud_tiefe = New Calleza.updown()
         Me.btn_räumen = New Calleza.callezabutton()
         Me.btn_eckenfreifräsen = New Calleza.callezabutton()

@@ -1,4 +1,4 @@
-Public Class dialog_eigenschaften
+Public Class dialog_properties
 
     Public blockieren As Boolean = False
 
@@ -77,6 +77,7 @@ Public Class dialog_eigenschaften
         ' Lets callers hold off refreshing while they change the selection.
         If blockieren Then Exit Sub
         If init.updating = True Then Exit Sub
+        If hide_me Then Me.Visible = False : Exit Sub
 
         ' Hidden while moving, rotating or tiling, or when nothing is selected.
         If arbeitsmodus = am.verschieben OrElse arbeitsmodus = am.drehen OrElse arbeitsmodus = am.kacheln OrElse fräsobjekte.count_selected() = 0 Then
@@ -200,6 +201,21 @@ Public Class dialog_eigenschaften
         Me.SetDesktopLocation(p.X - Me.Width - 10, p.Y - Me.Height - 10)
 
     End Sub
+
+    Dim _hide_me As Boolean = False
+
+    ''' <summary>
+    ''' F2 in the main window hides the window until F2 is pressed again.
+    ''' </summary>
+    Public Property hide_me As Boolean
+        Get
+            Return _hide_me
+        End Get
+        Set(value As Boolean)
+            _hide_me = value
+            show_konturinfos()
+        End Set
+    End Property
 
     Private Sub dialog_eigenschaften_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         andocken()

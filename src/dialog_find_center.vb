@@ -57,7 +57,7 @@ Public Class dialog_find_center
 
         ct_find_center._document = sprache.translate("dialog_find_center_tip", listpoint_options, True, True)
 
-        neuzeichnen(e_paint.normal, True)
+        neuzeichnen(e_paintoptionen.normal, True)
 
     End Sub
 End Class

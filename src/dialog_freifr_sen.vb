@@ -1,4 +1,4 @@
-Public Class dialog_freifräsen
+Public Class dialog_overcut
 
     Private Sub dialog_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Enter Then

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class dialog_positionsanzeige
+Partial Class dialog_controller
     Inherits Calleza.my_dialog
 
     'Das Formular überschreibt den Löschvorgang, um die Komponentenliste zu bereinigen.
@@ -22,7 +22,7 @@ Partial Class dialog_positionsanzeige
     'Das Bearbeiten mit dem Code-Editor ist nicht möglich.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(dialog_positionsanzeige))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(dialog_controller))
         Me.dg_nc = New System.Windows.Forms.DataGridView()
         Me.col_nr = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.col_cmd = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -318,7 +318,7 @@ Partial Class dialog_positionsanzeige
         Me.edt_dummytext.Size = New System.Drawing.Size(18, 25)
         Me.edt_dummytext.TabIndex = 499
         '
-        'dialog_positionsanzeige
+        'dialog_controller
         '
         Me.ClientSize = New System.Drawing.Size(661, 520)
         Me.Controls.Add(Me.btn_webcam)
@@ -344,7 +344,7 @@ Partial Class dialog_positionsanzeige
         Me.Controls.Add(Me.lbl_s)
         Me.Controls.Add(Me.edt_x)
         Me.Controls.Add(Me.edt_dummytext)
-        Me.Name = "dialog_positionsanzeige"
+        Me.Name = "dialog_controller"
         CType(Me.dg_nc, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.manual_move, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.btn_webcam, System.ComponentModel.ISupportInitialize).EndInit()

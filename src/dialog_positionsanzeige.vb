@@ -1,4 +1,4 @@
-Public Class dialog_positionsanzeige
+Public Class dialog_controller
     Inherits Calleza.my_dialog
 
     Friend WithEvents t_display As New Timer
@@ -209,7 +209,7 @@ Public Class dialog_positionsanzeige
         controller.startstop()
     End Sub
 
-    Public Sub tastaturstatus(ByVal aktiv As Boolean)
+    Public Sub tastaturstatus(Optional ByVal aktiv As Boolean = True)
         tastatur_aktiv = aktiv
         btn_tastatur.aktiv = tastatur_aktiv
         btn_tastatur.set_pic()

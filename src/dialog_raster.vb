@@ -1,4 +1,4 @@
-Public Class dialog_raster
+Public Class dialog_grid
     Public Sub New()
         InitializeComponent()
     End Sub

@@ -1,4 +1,4 @@
-Public Class dialog_rohmaterial
+Public Class dialog_workarea
 
     Private Sub dialog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ud_material_x.value = scr.rohmaterial.x

@@ -1,4 +1,5 @@
 Public Class dialog_surface
+    Public Shared escape As Boolean = False
     Private Sub btn_ok_changed(ByVal e As eventinfo) Handles btn_ok.changed, btn_cancel.changed
         ' While scanning, OK is ignored and cancel only sets escape and closes.
         If Not controller.surface Is Nothing AndAlso controller.surface.scanning Then 'während des Scannenes

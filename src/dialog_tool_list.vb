@@ -588,4 +588,13 @@ Public Class dialog_tool_list
     End Sub
 
 
+    ''' <summary>
+    ''' Tells the parts of the program that use the tool values that the list has changed: the
+    ''' controller takes feed and speed of the current tool, the drawing shows the new paths.
+    ''' </summary>
+    Sub send_tool_event()
+        controller.toolupdate()
+        neuzeichnen()
+    End Sub
+
 End Class

@@ -6,7 +6,7 @@ Public Class dialog_vorschau : Inherits my_dialog
         ud_position.value = gcode.fräsprogrammlänge
 
         Show()
-        Location = mainwindow.btn_selektieren.PointToScreen(New Point(mainwindow.btn_selektieren.ClientRectangle.Right + 15, mainwindow.btn_selektieren.ClientRectangle.Top + 15))
+        Location = mainwindow.btn_select.PointToScreen(New Point(mainwindow.btn_select.ClientRectangle.Right + 15, mainwindow.btn_select.ClientRectangle.Top + 15))
     End Sub
 
     Friend WithEvents update_timer As New Timer()
@@ -67,7 +67,7 @@ Public Class dialog_vorschau : Inherits my_dialog
             ud_position.value += speed
         End If
 
-        modul_paint.neuzeichnen()
+        modul_paint_funktionen.neuzeichnen()
     End Sub
 
     Private Sub btn_play_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_play.Click

@@ -80,7 +80,7 @@ Public Class dialog_werkzeugersetzen
         Next
 
         dialog_werkzeugliste.anzeige.Refresh()
-        modul_paint.neuzeichnen()
+        modul_paint_funktionen.neuzeichnen()
 
     End Sub
 

@@ -168,7 +168,7 @@ Public Class dialog_werkzeugliste
             modul_mainwindow.tools.aktuelleswerkzeug = werkzeug
             start_tool_input(spalte)
         End If
-        modul_paint.neuzeichnen()
+        modul_paint_funktionen.neuzeichnen()
     End Sub
 
     Private Sub tool_input_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles textbox.KeyUp
@@ -258,16 +258,16 @@ Public Class dialog_werkzeugliste
             Case "mnu_öffnen"
                 Dim f As dateidialoge.filter = dateidialoge.filter.werkzeug
                 Dim dateiname As String = ""
-                If dateidialoge.openfiledialog(f, dateiname) Then dialog_werkzeugersetzen.werkzeuglisteladen(mainwindow.dlg_dateiöffnen.FileName)
+                If dateidialoge.openfiledialog(f, dateiname) Then dialog_werkzeugersetzen.werkzeuglisteladen(dateidialoge.dlg_file_open.FileName)
             Case "mnu_speichern"
                 Dim f As dateidialoge.filter = dateidialoge.filter.werkzeug
                 Dim dateiname As String = ""
-                If dateidialoge.savefiledialog(f, dateiname, "", ".wzl") Then tools.save(mainwindow.dlg_dateispeichern.FileName)
+                If dateidialoge.savefiledialog(f, dateiname, "", ".wzl") Then tools.save(dateidialoge.dlg_file_save.FileName)
             Case "mnu_standard_speichern"
                 tools.save(dir_daten & "\werkzeugliste_standard.dat")
             Case "mnu_standard_wiederherstellen"
                 ' Restoring does nothing when no default list has been saved yet.
-                If IO.File.Exists(dir_daten & "\werkzeugliste_standard.dat") Then dialog_werkzeugersetzen.werkzeuglisteladen(dir_daten & "\werkzeugliste_standard.dat")
+                If System.IO.File.Exists(dir_daten & "\werkzeugliste_standard.dat") Then dialog_werkzeugersetzen.werkzeuglisteladen(dir_daten & "\werkzeugliste_standard.dat")
             Case "mnu_sortieren_name"
                 tools.sort_by_name()
             Case "mnu_sortieren_nummer"

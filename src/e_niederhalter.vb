@@ -28,18 +28,15 @@ Public Enum e_textmodus
     rectangular
     shape
 End Enum
-Public Enum encoders
-    ASCII
-    UTF7
-    UTF8
-    UTF32
-End Enum
 Public Enum halftonemode
     points
+    punkte = points
     interlaced
     lines
     zigzag
     wave
+    triangles = zigzag
+    sinus = wave
 End Enum
 Interface i_opensave
     Sub opensave(ByVal r As readfile, ByVal w As writefile)
@@ -50,24 +47,8 @@ Public Structure insertstruct
     Public scale As punktstruktur
     Public rotation As Double
 End Structure
-Public Structure interpolationsstruct
-    Public index As Integer
-    Public position As Double
-    Public punkt As punktstruktur
-End Structure
-Public Enum progmode
-    DXF
-    STL_FREI
-    STL_BLOCK
-    STL_PREVIEW
-    STL_ZERO
-    STL_MASK
-    SIM
-    CNC
-    PIC
-End Enum
 Public Structure s_maus_dir_speed
-    Public dir As split_punkt
+    Public dir As c_splitpunkt
     Public speed As Double
 End Structure
 Public Enum schriftstil
@@ -79,11 +60,4 @@ Public Enum schriftstil
     carve_inside
     carve_outside
     layer
-End Enum
-
-Public Enum textausrichtung
-    links
-    zentriert
-    rechts
-    block
 End Enum

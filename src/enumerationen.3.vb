@@ -19,6 +19,13 @@ Partial Public Module enumerationen
         vcarve = 6
         halt = 7
         ende = 8
+        ''' <summary>
+        ''' Newer names of teil, loch and gravur (same values), and the thread contour.
+        ''' </summary>
+        outside = teil
+        inside = loch
+        engraving = gravur
+        thread = 9
     End Enum
 
 End Module

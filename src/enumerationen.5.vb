@@ -8,10 +8,14 @@ Partial Public Module enumerationen
     ''' </summary>
     Public Enum progmode
         DXF = 0
-        STL = 1
-        SIM = 2
-        CNC = 3
-        PIC = 4
+        STL_FREI = 1
+        STL_BLOCK = 2
+        STL_PREVIEW = 3
+        STL_ZERO = 4
+        STL_MASK = 5
+        SIM = 6
+        CNC = 7
+        PIC = 8
     End Enum
 
 End Module

@@ -12,6 +12,12 @@ Partial Public Module enumerationen
         schnittpunkt = 2
         dreipunkt = 3
         messpunkt = 4
+        ''' <summary>
+        ''' Tags of the point buttons in the main window (same values as konturpunkt, schnittpunkt, dreipunkt).
+        ''' </summary>
+        auto = konturpunkt
+        intersection = schnittpunkt
+        center = dreipunkt
     End Enum
 
 End Module

@@ -1,4 +1,6 @@
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("Calleza.Tests")>
 Public Class eventinfo
+    Inherits einfo
     Public name As String = ""
     Public sender As Object = Nothing
     Public index As Int32 = -1
@@ -15,6 +17,37 @@ Public Class eventinfo
     Public aktiv As Boolean = False
     Public aktiv2 As Boolean = False
     Public spalte As Integer = 0
+    ''' <summary>
+    ''' Set by my_button when the right mouse button released the click.
+    ''' </summary>
+    Public rechtsklick As Boolean = False
+
+    Public ReadOnly Property control_tag As String
+        Get
+            Return controltag
+        End Get
+    End Property
+    Public ReadOnly Property str_tag As String
+        Get
+            Return t_str
+        End Get
+    End Property
+    Public ReadOnly Property int_tag As Int32
+        Get
+            Return t_int
+        End Get
+    End Property
+    ''' <summary>
+    ''' Older handlers treat the info as the check box itself, so checked goes to the sender.
+    ''' </summary>
+    Public Property checked As Boolean
+        Get
+            Return sender.checked
+        End Get
+        Set(value As Boolean)
+            sender.checked = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' sender is late-bound, so it must expose name and _controltag or the call fails at runtime.

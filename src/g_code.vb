@@ -69,6 +69,13 @@ Public Class g_code
     Public sim_paint_startpos As Single = 0
 
     Public flag_positionieren As Boolean = False
+
+    ''' <summary>
+    ''' Bereich der Simulationspunkte (für das Einpassen der Ansicht im SIM-Modus).
+    ''' </summary>
+    Public Function sim_area() As minmax
+        Return New minmax(simbereich_min, simbereich_max)
+    End Function
     Public sim_disable As Boolean = False
 
     ''' <summary>
@@ -112,8 +119,8 @@ Public Class g_code
             End If
         Next
 
-        setup.kreise_verwenden = mainwindow.chk_kreise.Checked
-        setup.kreise_relativ = mainwindow.chk_kreis_relativ.Checked
+        setup.kreise_verwenden = pp.use_arcs
+        setup.kreise_relativ = pp.arc_coordinates_relative
 
         ' Every rank pair starts with the global delimiter. Each trennzeichenmatrix line overrides
         ' one pair, given as row digit, column digit and delimiter character. A malformed line
@@ -158,7 +165,7 @@ Public Class g_code
         Next
         teilabmessungen = fräsobjekte.get_bereich(False)
 
-        setup.nullpunkt_maschinentisch = z_origin_unten
+        setup.nullpunkt_maschinentisch = nullpunkt_maschinentisch
         nullpunkt_z = 0
         ' With the origin on the machine table, Z is offset by the part thickness. This is the STL
         ' model height if a model is loaded, else the asked thickness, else the deepest cut.
@@ -237,7 +244,7 @@ Public Class g_code
         End If
 
         If lastline.t <> -1 Then
-            write_multiline(parse_werkzeugstring_2d(mainwindow.edt_werkzeugwechsel.Text, werkzeug))
+            write_multiline(parse_werkzeugstring_2d(pp.txt_tool_change, werkzeug))
         End If
         drehzahl = tools.g(enumerationen.te.drehzahl, werkzeug)
         lvorschub = tools.g(enumerationen.te.lvorschub, werkzeug)
@@ -252,7 +259,7 @@ Public Class g_code
     Public Sub nc_toolchange_3d(arbeitsgang As arbeitsgang)
         If lastline.t <> -1 Then
             If stl.schruppen.werkzeugnummer <> stl.schlichten.werkzeugnummer OrElse stl.schruppen.werkzeugname <> stl.schlichten.werkzeugname Then
-                write_multiline(parse_werkzeugstring_3d(mainwindow.edt_werkzeugwechsel.Text, arbeitsgang))
+                write_multiline(parse_werkzeugstring_3d(pp.txt_tool_change, arbeitsgang))
             End If
         End If
 
@@ -264,11 +271,11 @@ Public Class g_code
     End Sub
 
     Public Sub nc_stop()
-        write_multiline(parse_werkzeugstring_2d(mainwindow.edt_stop.Text, lastline.t))
+        write_multiline(parse_werkzeugstring_2d(pp.txt_tool_change, lastline.t))
     End Sub
 
     Public Sub nc_objektstart()
-        write_multiline(parse_werkzeugstring_2d(mainwindow.edt_objektstart.Text, lastline.t))
+        write_multiline(parse_werkzeugstring_2d(pp.txt_object, lastline.t))
     End Sub
 
     ''' <summary>
@@ -276,14 +283,14 @@ Public Class g_code
     ''' </summary>
     Public Sub nc_schnitt_an()
         If schnitt_on = False Then
-            write_multiline(parse_werkzeugstring_2d(mainwindow.edt_schnitt_an.Text, lastline.t))
+            write_multiline(parse_werkzeugstring_2d(pp.txt_laser_on, lastline.t))
         End If
         schnitt_on = True
     End Sub
 
     Public Sub nc_schnitt_aus()
         If schnitt_on = True Then
-            write_multiline(parse_werkzeugstring_2d(mainwindow.edt_schnitt_aus.Text, lastline.t))
+            write_multiline(parse_werkzeugstring_2d(pp.txt_laser_off, lastline.t))
         End If
         schnitt_on = False
     End Sub
@@ -292,7 +299,7 @@ Public Class g_code
         If s Is Nothing Then Return ""
         s = s.Replace("<version>", CStr(7))
         s = s.Replace("<build>", Format(c_build, "0.000"))
-        s = s.Replace("<dateiname>", mainwindow.dlg_dateispeichern.FileName)
+        s = s.Replace("<dateiname>", dlg_file_save.FileName)
         s = s.Replace("<projektname>", projekt_namensvorschlag)
 
         s = s.Replace("<längeneinheit>", einheiten.bezeichnung(einheit.länge))
@@ -302,7 +309,7 @@ Public Class g_code
         s = s.Replace("<vorschubeinheit_cnc>", einheiten.bezeichnung(einheit.vorschub_cnc))
 
         s = s.Replace("<nullpunkt>", bool2str(setup.nullpunkt_maschinentisch, "Auf Maschinentisch", "Auf Teileoberseite"))
-        s = s.Replace("<z_richtung>", bool2str(mainwindow.chk_zumdrehen.Checked, "positive Z-Werte nach unten", "negative Z-Werte nach unten"))
+        s = s.Replace("<z_richtung>", bool2str(pp.z.scale < 0, "positive Z-Werte nach unten", "negative Z-Werte nach unten"))
 
         s = s.Replace("<sicherheitshöhe>", s2str(sicherheitshöhe, einheit.länge, "", False, False))
         s = s.Replace("<sicherheitshöhe_cnc>", format_weg(sicherheitshöhe, setup.z_skalierung, setup.z_format))
@@ -497,7 +504,7 @@ Public Class g_code
 
                 With fräsobjekte.items(i)
                     nc_toolchange_2d(.werkzeug)
-                    write_multiline(parse_werkzeugstring_2d(mainwindow.edt_programmstart_2d.Text, .werkzeug))
+                    write_multiline(parse_werkzeugstring_2d(pp.txt_start, .werkzeug))
 
                     Select Case startstrategie
                         Case 0
@@ -535,7 +542,7 @@ Public Class g_code
     Public Sub programmstart_pic()
         reset()
 
-        write_multiline(parse_werkzeugstring_2d(mainwindow.edt_programmstart_2d.Text, tools.aktuelleswerkzeug))
+        write_multiline(parse_werkzeugstring_2d(pp.txt_start, tools.aktuelleswerkzeug))
         nc_toolchange_2d(tools.aktuelleswerkzeug)
         g00_sicher()
         sim.Clear()
@@ -551,7 +558,7 @@ Public Class g_code
             Case 2
                 ''nichts
         End Select
-        write_multiline(parse_werkzeugstring_2d(mainwindow.edt_programmende.Text, lastline.t))
+        write_multiline(parse_werkzeugstring_2d(pp.txt_end, lastline.t))
     End Sub
 
     ''' <summary>
@@ -1096,7 +1103,7 @@ Public Class g_code
         If complete_repaint = True Then
             last_sim_paint_pos = 0
             g.Clear(Color.White)
-            If mainwindow.mnu_dxfausblenden.Checked = False Then
+            If Not dxf_ausgeblendet Then
                 For i = 0 To dxf.z_lines - 1
                     drawsimline(g, Pens.Red, rotationsmatrix, dxf.lines(i).p1, dxf.lines(i).p2)
                 Next
@@ -1136,5 +1143,14 @@ Public Class g_code
         End Try
         g.Dispose()
     End Sub
+
+    ''' <summary>
+    ''' The machine that runs this program (the newer code reaches the controller as cnc.Controller).
+    ''' </summary>
+    Public ReadOnly Property Controller As class_controller
+        Get
+            Return modul_mainwindow.controller
+        End Get
+    End Property
 
 End Class

@@ -5,7 +5,7 @@ Imports System.Text
 Imports System.Security.Cryptography
 
 Module internet
-    Public host As String = ""
+    Public host As String = If(Environment.GetEnvironmentVariable("CALLEZA_HOST"), "http://localhost:8642/") ' Server of the program: setting CALLEZA_HOST, else this machine (stubs/licence)
     Public pass As Integer = 0
 
     Sub open_browser(ByVal adresse As String)
@@ -36,7 +36,7 @@ Module internet
 
     Function send_file(ByVal datei As String, zielname As String, ByVal targetscript As String, Optional ByVal id As String = "") As String
         'Datei soll eher klein sein, daher kleine Begrenzung festsetzen 2000kb
-        If datei = "" OrElse Not IO.File.Exists(datei) OrElse New FileInfo(datei).Length > 2048000 Then Return ""
+        If datei = "" OrElse Not File.Exists(datei) OrElse New FileInfo(datei).Length > 2048000 Then Return ""
         Try
             Dim client As New WebClient()
             client.Headers.Add("Content-Type", "binary/octet-stream")

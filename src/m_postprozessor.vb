@@ -21,21 +21,21 @@ Module m_postprozessor
 
             ' Fields are read back by position, so this order must match postprozessor_öffnen
             ' exactly.
-            f.io(.edt_programmstart_2d.Text)
-            f.io(.edt_programmstart_3d.Text)
-            f.io(.edt_programmende.Text)
-            f.io(.edt_objektstart.Text)
-            f.io(.edt_werkzeugwechsel.Text)
-            f.io(.edt_stop.Text)
-            f.io(.edt_arbeitsgang_3d.Text)
+            f.io(pp.txt_start)
+            f.io(pp.txt_start)
+            f.io(pp.txt_end)
+            f.io(pp.txt_object)
+            f.io(pp.txt_tool_change)
+            f.io(outtext)
+            f.io(outtext)
             ' This empty placeholder keeps the slot that the loader reads into a.
             f.io(outtext)
-            f.io(.chk_zumdrehen.checked)
-            f.io(.chk_kreise.checked)
-            f.io(.chk_kreis_relativ.checked)
-            f.io(.edt_schnitt_an.Text)
-            f.io(.edt_schnitt_aus.Text)
-            f.io(.edt_dateiendung.Text)
+            f.io(.chk_z_invert.checked)
+            f.io(pp.use_arcs)
+            f.io(pp.arc_coordinates_relative)
+            f.io(pp.txt_laser_on)
+            f.io(pp.txt_laser_off)
+            f.io(pp.dateiendung)
         End With
 
         ' Units are stored as single bytes.
@@ -52,20 +52,20 @@ Module m_postprozessor
         If Not versioncheck(f, 6000, False) Then Exit Function
 
         With mainwindow
-            f.io(.edt_programmstart_2d.Text)
-            f.io(.edt_programmstart_3d.Text)
-            f.io(.edt_programmende.Text)
-            f.io(.edt_objektstart.Text)
-            f.io(.edt_werkzeugwechsel.Text)
-            f.io(.edt_stop.Text)
-            f.io(.edt_arbeitsgang_3d.Text)
+            f.io(pp.txt_start)
             f.io(a)
-            f.io(.chk_zumdrehen.checked)
-            f.io(.chk_kreise.checked)
-            f.io(.chk_kreis_relativ.checked)
-            f.io(.edt_schnitt_an.Text)
-            f.io(.edt_schnitt_aus.Text)
-            f.io(.edt_dateiendung.Text)
+            f.io(pp.txt_end)
+            f.io(pp.txt_object)
+            f.io(pp.txt_tool_change)
+            f.io(a)
+            f.io(a)
+            f.io(a)
+            f.io(.chk_z_invert.checked)
+            f.io(pp.use_arcs)
+            f.io(pp.arc_coordinates_relative)
+            f.io(pp.txt_laser_on)
+            f.io(pp.txt_laser_off)
+            f.io(pp.dateiendung)
         End With
 
         f.io(einheiten.länge_cnc)
@@ -82,7 +82,7 @@ Module m_postprozessor
         Events.Unit_Change_Events.Unit_Change()
         gcode.setup.open(f)
 
-        mainwindow.nc_properties.Refresh()
+        pp.set_steuerelemente()
         mainwindow.set_einstellungen()
         f.close()
     End Function

@@ -4,6 +4,7 @@ Module m_Registry
             ' A missing setting reads as 0, and any exception while reading or saving is
             ' swallowed.
             runcount = larger(runcount, GetSetting("Calleza", "Setup", "RC", 0))
+            runcount += 1 ' this start
             progs_created = larger(progs_created, GetSetting("Calleza", "Setup", "PC", 0))
 
             SaveSetting("Calleza", "Setup", "RC", runcount)

@@ -38,9 +38,9 @@ Partial Public Class mainwindow
 
             Case "ports"
 
-                ' Picking an entry that is not a COM port rescans the ports instead of selecting
-                ' one.
-                If Not info.text.Contains("COM") Then
+                ' Picking an entry that is not a port (COM, or /dev/ under Mono) rescans the
+                ' ports instead of selecting one.
+                If Not info.text.Contains("COM") AndAlso Not info.text.StartsWith("/dev/") Then
                     controller.refresh_portlist()
                 End If
 
@@ -187,14 +187,14 @@ Partial Public Class mainwindow
                                                             btn_pp_open.changed, btn_pp_save.changed, lst_length_unit_stl.changed, lst_z_zero.changed
         Select Case e.control_tag
             Case "length unit drawing"
-                length_dxf = e.int_tag
+                einheiten.length_dxf = e.int_tag
             Case "length unit stl"
-                length_stl = e.int_tag
+                einheiten.length_stl = e.int_tag
             Case "length unit calleza"
-                length_calleza = e.int_tag
+                einheiten.length_calleza = e.int_tag
                 Unit_Change()
             Case "feed unit calleza"
-                feed_calleza = e.int_tag
+                einheiten.feed_calleza = e.int_tag
                 Unit_Change()
             Case "cut direction"
                 ' Connections are reversed and toolpaths recalculated only when the chosen
@@ -222,9 +222,9 @@ Partial Public Class mainwindow
             Case "presets"
                 pp.preset(info.text, info.str_tag)
             Case "length unit controller"
-                length_cnc = info.int_tag
+                einheiten.length_cnc = info.int_tag
             Case "feed unit controller"
-                feed_cnc = info.int_tag
+                einheiten.feed_cnc = info.int_tag
             Case "z invert"
                 ' Only the sign of the Z scale changes and its magnitude is kept, e.g. 1.5 becomes
                 ' -1.5. The "scale z" case mirrors this, so the checkbox always equals value < 0.
@@ -318,7 +318,7 @@ Partial Public Class mainwindow
         If m_transform.modus_selektion = m_transform.e_selektionsmodus.toolpath Then
             m_transform.transform_active = objekte.select_nearest(maus.p1, True, True)
             If centerandbase Then
-                m_transform.transform_center = objekte.selektionsmitte()
+                m_transform.transform_center = objekte.get_selektionsmitte()
                 m_transform.transform_base = objekte.get_bereich(True)
             End If
         End If
@@ -367,7 +367,7 @@ Partial Public Class mainwindow
                     ' Both toolpath and drawing selections are copied to temporary items before
                     ' step 1, whichever selection mode is active.
                     objekte.selected_2_temporary()
-                    dxf.selected_2_temporary()
+                    dxf.deselect_all()
                     arbeitsschritt = 1
                 End If
         End Select
@@ -387,13 +387,13 @@ Partial Public Class mainwindow
             'begrenzung für gesamtauswahl berechnen
             If m_transform.modus_selektion = m_transform.e_selektionsmodus.drawing Then     'wenn zeichnung
                 For i As Integer = 0 To dxf.z_lines - 1
-                    If dxf.lines(i).selected Then
+                    If dxf.lines(i).markiert Then
                         boundbox.check(dxf.lines(i))
                     End If
                 Next
             End If
             If m_transform.modus_selektion = m_transform.e_selektionsmodus.toolpath Then       'wenn Toolpath
-                For Each itm As c_item In objekte.selecteditems
+                For Each itm As c_item In objekte.get_selected
                     boundbox.check(itm.original)
                 Next
             End If
@@ -433,7 +433,7 @@ Partial Public Class mainwindow
                 ' centre by shift, not by four times shift.
                 Dim ellipsen As New List(Of Integer)                'es soll nur ein mittelpunkt einer ellipse geshiftet werden
                 For i As Integer = 0 To dxf.z_lines - 1
-                    If dxf.lines(i).selected Then
+                    If dxf.lines(i).markiert Then
                         linie_shift_me_xy(dxf.lines(i), shift)
                         If dxf.lines(i).ellipse > -1 AndAlso Not ellipsen.IndexOf(dxf.lines(i).ellipse) > -1 Then
                             ellipsen.Add(dxf.lines(i).ellipse)
@@ -446,7 +446,7 @@ Partial Public Class mainwindow
             End If
             If m_transform.modus_selektion = m_transform.e_selektionsmodus.toolpath Then                   'Toolpath
                 objekte.shift_selected(shift.x, shift.y)
-                objekte.deselect_all()
+                objekte.unselect_all()
             End If
 
 

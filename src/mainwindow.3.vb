@@ -314,7 +314,7 @@ Partial Public Class mainwindow
         ' three.
         If tk.count >= 2 Then
             If Not ((arbeitsmodus = am.outside OrElse arbeitsmodus = am.inside) AndAlso tk.count <= 2) Then
-                objekte.fertig(konturtyp)
+                objekte.new_fräsobjekt(konturtyp)
             End If
         End If
     End Sub
@@ -323,7 +323,7 @@ Partial Public Class mainwindow
         ' Both drawing and toolpath selections are cleared so nothing selected under the old mode
         ' survives the switch.
         dxf.deselect_all()
-        objekte.deselect_all()
+        objekte.unselect_all()
         modus_selektion = CType([Enum].Parse(GetType(m_transform.e_selektionsmodus), info.control_tag), m_transform.e_selektionsmodus)
 
 
@@ -449,7 +449,7 @@ Partial Public Class mainwindow
     Sub anzeige_skalieren()
         Select Case m_modus.modus
             Case progmode.DXF, progmode.STL_ZERO, progmode.STL_MASK
-                anzeige_scale(dxf.bereich, 0.75)
+                anzeige_scale(dxf.get_dxf_bereich, 0.75)
             Case progmode.SIM
                 anzeige_scale(cnc.sim_area, 0.75)
             Case progmode.CNC
@@ -505,14 +505,14 @@ Partial Public Class mainwindow
         ' The view centre is always recomputed. Listeners and the simulation repaint run only
         ' outside an update.
         scr.center = punkt_create(Anzeige.Width / 2, Anzeige.Height / 2)
-        If Not init.updating Then
+        If Not updating Then
             Locationchange_Events.Locationchange()
             complete_simrepaint(False)
         End If
     End Sub
 
     Private Sub Anzeige_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Anzeige.MouseMove
-        If init.updating Then Exit Sub
+        If updating Then Exit Sub
         If blockiert Then Exit Sub
         ' Handlers run only when the position has actually changed.
         If punkt_vergleich_xy(maus_2_punkt(e), maus.p2) Then Exit Sub
@@ -531,7 +531,7 @@ Partial Public Class mainwindow
         End Select
     End Sub
     Private Sub Anzeige_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Anzeige.MouseDown
-        If init.updating Then Exit Sub
+        If updating Then Exit Sub
         If blockiert Then Exit Sub
 
         maus.p1 = maus_2_punkt(e)
@@ -550,7 +550,7 @@ Partial Public Class mainwindow
 
     End Sub
     Private Sub Anzeige_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Anzeige.MouseUp
-        If init.updating Then Exit Sub
+        If updating Then Exit Sub
         If blockiert Then Exit Sub
 
 

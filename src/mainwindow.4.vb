@@ -166,7 +166,7 @@ Partial Public Class mainwindow
                     objekte.linienvorschau()
                 End If
                 If modus_objekte = e_objektmodus.auto Then
-                    automatik.preview(maus.p2)
+                    modul_mainwindow.automatik.preview(maus.p2)
                 End If
             Case am.transform_stamp
                 ' The stamp preview on move is drawn only in step 1. The real stamp, stamp(False),
@@ -205,7 +205,7 @@ Partial Public Class mainwindow
                 If Not maus_bewegt() Then
                     objekte.select_nearest(maus.p1, False, False)
                 End If
-                show_konturinfos()
+                dialog_properties.show_konturinfos()
 
             Case am.outside, am.inside, am.engraving, am.text_border, am.stl_select_area, am.stl_deselect_area
                 If Not maus_bewegt() Then
@@ -215,7 +215,7 @@ Partial Public Class mainwindow
             Case am.carve
                 ' In step 1 a click finishes the carve contour instead of picking one.
                 If arbeitsschritt = 1 Then
-                    objekte.fertig(konturtyp)
+                    objekte.new_fräsobjekt(konturtyp)
                 Else
                     If Not maus_bewegt() Then
                         objekte.click(maus.p1)
@@ -370,7 +370,7 @@ Partial Public Class mainwindow
                     End If
                 Case am.outside, am.inside, am.engraving, am.carve, am.text, am.stl_select_area, am.stl_deselect_area
                     If modus_objekte = e_objektmodus.manual Then
-                        objekte.liniefolgen()
+                        objekte.liniefolgen(punktsammler.punkt)
                     End If
             End Select
 
@@ -385,7 +385,7 @@ Partial Public Class mainwindow
     Public Sub Anzeige_MouseWheel(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel
 
         ' The wheel is ignored while updating or while input is blocked.
-        If init.updating OrElse blockiert Then Exit Sub
+        If updating OrElse blockiert Then Exit Sub
 
         ' Shift gives fine zoom steps. Only the sign of Delta is used, so each event zooms one
         ' step whatever its size.
@@ -480,7 +480,7 @@ Partial Public Class mainwindow
 
             Case "group"
                 If check_markiert() Then
-                    objekte.gruppiere_selected()
+                    objekte.gruppieren()
                 End If
             Case "ungroup"
                 If check_markiert() Then

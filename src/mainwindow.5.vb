@@ -26,7 +26,7 @@ Partial Public Class mainwindow
             If tastatur.controlkey Then
                 Select Case e.KeyCode
                     Case Forms.Keys.A
-                        If arbeitsmodus = am.selektieren Then objekte.select_all() : eigenschaften.show_konturinfos() : neuzeichnen() : Exit Sub
+                        If arbeitsmodus = am.selektieren Then objekte.select_all() : dialog_properties.show_konturinfos() : neuzeichnen() : Exit Sub
                     Case Forms.Keys.C
                         ' Ctrl+C and Ctrl+V are taken only while the drawing area has focus, so
                         ' copy and paste in other controls are not intercepted here.
@@ -48,9 +48,9 @@ Partial Public Class mainwindow
                         transform_confirm()
                         Select Case arbeitsmodus
                             Case am.text
-                                If modus_text = e_textmodus.shape AndAlso tk.count > 1 Then objekte.fertig(konturtyp)
+                                If modus_text = e_textmodus.shape AndAlso tk.count > 1 Then objekte.new_fräsobjekt(konturtyp)
                             Case am.engraving, am.carve
-                                If tk.count > 1 Then objekte.fertig(konturtyp)
+                                If tk.count > 1 Then objekte.new_fräsobjekt(konturtyp)
                             Case am.transform_tile
                                 objekte.untemporary_all()
                         End Select

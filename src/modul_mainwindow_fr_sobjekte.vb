@@ -5,7 +5,7 @@ Public Class class_fräsobjekte
     ''' Naming counters for each contour type, indices 0 to 7. They are always written and read as 8
     ''' values.
     ''' </summary>
-    Public konturtypenzähler(7) As Integer
+    Public konturtypenzähler(9) As Integer
     ''' <summary>
     ''' -1 while no base object is chosen.
     ''' </summary>
@@ -55,7 +55,7 @@ Public Class class_fräsobjekte
         Next
 
         f.io(texte.Count)
-        For Each text In texte
+        For Each text As class_textobjekt In texte
 
             text.write(f)
 
@@ -82,7 +82,7 @@ Public Class class_fräsobjekte
         ' empty.
         If version >= 5003 Then
             For i = 0 To f.readint32 - 1
-                Dim text As New class_textobjekt()
+                Dim text As New class_textobjekt(i)
                 text.read(f, version)
                 texte.Add(text)
             Next
@@ -181,7 +181,7 @@ Public Class class_fräsobjekte
         items.Add(item)
         tk.clear()
 
-        dialog_eigenschaften.show_konturinfos()
+        dialog_properties.show_konturinfos()
         neuzeichnen()
 
     End Sub
@@ -368,16 +368,22 @@ Public Class class_fräsobjekte
 
     End Sub
 
-    Public Sub select_nearest(ByVal punkt As punktstruktur)
+    ''' <summary>
+    ''' nicht_umschalten: ein ausgewähltes Item bleibt ausgewählt; auswahl_ersetzen: ohne Shift ersetzt ein nicht ausgewähltes Item die Auswahl.
+    ''' True, wenn das getroffene Item danach ausgewählt ist.
+    ''' </summary>
+    Public Function select_nearest(ByVal punkt As punktstruktur, Optional ByVal nicht_umschalten As Boolean = False, Optional ByVal auswahl_ersetzen As Boolean = False) As Boolean
         Dim newstate As Boolean = True
         Dim index As Integer = get_nearest(punkt, True, False).index
+        m_transform.transform_id = "Item " & index
         If index = -1 Then
             unselect_all()
-            Exit Sub
+            Return False
         End If
 
         With items(index)
-            If .selected Then newstate = False
+            If auswahl_ersetzen AndAlso Not .selected AndAlso Not tastatur.shiftkey() Then unselect_all()
+            If .selected AndAlso Not nicht_umschalten Then newstate = False
             If (.is_insel_of > -1) Then index = .is_insel_of
             .selected = newstate
             For j = 0 To .inseln.Count - 1
@@ -400,7 +406,7 @@ Public Class class_fräsobjekte
             If .textobjekt > -1 Then
                 For Each item In fräsobjekte.items
                     If item.selected Then
-                        If item.textobjekt <> .textobjekt Then Exit Sub
+                        If item.textobjekt <> .textobjekt Then Return newstate
                     End If
                 Next
                 For Each item In fräsobjekte.items
@@ -415,14 +421,14 @@ Public Class class_fräsobjekte
                 fräsobjekte.delete_selected()
 
                 arbeitsmodus = Arbeitsmodusmodul.am.text
-                text_start(fräsobjekte.texte(.textobjekt))
+                dialog_text.start(fräsobjekte.texte(.textobjekt))
             End If
 
         End With
+        Return newstate
+    End Function
 
-    End Sub
-
-    Public Function get_nearest(ByVal punkt As punktstruktur, ByVal inselbasisobjekt As Boolean, ByVal selectedonly As Boolean) As struct_nearest
+    Public Function get_nearest(ByVal punkt As punktstruktur, ByVal inselbasisobjekt As Boolean, ByVal selectedonly As Boolean, Optional ByVal offsetkontur As Boolean = True) As struct_nearest
 
 
         Dim result As New struct_nearest
@@ -442,7 +448,7 @@ Public Class class_fräsobjekte
                     Case enumerationen.kt.bohrung, enumerationen.kt.kreistasche, enumerationen.kt.halt
                         dist = abstand_3d(items(i).original.punkte(0), punkt)
                     Case enumerationen.kt.teil, enumerationen.kt.loch, enumerationen.kt.gravur
-                        dist = items(i).offset.abstand(punkt)
+                        dist = If(offsetkontur, items(i).offset, items(i).original).abstand(punkt)
                     Case enumerationen.kt.vcarve
                         dist = items(i).original.abstand(punkt)
                 End Select
@@ -463,7 +469,7 @@ Public Class class_fräsobjekte
                     Case enumerationen.kt.bohrung, enumerationen.kt.kreistasche, enumerationen.kt.halt
                         dist = abstand_3d(items(i).original.punkte(0), punkt)
                     Case enumerationen.kt.teil, enumerationen.kt.loch, enumerationen.kt.gravur
-                        dist = items(i).offset.abstand(punkt)
+                        dist = If(offsetkontur, items(i).offset, items(i).original).abstand(punkt)
                     Case enumerationen.kt.vcarve
                         dist = items(i).original.abstand(punkt)
                 End Select
@@ -601,7 +607,7 @@ Public Class class_fräsobjekte
             markung_geändert = True
         Next
 
-        If markung_geändert Then dialog_eigenschaften.show_konturinfos()
+        If markung_geändert Then dialog_properties.show_konturinfos()
         neuzeichnen()
     End Sub
 
@@ -1028,7 +1034,7 @@ L20:
 
         Select Case Erzeugungsmodus
             Case enumerationen.em.auto
-                automatik.mausklick(punkt)
+                modul_mainwindow.automatik.mausklick(punkt)
             Case enumerationen.em.abschneiden
                 abschneider.mausklick()
             Case enumerationen.em.konturfolgen
@@ -1075,7 +1081,7 @@ L20:
         ' line.
         If tk.count = 0 Then
             dxf.unuse_all()
-            nearest = dxf.matrix.nearest_line(punkt)
+            nearest = dxf.matrix.nearest_line(punkt, False)
             If klick_gültig(nearest.abstand, 25) = False Then Exit Sub
             tk.add(dxf.lines(nearest.index).p1)
             tk.add(dxf.lines(nearest.index).p2)
@@ -1230,6 +1236,10 @@ L20:
 
     End Sub
     '-----------------------------------
+    Private Function abstand_punkt_tempkonturende(ByVal punkt As punktstruktur) As Single
+        Return CSng(abstand_2d(tk.last, punkt))
+    End Function
+
     Public Function berechne_reihenfolge() As Integer
 
         Dim result As Integer
@@ -1384,6 +1394,147 @@ L0:
         Next
         Return min
     End Function
+
+    ''' <summary>
+    ''' Bogenschritt der Handeingabe; Backspace setzt ihn zurück.
+    ''' </summary>
+    Public bogenstep As Integer = 0
+
+    ''' <summary>
+    ''' Verschiebt die ausgewählten Items um x, y; Fräsbahnen und Räumlinien wandern mit.
+    ''' </summary>
+    Public Sub shift_selected(ByVal x As Double, ByVal y As Double)
+        Dim verschiebung As punktstruktur = punkt_create(x, y)
+        For Each item As class_items In get_selected()
+            item.original.shift(verschiebung)
+            item.offset.shift(verschiebung)
+            item.räumoffset.shift(verschiebung)
+            For Each k As class_konturen In item.räumkonturen : k.shift(verschiebung) : Next
+            For i = 0 To item.räumlinien.Count - 1
+                item.räumlinien(i) = linie_create(punkt_plus(item.räumlinien(i).p1, verschiebung), punkt_plus(item.räumlinien(i).p2, verschiebung))
+            Next
+            item.anfahrpunkt = punkt_plus(item.anfahrpunkt, verschiebung)
+            item.räumeintauchpunkt = punkt_plus(item.räumeintauchpunkt, verschiebung)
+            item.neuberechnen(False, True, False)
+        Next
+        neuzeichnen()
+    End Sub
+
+    ''' <summary>
+    ''' Dreht die ausgewählten Items um den Transformationsmittelpunkt, Winkel in Grad (positiv gegen den Uhrzeigersinn).
+    ''' </summary>
+    Public Sub rotate_selected(ByVal winkel As Double)
+        Dim rm As New rotationsmatrix(winkel, m_transform.transform_center)
+        For Each item As class_items In get_selected()
+            item.original = item.original.shift_rotate(punkt_create(0), rm)
+            item.anfahrpunkt = rm.rotate(item.anfahrpunkt)
+        Next
+        neuberechnen(True, True, True, True)
+    End Sub
+
+    ''' <summary>
+    ''' Spiegelt (Faktor -1) oder skaliert die ausgewählten Items um die Selektionsmitte; gespiegelte Konturen werden umgedreht.
+    ''' </summary>
+    Public Sub mirror_selected(ByVal x As Double, ByVal y As Double)
+        Dim mitte As punktstruktur = get_selektionsmitte()
+        For Each item As class_items In get_selected()
+            item.original.mirror_scale(mitte, CSng(x), CSng(y))
+            If x < 0 OrElse y < 0 Then item.original = item.original.umdrehen
+            item.anfahrpunkt = punkt_mirror_scale(item.anfahrpunkt, mitte, x, y)
+        Next
+        neuberechnen(True, True, True, True)
+    End Sub
+
+    Public Sub scale_selected(ByVal faktor As Double)
+        mirror_selected(faktor, faktor)
+    End Sub
+
+    ''' <summary>
+    ''' Legt temporäre Kopien der Auswahl im Raster an (anzahl_x mal anzahl_y, Abstand abstand_x/abstand_y); die Kachel (0,0) ist das Original.
+    ''' </summary>
+    Public Sub tile_selected(ByVal anzahl_x As Integer, ByVal anzahl_y As Integer, ByVal abstand_x As Double, ByVal abstand_y As Double)
+        For a As Integer = 0 To anzahl_x - 1
+            For b As Integer = 0 To anzahl_y - 1
+                If a > 0 OrElse b > 0 Then transform.shift_rot(punkt_create(a * abstand_x, b * abstand_y), Nothing)
+            Next
+        Next
+        neuzeichnen()
+    End Sub
+
+    ''' <summary>
+    ''' Kopiert die Auswahl so, dass ihre Mitte auf punkt liegt; temporary lässt die Kopien als Vorschau temporär.
+    ''' </summary>
+    Public Sub stamp(ByVal punkt As punktstruktur, ByVal temporary As Boolean)
+        Dim mitte As punktstruktur = get_selektionsmitte()
+        transform.shift_rot(punkt_create(punkt.x - mitte.x, punkt.y - mitte.y), Nothing)
+        If Not temporary Then untemporary_all()
+        neuzeichnen()
+    End Sub
+
+    ''' <summary>
+    ''' Legt temporäre Kopien der ausgewählten Items an derselben Stelle an.
+    ''' </summary>
+    Public Sub selected_2_temporary()
+        transform.shift_rot(punkt_create(0), Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Handeingabe: die Verbindungslinie vom letzten Punkt zum Mauspunkt folgt der Maus.
+    ''' </summary>
+    Public Sub linienvorschau()
+        If tk.count > 0 Then neuzeichnen()
+    End Sub
+
+    Public Sub hide_selected()
+        For Each item As class_items In get_selected()
+            item.ausgeblendet = True
+            item.selected = False
+        Next
+        neuzeichnen()
+    End Sub
+
+    Public Sub unhide_all()
+        items.ForEach(Sub(item) item.ausgeblendet = False)
+        neuzeichnen()
+    End Sub
+
+    ''' <summary>
+    ''' Legt ein Item vom Typ typ auf der Kontur an und gibt es zurück (Nothing, wenn die Kontur zu kurz ist).
+    ''' </summary>
+    Public Function neu(ByVal kontur As class_konturen, ByVal typ As enumerationen.kt, ByVal durchmesser As Single, ByVal auswählen As Boolean) As class_items
+        Dim anzahl As Integer = items.Count
+        tk = kontur.copy
+        new_fräsobjekt(typ, durchmesser)
+        If items.Count = anzahl Then Return Nothing
+        items(anzahl).selected = auswählen
+        Return items(anzahl)
+    End Function
+
+    ''' <summary>
+    ''' Gibt den ausgewählten Items das Werkzeug guid.
+    ''' </summary>
+    Public Sub set_werkzeug(ByVal guid As String)
+        Dim werkzeug As Integer = tools.guid2index(guid)
+        For Each item As class_items In get_selected()
+            item.werkzeug = werkzeug
+        Next
+        neuberechnen(True, True, True, True)
+    End Sub
+
+    ''' <summary>
+    ''' Nächstes Item; offsetkontur misst bei Teilen, Löchern und Gravuren zur Fräsbahn, sonst zur gezeichneten Kontur.
+    ''' </summary>
+    Public Function nearest_items(ByVal punkt As punktstruktur, ByVal inselbasisobjekt As Boolean, ByVal selectedonly As Boolean, ByVal offsetkontur As Boolean) As struct_nearest
+        Return get_nearest(punkt, inselbasisobjekt, selectedonly, offsetkontur)
+    End Function
+
+    ''' <summary>
+    ''' Fügt insel als Insel zum Basisobjekt basis hinzu (oder löst sie).
+    ''' </summary>
+    Public Sub add_insel(ByVal basis As Integer, ByVal insel As Integer)
+        inselbasisobjekt = basis
+        add_insel(insel)
+    End Sub
 
     Public Structure struct_nearest
         Public abstand As Single

@@ -1,5 +1,10 @@
 Partial Module modul_paint
 
+    ''' <summary>
+    ''' The view of the drawing area: zoom, scroll, rotation, grid and work area.
+    ''' </summary>
+    Public scr As New c_screen
+
 #Region "ruler"
     Public r_offen As Boolean = False
     Public r_Winkel As Double = 0

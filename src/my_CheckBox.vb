@@ -11,10 +11,10 @@ Public Class my_CheckBox
     Public my_standard As Boolean = False
     Public my_rightalign As Boolean = False
 
-    Public Event Changed(ByVal info)
+    Public Event Changed(ByVal info As eventinfo)
 
     Private Sub Translation() Handles translationevent.Translation_Event
-        lbl.Text = sprache.translate(Me.Name, Nothing, True, True)
+        lbl.Text = If(my_alternativtext <> "", my_alternativtext, sprachtag_text(my_sprachtag, Me.Name, sprache.translate(Me.Name, Nothing, True, True)))
         Me.Refresh()
     End Sub
 
@@ -50,6 +50,54 @@ Public Class my_CheckBox
         End Set
     End Property
 
+    Public _controltag As String = ""
+    Public _parameter As String = ""
+    Public my_sprachtag As String = ""
+    Public my_alternativtext As String = ""
+
+    Public Property _sprachtag As String
+        Get
+            Return my_sprachtag
+        End Get
+        Set(ByVal value As String)
+            my_sprachtag = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' A non-empty text takes precedence over the translation.
+    ''' </summary>
+    Public Property _alternativtext As String
+        Get
+            Return my_alternativtext
+        End Get
+        Set(ByVal value As String)
+            my_alternativtext = value
+        End Set
+    End Property
+
+    Public Property _standard As Boolean
+        Get
+            Return my_standard
+        End Get
+        Set(ByVal value As Boolean)
+            my_standard = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The newer forms' alignment: right places the box at the right edge like a_rightalign.
+    ''' e_align values have the same numbers.
+    ''' </summary>
+    Public Property _alignment As e_checkboxalign
+        Get
+            Return If(my_rightalign, e_checkboxalign.right, e_checkboxalign.left)
+        End Get
+        Set(ByVal value As e_checkboxalign)
+            a_rightalign = (value = e_checkboxalign.right)
+        End Set
+    End Property
+
     Private Sub me_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbl.MouseEnter, Me.MouseEnter
         tip(Me, Me.Name, 0, 0, 0, 0)
     End Sub
@@ -69,7 +117,7 @@ Public Class my_CheckBox
     Private Sub wertänderung()
         ' While updating is set, the value still changes but Changed is not raised.
         If updating Then Exit Sub
-        RaiseEvent Changed(Me)
+        RaiseEvent Changed(New eventinfo(Me, checked))
     End Sub
 
     Private Sub my_CheckBox_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint

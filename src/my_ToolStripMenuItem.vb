@@ -7,7 +7,7 @@ Public Class my_ToolStripMenuItem
     ''' An item named with "mn2_" uses the translation key of its "mnu_" counterpart, for example
     ''' mn2_open uses mnu_open.
     ''' </summary>
-    Public Function myname() As String
+    Public Overridable Function myname() As String
         Return Me.Name.Replace("mn2_", "mnu_")
     End Function
 

@@ -9,7 +9,7 @@ Public Class my_pic
             controltag = value
         End Set
     End Property
-    Dim sprachtag As String = ""
+    Protected sprachtag As String = ""
 
     Public Property _sprachtag() As String
         Get

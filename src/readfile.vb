@@ -134,6 +134,12 @@ Public Class readfile
         Return value
     End Function
 #End Region
+#Region "single"
+    'Single wird von writefile als Double geschrieben
+    Public Sub io(ByRef value As Single)
+        value = br.ReadDouble
+    End Sub
+#End Region
 #End Region
 
 #Region "Extended Types"
@@ -168,6 +174,10 @@ Public Class readfile
     End Function
     Public Function readdouble() As Double
         Return br.ReadDouble
+    End Function
+    'Single steht als Double in der Datei (writefile hat kein Single)
+    Public Function readsingle() As Single
+        Return CSng(br.ReadDouble)
     End Function
     Public Function readstring() As String
         Return br.ReadString()

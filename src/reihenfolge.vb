@@ -29,4 +29,9 @@ Partial Public Module enumerationen
         automatik = 4
     End Enum
 
+    ''' <summary>
+    ''' Marker for automatic order, depth and tab height (the value class_items starts with).
+    ''' </summary>
+    Public Const automatik As Integer = 100000000
+
 End Module

@@ -33,5 +33,21 @@ Public Module renderinfo
         Dim füllfarbe As Integer
         Dim linienbreite As Single
         Dim text As String
+
+        ''' <summary>
+        ''' Schreibt nach w, wenn w gesetzt ist, sonst liest es aus r; Reihenfolge wie
+        ''' write_renderinfo/read_renderinfo.
+        ''' </summary>
+        Sub opensave(ByVal r As readfile, ByVal w As writefile)
+            If w IsNot Nothing Then
+                write_renderinfo(w, Me)
+            Else
+                Dim gelesen As s_renderinfo = read_renderinfo(r)
+                linienfarbe = gelesen.linienfarbe
+                füllfarbe = gelesen.füllfarbe
+                linienbreite = gelesen.linienbreite
+                text = gelesen.text
+            End If
+        End Sub
     End Structure
 End Module

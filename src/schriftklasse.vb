@@ -66,6 +66,21 @@ Public Class schriftklasse
     End Sub
 
 
+    ''' <summary>
+    ''' Startschrift des Programms (Arial, wie check_font sie als Ersatz nimmt); check_schrift lädt
+    ''' danach die Schrift des Textobjekts.
+    ''' </summary>
+    Public Sub New()
+        Me.New("Arial", False, False)
+    End Sub
+
+    ''' <summary>
+    ''' Speichert den Zwischenspeicher der Schrift unter filename, wenn er sich geändert hat.
+    ''' </summary>
+    Public Sub save()
+        save_if_changed()
+    End Sub
+
     Public Const tracesize = 1600
 
     Public invalid As Boolean = False

@@ -6,6 +6,9 @@ Public Module sprachmodul
     Public basissprachcode As String = "en"
     Public sprache As New c_sprache("de")
     Public basissprache As New c_sprache("en")
+    Public deutsch As New c_sprache("de") ' Basissprachen: Vorlagen im Übersetzer, Rückfall für fehlende IDs
+    Public englisch As New c_sprache("en")
+    Public sprachname As String = ""
 
     Public Sub sprache_wechseln(ByVal info As eventinfo) 'Message_Noinfo
         sprachcode = info.str_tag

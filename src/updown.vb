@@ -241,7 +241,7 @@ Public Class updown
         Me.Focus()
         textbox.SelectAll()
     End Sub
-    Public Function myname() As String
+    Public Overridable Function myname() As String
         ' Controls named with "u2" share translation and tooltip keys with the "ud" ones.
         Return Name.Replace("u2", "ud")
     End Function

@@ -66,12 +66,13 @@ Partial Public Class vectorrenderer
     End Sub
 
 
-    Function render_bmp(ByVal width As Integer, ByVal height As Integer, ByVal aktiv As Boolean, Optional ByVal rotation As Single = 0) As Bitmap
+    Function render_bmp(ByVal width As Integer, ByVal height As Integer, ByVal aktiv As Boolean, Optional ByVal rotation As Single = 0, Optional ByVal designbreite As Single = 0, Optional ByVal designhöhe As Single = 1) As Bitmap
 
         Dim bmp As New Bitmap(width, height)
         Dim gr As Graphics = Graphics.FromImage(bmp)
 
         gr.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+        designgrösse = New SizeF(designbreite, designhöhe)
 
         render(gr, height, 1, aktiv, rotation, False)
 

@@ -1,0 +1,144 @@
+''' <summary>
+''' The working mode of the drawing area: which tool button is active and so what a click does.
+''' </summary>
+Public Module Arbeitsmodusmodul
+
+    ''' <summary>
+    ''' Working modes. The names are the tags of the tool buttons (parsed with [Enum].Parse), and
+    ''' of the older property dialog's buttons without their "btn_" prefix.
+    ''' </summary>
+    Public Enum am
+        none
+        selektieren
+        teil
+        loch
+        insel
+        island
+        outside
+        inside
+        engraving
+        gravur
+        carve
+        text
+        text_border
+        drill
+        circular_pocket
+        thread
+        code
+        zero
+        order
+        start
+        lead_in
+        tab
+        overcut
+        verschieben
+        drehen
+        kacheln
+        transform_move
+        transform_rotate
+        transform_flip_h
+        transform_flip_v
+        transform_scale
+        transform_align
+        transform_tile
+        transform_stamp
+        stl
+        stl_select_area
+        stl_deselect_area
+        cnc_einmessen
+        anbinden
+        anfahrpunkt
+        startpunkt
+        eckenfreifräsen
+    End Enum
+
+    Public arbeitsmodus As am = am.none
+
+    ''' <summary>
+    ''' While True the working mode stays as it is (the order dialog sets it for its mode and
+    ''' clears it when it leaves).
+    ''' </summary>
+    Public am_blockieren As Boolean = False
+
+    ''' <summary>
+    ''' How a new contour is made: automatically, by following a contour, by adding points or by
+    ''' cutting one off.
+    ''' </summary>
+    Public Erzeugungsmodus As enumerationen.em = enumerationen.em.none
+
+    ''' <summary>
+    ''' Switches to a working mode and shows the main window's tool buttons for it.
+    ''' </summary>
+    Public Sub arbeitsmodusstarten(ByVal modus As am, Optional ByVal zurücksetzen As Boolean = True)
+        If Not arbeitsmodus_setzen(modus, zurücksetzen) Then Exit Sub
+        mainwindow.update_steuerelemente()
+        neuzeichnen()
+    End Sub
+
+    ''' <summary>
+    ''' The older dialogs name the mode as text (the button name without "btn_").
+    ''' </summary>
+    Public Sub arbeitsmodusstarten(ByVal modus As String, Optional ByVal zurücksetzen As Boolean = True)
+        arbeitsmodusstarten(CType([Enum].Parse(GetType(am), modus), am), zurücksetzen)
+    End Sub
+
+    ''' <summary>
+    ''' The switch itself, without the window: returns False while the mode is blocked. With
+    ''' zurücksetzen the unfinished work of the old mode (temporary contour, collected points,
+    ''' creation mode) is dropped; without it the mode changes and that work stays.
+    ''' </summary>
+    Public Function arbeitsmodus_setzen(ByVal modus As am, Optional ByVal zurücksetzen As Boolean = True) As Boolean
+        If am_blockieren Then Return False
+        If zurücksetzen Then
+            tk.clear()
+            punktsammler.reset()
+            Erzeugungsmodus = enumerationen.em.none
+        End If
+        arbeitsmodus = modus
+        If modus = am.order Then am_blockieren = True
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' After the selection is deleted nothing is left to transform: the transform modes fall
+    ''' back to selecting, every other mode stays.
+    ''' </summary>
+    Public Sub arbeitsmodus_nach_löschen()
+        If nach_löschen(arbeitsmodus) <> arbeitsmodus Then
+            arbeitsmodusstarten(am.selektieren, False)
+        Else
+            mainwindow.update_steuerelemente()
+            neuzeichnen()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The mode that follows a deletion of the selection.
+    ''' </summary>
+    Public Function nach_löschen(ByVal modus As am) As am
+        Select Case modus
+            Case am.transform_move, am.transform_rotate, am.transform_flip_h, am.transform_flip_v,
+                 am.transform_scale, am.transform_align, am.transform_tile, am.transform_stamp,
+                 am.verschieben, am.drehen, am.kacheln
+                Return am.selektieren
+        End Select
+        Return modus
+    End Function
+
+    ''' <summary>
+    ''' Ends a blocking step (a transform dialog, the preview): the mode may change again and the
+    ''' main window takes input again.
+    ''' </summary>
+    Public Sub unblock()
+        am_blockieren = False
+        mainwindow.freigeben()
+    End Sub
+
+    ''' <summary>
+    ''' Program mode switch for the dialogs; the main window does the work.
+    ''' </summary>
+    Public Sub modus_start(ByVal mode As progmode)
+        mainwindow.modus_start(mode)
+    End Sub
+
+End Module

@@ -1,0 +1,41 @@
+''' <summary>
+''' The tooltip window of tipwrapper: a borderless box that takes no focus.
+''' </summary>
+Public Class dialog_tip
+    Inherits Form
+
+    ''' <summary>
+    ''' Set by F1 in the main window: while True no tip is shown.
+    ''' </summary>
+    Public block_tip As Boolean = False
+
+    Friend WithEvents lbl As New Label
+
+    Public Sub New()
+        MyBase.New()
+        Me.FormBorderStyle = FormBorderStyle.None
+        Me.ShowInTaskbar = False
+        Me.TopMost = True
+        Me.StartPosition = FormStartPosition.Manual
+        Me.BackColor = Color.LightYellow
+        Me.AutoSize = True
+        Me.AutoSizeMode = AutoSizeMode.GrowAndShrink
+        lbl.AutoSize = True
+        lbl.MaximumSize = New Size(400, 0)
+        lbl.Font = font_9_bold
+        lbl.Padding = New Padding(4)
+        Me.Controls.Add(lbl)
+    End Sub
+
+    Protected Overrides ReadOnly Property ShowWithoutActivation As Boolean
+        Get
+            Return True
+        End Get
+    End Property
+
+    Public Sub zeigen(ByVal text As String, ByVal ort As Point)
+        lbl.Text = text
+        Me.Location = ort
+        If Not Me.Visible Then Me.Show()
+    End Sub
+End Class
