@@ -16,6 +16,7 @@ Public Class dialog_tool_list
         'Modul Lade werkzeugliste.Menüeinträge:  
         '###############################################################################
 
+        init_werkzeuglistenspalten()
         For i = 0 To 12
             ' Only the data columns 0 to 12 get a menu entry, so the icon columns cannot be
             ' hidden.
