@@ -8,12 +8,14 @@ Public Class ProgrammTests
 
     Private Sub zeichnung()
         dxf = New c_dxf
+        dxf.reset()
         dxf.add_line(0, 0, 20, 0)
         dxf.add_line(20, 0, 20, 20)
         dxf.add_line(20, 20, 0, 20)
         dxf.add_line(0, 20, 0, 0)
         dxf.create_kreissegment(40, 10, 5, 0, 360, 0)
         fräsobjekte = New c_fraesobjekte
+        If tools.tools.Count = 0 Then tools.init_tool_list()
     End Sub
 
     Private Sub fräsobjekt(ByVal typ As enumerationen.kt, ByVal durchmesser As Single, ByVal ParamArray punkte() As punktstruktur)
@@ -33,6 +35,12 @@ Public Class ProgrammTests
         Return {punkt_create(0, 0), punkt_create(20, 0), punkt_create(20, 20), punkt_create(0, 20), punkt_create(0, 0)}
     End Function
 
+    ' Das Programm lädt beim Start immer einen Postprozessor (open_default_pp); ein leerer hat keine Achsnamen.
+    Private Function standard() As c_postprozessor
+        standard = New c_postprozessor
+        standard.opensave(New readfile(My.Resources.pp_Default_en), Nothing)
+    End Function
+
     Private Function programm(ByVal einstellung As c_postprozessor) As String
         pp = einstellung
         pp_2_setup(pp, gcode.setup)
@@ -47,7 +55,7 @@ Public Class ProgrammTests
     Public Sub aussenkontur_faehrt_um_das_quadrat()
         zeichnung()
         fräsobjekt(enumerationen.kt.teil, 0, quadrat())
-        Dim text As String = programm(New c_postprozessor)
+        Dim text As String = programm(standard())
 
         Assert.Contains("G00", text)
         Assert.Contains("G01", text)
@@ -61,7 +69,7 @@ Public Class ProgrammTests
     Public Sub bohrung_taucht_im_kreismittelpunkt_ein()
         zeichnung()
         fräsobjekt(enumerationen.kt.bohrung, 0, punkt_create(40, 10))
-        Dim text As String = programm(New c_postprozessor)
+        Dim text As String = programm(standard())
 
         Assert.Matches("X40(\.0*)?\s+Y10", text)
         Assert.Matches("G01.*Z-2", text)
@@ -71,7 +79,7 @@ Public Class ProgrammTests
     Public Sub kreistasche_raeumt_den_kreis_aus()
         zeichnung()
         fräsobjekt(enumerationen.kt.kreistasche, 10, punkt_create(40, 10))
-        Dim text As String = programm(New c_postprozessor)
+        Dim text As String = programm(standard())
 
         Assert.Matches("Z-2", text)
         ' Die Tasche bleibt im Kreis: kein X unter 35 oder über 45.
@@ -85,7 +93,7 @@ Public Class ProgrammTests
     Public Sub postprozessor_aendert_die_ausgabe()
         zeichnung()
         fräsobjekt(enumerationen.kt.teil, 0, quadrat())
-        Dim einstellung As New c_postprozessor
+        Dim einstellung As c_postprozessor = standard()
         einstellung.cmd_g00 = "G0"
         einstellung.cmd_g01 = "G1"
         einstellung.decimal_point = ","
