@@ -2,7 +2,7 @@
 ''' Label with its text written upwards, for narrow upright strips.
 ''' </summary>
 Public Class my_label_senkrecht
-    Inherits Control
+    Inherits PictureBox
 
     Public _controltag As String = ""
     Public _sprachtag As String = ""

@@ -77,9 +77,15 @@ Public Class ControlTests
         Dim erhalten As New List(Of eventinfo)
         AddHandler u.changed, Sub(info As eventinfo) erhalten.Add(info)
 
-        u.mouse_down(MouseButtons.Left)
-        u.textbox.Text = "12"
-        u.read_textbox()
+        ' The main window clears updating at the end of its init; user changes come after that.
+        init.updating = False
+        Try
+            u.mouse_down(MouseButtons.Left)
+            u.textbox.Text = "12"
+            u.read_textbox()
+        Finally
+            init.updating = True
+        End Try
 
         Assert.Single(erhalten)
         Assert.Equal("scale z", erhalten(0).control_tag)
@@ -96,7 +102,12 @@ Public Class ControlTests
         Dim erhalten As New List(Of eventinfo)
         AddHandler c.Changed, Sub(info As eventinfo) erhalten.Add(info)
 
-        c.me_click(c, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        init.updating = False
+        Try
+            c.me_click(c, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Finally
+            init.updating = True
+        End Try
 
         Assert.Single(erhalten)
         Assert.Equal("z invert", erhalten(0).control_tag)

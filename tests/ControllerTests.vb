@@ -63,6 +63,7 @@ Public Class ControllerTests
         controller.unlock(True, True)
         controller.ramp_create()
         Dim start As Double = controller.pos.X
+        Dim y0 As Double = controller.pos.Y
         controller.set_manual_dir_speed(New class_controller.split_punkt(100, 0, 0), 50)
         controller.send_command(class_controller.cmd.Manual_Motion_reset)
         controller.motion_update(0)
@@ -75,7 +76,7 @@ Public Class ControllerTests
         controller.motion_update(0)
         Assert.False(controller.timeout)
         Assert.True(controller.pos.X > start)
-        Assert.Equal(0.0, controller.pos.Y)
+        Assert.Equal(y0, controller.pos.Y)
     End Sub
 
     <Fact>
