@@ -20,6 +20,7 @@ Public Class ImportTests
             "0", "CIRCLE", "8", "0", "10", "50", "20", "50", "40", "5",
             "0", "ENDSEC", "0", "EOF"})
         Dim name As String = datei("dxf", text)
+        einheiten.länge_dxf = units.einheit.mm
         dxf = New c_dxf
         dxf.import(name, False)
 
@@ -42,12 +43,13 @@ Public Class ImportTests
 
     <Fact>
     Public Sub stl_ascii()
-        Dim name As String = datei("stl", "solid t" & vbLf & "facet normal 0 0 1" & vbLf & "outer loop" & vbLf &
-            "vertex 0 0 0" & vbLf & "vertex 10 0 0" & vbLf & "vertex 0 10 5" & vbLf & "endloop" & vbLf & "endfacet" & vbLf & "endsolid t" & vbLf)
+        Dim facet As String = "facet normal 0 0 1" & vbLf & "outer loop" & vbLf &
+            "vertex 0 0 0" & vbLf & "vertex 10 0 0" & vbLf & "vertex 0 10 5" & vbLf & "endloop" & vbLf & "endfacet" & vbLf
+        Dim name As String = datei("stl", "solid t" & vbLf & String.Concat(Enumerable.Repeat(facet, 6)) & "endsolid t" & vbLf)
         stl = New c_stl
         stl.import(name)
 
-        Assert.Equal(1, stl.original.Count)
+        Assert.Equal(6, stl.original.Count)
         System.IO.File.Delete(name)
     End Sub
 
@@ -74,10 +76,12 @@ Public Class ImportTests
 
     <Fact>
     Public Sub projekt_speichern_und_oeffnen()
+        fräsobjekte = New c_fraesobjekte
         dxf = New c_dxf
+        dxf.reset()
         dxf.add_line(0, 0, 20, 0)
         dxf.add_line(20, 0, 20, 20)
-        fräsobjekte = New c_fraesobjekte
+        tools.open("")
         tk = New c_kontur
         tk.add(punkt_create(0, 0), False)
         tk.add(punkt_create(20, 0), False)
@@ -104,6 +108,7 @@ Public Class ImportTests
         w.io(12345)
         w.close()
         dxf = New c_dxf
+        dxf.reset()
         dxf.add_line(0, 0, 1, 1)
 
         Assert.False(projektdatei_öffnen(name, False))
