@@ -41,7 +41,7 @@ Public Class my_colortext
     End Property
 
     Private Sub Translation() Handles translationevent2.Translation_Event
-        If sprachtag = "" Then Exit Sub
+        If sprachtag = "" OrElse IsDisposed Then Exit Sub
         document = sprachtag_text(sprachtag, Me.Name, document)
     End Sub
 
