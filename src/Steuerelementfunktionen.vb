@@ -36,25 +36,6 @@ Public Module Steuerelementfunktionen
         End If
     End Sub
 
-    Public Sub rw_index(ByVal control As my_dropdown, ByRef value As Integer, ByVal read As Boolean)
-        If read Then
-            value = control.selected_index
-        Else
-            control.set_index(value)
-        End If
-    End Sub
-
-    ''' <summary>
-    ''' The value is the int tag of the chosen entry (e.g. a unit).
-    ''' </summary>
-    Public Sub rw_tag_int(ByVal control As my_dropdown, ByRef value As Integer, ByVal read As Boolean)
-        If read Then
-            value = control.selected_tag_int
-        Else
-            control.set_int_tag(value)
-        End If
-    End Sub
-
     ''' <summary>
     ''' Starts the timer anew, so it ticks ms milliseconds from now.
     ''' </summary>

@@ -25,9 +25,6 @@ Public Module Stringfunktionen
         If s Is Nothing OrElse Not Integer.TryParse(s.Trim, Globalization.NumberStyles.Integer, Globalization.CultureInfo.InvariantCulture, wert) Then Return standard
         Return wert
     End Function
-    Public Function str2int(ByVal s As String, Optional ByVal standard As Integer = 0) As Integer
-        Return s2i(s, standard)
-    End Function
 
     ''' <summary>
     ''' Wert aus der Basiseinheit in die Anzeigeeinheit, formatiert mit deren Stellen (präzise: zwei
@@ -88,9 +85,6 @@ Public Module Stringfunktionen
     Public Function string_bis(ByVal s As String, ByVal trenner As String, Optional ByVal inklusive As Boolean = False) As String
         Return str_bis(s, trenner, inklusive)
     End Function
-    Public Function bis(ByVal s As String, ByVal trenner As String) As String
-        Return str_bis(s, trenner)
-    End Function
 
     ''' <summary>
     ''' Text nach dem letzten (vom_anfang: ersten) trenner, inklusive: mit ihm; ohne trenner "".
@@ -107,29 +101,6 @@ Public Module Stringfunktionen
     <System.Runtime.CompilerServices.Extension>
     Public Function str_ab(ByVal s As String, ByVal trenner As String, Optional ByVal inklusive As Boolean = False, Optional ByVal vom_anfang As Boolean = True) As String
         Return str_von(s, trenner, inklusive, vom_anfang)
-    End Function
-    Public Function ab(ByVal s As String, ByVal trenner As String) As String
-        Return str_ab(s, trenner)
-    End Function
-
-    ''' <summary>
-    ''' Text zwischen dem nächsten anfang ab pointer und dem folgenden ende; pointer steht danach auf
-    ''' dem ende-Zeichen (ohne ende: auf dem letzten Zeichen).
-    ''' </summary>
-    Public Function str_zwischen(ByVal s As String, ByVal anfang As String, ByVal ende As String, ByRef pointer As Integer) As String
-        Dim a = s.IndexOf(anfang, pointer)
-        If a < 0 Then
-            pointer = s.Length - 1
-            Return ""
-        End If
-        a += anfang.Length
-        Dim e = s.IndexOf(ende, a)
-        If e < 0 Then
-            pointer = s.Length - 1
-            Return s.Substring(a)
-        End If
-        pointer = e
-        Return s.Substring(a, e - a)
     End Function
 
     ''' <summary>
@@ -149,9 +120,6 @@ Public Module Stringfunktionen
     Public Function split_lines(ByVal s As String) As List(Of String)
         If s Is Nothing Then Return New List(Of String)
         Return s.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf).Split(CChar(vbLf)).ToList
-    End Function
-    Public Function Split_Str(ByVal s As String, ByVal trenner As String) As String()
-        Return s.Split({trenner}, StringSplitOptions.None)
     End Function
 #End Region
 

@@ -90,10 +90,6 @@ Public Class binaryfile
         last_file = ""
     End Sub
 
-    Public Function read_int32() As Integer
-        Return br.ReadInt32
-    End Function
-
 #Region "IO"
     Public Sub IO_I(ByRef value As Integer)
         If Read Then value = br.ReadInt32 Else bw.Write(value)

@@ -81,9 +81,6 @@ Public Module m_io
     Public Function get_resource(ByVal name As String) As Byte()
         Return TryCast(My.Resources.ResourceManager.GetObject(name), Byte())
     End Function
-    Public Function Get_Res(ByVal name As String) As Byte()
-        Return get_resource(name)
-    End Function
     Public Function Get_Res_Str(ByVal name As String) As String
         Return My.Resources.ResourceManager.GetString(name)
     End Function

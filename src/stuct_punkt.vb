@@ -182,9 +182,6 @@ Public Module stuct_punkt
         punkt_winkel_abstand.x = p.x + Math.Cos(winkel * PI / 180) * abstand
         punkt_winkel_abstand.y = p.y + Math.Sin(winkel * PI / 180) * abstand
     End Function
-    Public Function p_winkel_abstand(ByVal p As s_punkt, ByVal winkel As Double, ByVal abstand As Double) As s_punkt
-        Return punkt_winkel_abstand(p, winkel, abstand)
-    End Function
 #End Region
 
 #Region "Rechnen"
@@ -258,14 +255,6 @@ Public Module stuct_punkt
         p.x += shift.x
         p.y += shift.y
     End Sub
-    Public Sub p_shift_me(ByRef p As s_punkt, ByVal x As Double, ByVal y As Double)
-        p.X += x
-        p.Y += y
-    End Sub
-    Public Sub p_scale_me(ByRef p As s_punkt, ByVal f As Double, ByVal center As s_punkt)
-        p.X = center.X + (p.X - center.X) * f
-        p.Y = center.Y + (p.Y - center.Y) * f
-    End Sub
 #End Region
 
 #Region "Mitte und Interpolation"
@@ -290,9 +279,6 @@ Public Module stuct_punkt
         Dim l = abstand_3d(p1, p2)
         If l = 0 Then Return p1
         Return punkt_interpolate_prozentual(p1, p2, strecke / l)
-    End Function
-    Public Function p_interp_pos(ByVal p1 As s_punkt, ByVal p2 As s_punkt, ByVal strecke As Double) As s_punkt
-        Return punkt_interpolate_position(p1, p2, strecke)
     End Function
 
     ''' <summary>
