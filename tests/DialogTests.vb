@@ -10,16 +10,6 @@ Public Class DialogTests
         scr.suppress_paint = True
     End Sub
 
-    ''' <summary>
-    ''' The instance the program's own code means by the bare form name (My.Forms.X).
-    ''' </summary>
-    Private Shared Function standardinstanz(ByVal name As String) As Object
-        Dim flags As System.Reflection.BindingFlags = System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Static Or System.Reflection.BindingFlags.Instance
-        Dim myproject As Type = GetType(dialog_grid).Assembly.GetType("Calleza.My.MyProject")
-        Dim forms As Object = myproject.GetProperty("Forms", flags).GetValue(Nothing, Nothing)
-        Return forms.GetType.GetProperty(name, flags).GetValue(forms, Nothing)
-    End Function
-
     <Fact>
     Public Sub Rasterdialog_setzt_das_Fangraster()
         Dim dlg As dialog_grid = CType(standardinstanz("dialog_grid"), dialog_grid)
