@@ -19,6 +19,13 @@ Public Class my_dialog
         Me.KeyPreview = True
     End Sub
 
+    ''' <summary>
+    ''' Controls created after the last language switch take their texts when their dialog loads.
+    ''' </summary>
+    Private Sub my_dialog_Load(sender As Object, e As EventArgs) Handles Me.Load
+        Calleza.Events.Translation_Events.Translate()
+    End Sub
+
     Private Sub Translation() Handles translationevent.Translation_Event
         Me.Text = sprachtag_text(_sprachtag, Me.Name, Me.Text)
     End Sub
