@@ -6,6 +6,7 @@ Public Class dialog_translatorservice
     Private Sub t_sprachchange_tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles t_sprachchange.Tick
         ' Stops the timer so each burst of typing triggers only one refresh.
         t_sprachchange.Stop()
+        If IsDisposed Then Exit Sub ' closed (OK) before the refresh was due
         update_previews()
     End Sub
 

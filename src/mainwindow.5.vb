@@ -435,6 +435,11 @@ Partial Public Class mainwindow
 
     End Sub
 
+    ' Admin › Sprache › Exportieren: the table of the chosen language into its file (c_sprache.save).
+    Private Sub mnu_save_languagefile_Click(sender As System.Object, e As System.EventArgs) Handles mnu_save_languagefile.Click
+        sprache.save()
+    End Sub
+
     <System.Diagnostics.DebuggerNonUserCode()>
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing AndAlso components IsNot Nothing Then

@@ -61,19 +61,83 @@ Public Class SpracheTests
         Assert.Equal("", sprache.translate("h8_gibt_es_nicht", Nothing, True, False))
     End Sub
 
+    ''' <summary>
+    ''' The main window's language list picks the code (as the user does), and the help overview's message.
+    ''' </summary>
+    Private Shared Function waehlen(ByVal fenster As mainwindow, ByVal code As String) As String
+        fenster.lst_language.set_str_tag(code)
+        Dim index As Integer = fenster.lst_language.selected_index
+        fenster.lst_language.auswahl(index)
+        dialoge_schliessen(Sub() fenster.mnu_help_overview.PerformClick())
+        waehlen = CType(standardinstanz("dialog_hinweis"), dialog_hinweis).ct_hinweis.document
+        infobox_close()
+    End Function
+
+    <Fact>
+    Public Sub Umschalten_im_Hauptfenster()
+        Dim fenster As mainwindow = starten()
+        threadsafe_message = "" : infobox_close() ' a message left open would only change its text
+        Dim alt As String = dir_daten
+        Dim code As String = sprache.code
+        leeres_datenverzeichnis()
+        Try
+            Dim meldung_de As String = waehlen(fenster, "de")
+            Dim menue_de As String = fenster.mnu_register.Text
+            Dim meldung_en As String = waehlen(fenster, "en")
+            Assert.Equal("Register", fenster.mnu_register.Text)
+            Assert.NotEqual(menue_de, fenster.mnu_register.Text)
+            Assert.NotEqual(meldung_de, meldung_en)
+            Assert.Equal(meldung_de, waehlen(fenster, "de"))
+            Assert.Equal("Registrieren", fenster.mnu_register.Text)
+        Finally
+            dir_daten = alt
+            sprache = New c_sprache(code)
+            fenster.translate()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Bearbeiteter_Eintrag_gespeichert_und_gelesen()
+        ' The translation editor: an entry edited and saved with OK shows at once in the main window
+        ' and is read back from the user's language file.
+        Dim fenster As mainwindow = starten()
+        Dim alt As String = dir_daten
+        Dim code As String = sprache.code
         leeres_datenverzeichnis()
-        sprache = New c_sprache("de")
-        sprache.change("mnu_register", "Jetzt registrieren", True)
-        Assert.Equal("Jetzt registrieren", sprache.translate("mnu_register"))
-        Assert.True(System.IO.File.Exists(System.IO.Path.Combine(dir_daten, "lng_de.dat")))
+        Try
+            sprache = New c_sprache("de")
+            Dim editor As dialog_translatorservice = CType(standardinstanz("dialog_translatorservice"), dialog_translatorservice)
+            editor.start("mnu_register")
+            editor.Controls.Find("edt_code", True)(0).Text = "Jetzt registrieren"
+            GetType(dialog_translatorservice).GetMethod("btn_ok_Click", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance).Invoke(editor, {Nothing, EventArgs.Empty})
+            Assert.Equal("Jetzt registrieren", fenster.mnu_register.Text)
+            Assert.True(System.IO.File.Exists(System.IO.Path.Combine(dir_daten, "lng_de.dat")))
 
-        Dim neu As New c_sprache("de")
-        Assert.Equal("Jetzt registrieren", neu.translate("mnu_register"))
-        Assert.True(neu.id_useredited("mnu_register"))
-        ' Other entries stay.
-        Assert.Equal("Register", New c_sprache("en").translate("mnu_register"))
+            Dim neu As New c_sprache("de")
+            Assert.Equal("Jetzt registrieren", neu.translate("mnu_register"))
+            Assert.True(neu.id_useredited("mnu_register"))
+            ' Other entries stay.
+            Assert.Equal("Register", New c_sprache("en").translate("mnu_register"))
+        Finally
+            dir_daten = alt
+            sprache = New c_sprache(code)
+            fenster.translate()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Admin_exportiert_Sprachdatei()
+        Dim fenster As mainwindow = starten()
+        Dim alt As String = dir_daten
+        leeres_datenverzeichnis()
+        Try
+            GetType(mainwindow).GetMethod("mnu_save_languagefile_Click", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance).Invoke(fenster, {Nothing, EventArgs.Empty})
+            Dim datei As String = System.IO.Path.Combine(dir_daten, "lng_" & sprache.code & ".dat")
+            Assert.True(System.IO.File.Exists(datei))
+            Assert.Equal(sprache.translate("mnu_register"), New c_sprache(sprache.code).translate("mnu_register"))
+        Finally
+            dir_daten = alt
+        End Try
     End Sub
 
 End Class

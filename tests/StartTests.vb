@@ -6,6 +6,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub Start_laedt_Postprozessor_und_Werkzeugliste()
+        If CType(standardinstanz("mainwindow"), Form).Visible Then starten().Close() ' left open by another test: a new start
         Dim fenster As mainwindow = starten()
         Assert.False(updating)
         Assert.True(tools.items.Count > 0)
