@@ -33,6 +33,16 @@ Public Class LizenzTests
         Return f_l
     End Function
 
+    ''' <summary>
+    ''' A port free on this machine for the stand-in (test runs beside each other must not share one).
+    ''' </summary>
+    Private Shared Function freier_port() As Integer
+        Dim l As New System.Net.Sockets.TcpListener(System.Net.IPAddress.Loopback, 0)
+        l.Start()
+        freier_port = CType(l.LocalEndpoint, System.Net.IPEndPoint).Port
+        l.Stop()
+    End Function
+
     Private Shared Sub alle_abgelehnt()
         Dim datei As String = temp_lizenzdatei()
         For Each s As String In schluessel
@@ -56,9 +66,10 @@ Public Class LizenzTests
     <Fact>
     Public Sub Schluessel_online_abgelehnt()
         Dim server As New Global.Lizenzserver.Lizenzserver
-        server.start(18642)
+        Dim port As Integer = freier_port()
+        server.start(port)
         Try
-            internet.host = "http://localhost:18642/"
+            internet.host = "http://localhost:" & port & "/"
             alle_abgelehnt()
             ' Keys of at least 4 characters reach the stand-in.
             Assert.True(server.anfragen >= 2)
@@ -77,12 +88,62 @@ Public Class LizenzTests
 
     <Fact>
     Public Sub Startzaehler_steigt_um_eins()
+        ' The counter rises when the main window loads (init → check_registry): closed and started again.
+        starten().Close()
         Dim vorher As Integer = CInt(Val(GetSetting("Calleza", "Setup", "RC", "0")))
-        runcount = 0
-        check_registry()
+        runcount = 0 ' as in a new process
+        starten(True)
         Dim nachher As Integer = CInt(Val(GetSetting("Calleza", "Setup", "RC", "0")))
         Assert.Equal(vorher + 1, nachher)
         Assert.Equal(nachher, runcount)
+    End Sub
+
+    <Fact>
+    Public Sub Registrieren_im_Hauptfenster_abgelehnt()
+        Dim fenster As mainwindow = starten()
+        threadsafe_message = "" : infobox_close() ' a message left open would take the query's text without asking
+        Assert.True(fenster.mnu_register.Visible)
+        Dim server As New Global.Lizenzserver.Lizenzserver
+        Dim port As Integer = freier_port()
+        server.start(port)
+        Dim alt As String = internet.host
+        internet.host = "http://localhost:" & port & "/"
+        Try
+            ' The key is typed into the query (dialog_hinweis with its text field), the refusal closed.
+            Dim gesehen As List(Of String) = dialoge_schliessen(Sub() fenster.mnu_register.PerformClick(),
+                Sub(f)
+                    Dim h As dialog_hinweis = TryCast(f, dialog_hinweis)
+                    If h IsNot Nothing AndAlso h.edt_text.Visible Then h.edt_text.Text = "ABCD-EFGH-1234"
+                End Sub)
+            Assert.True(server.anfragen >= 1)
+            Assert.DoesNotContain("ThreadExceptionDialog", gesehen)
+        Finally
+            internet.host = alt
+            server.stop()
+        End Try
+        Assert.True(geometrie.sw)
+        Assert.True(fenster.mnu_register.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub Erinnerung_bei_Menuebefehl()
+        ' menues calls ic() when the second is a multiple of 5 (not on the first run): the reminder
+        ' counts down and then closes.
+        Dim fenster As mainwindow = starten()
+        threadsafe_message = "" : infobox_close() ' nagscreen shows nothing while a message is open
+        Dim erster_start As Boolean = firstrun
+        firstrun = False
+        Try
+            While Not (Now.Second Mod 5 = 0 AndAlso Now.Millisecond < 500)
+                System.Threading.Thread.Sleep(20)
+            End While
+            Dim gesehen As List(Of String) = dialoge_schliessen(Sub() fenster.mnu_zoom_in.PerformClick())
+            Assert.Contains("dialog_hinweis", gesehen)
+            Assert.DoesNotContain("ThreadExceptionDialog", gesehen)
+            Assert.Equal(0, CType(standardinstanz("dialog_hinweis"), dialog_hinweis).nagcounter)
+        Finally
+            firstrun = erster_start
+        End Try
     End Sub
 
     <Fact>
