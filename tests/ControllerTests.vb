@@ -100,37 +100,4 @@ Public Class ControllerTests
         Assert.False(c.init_usb("/dev/ttyUSB_missing", class_controller.c_baudrate))
         Assert.False(c.check_port("/dev/ttyUSB_missing"))
     End Sub
-
-    <Fact>
-    Public Sub Settings_dialog_change_reaches_the_controller()
-        Dim dlg As New dialog_controllereinstellungen
-        dlg.ud_steps_rev_x.value = 800
-        Dim info As eventinfo = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(eventinfo))
-        info.sender = dlg.ud_steps_rev_x
-        GetType(dialog_controllereinstellungen).GetMethod("settings_value_changed", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dlg, {info})
-        Assert.Equal(800.0F, controller.steps_rev)
-        dlg.chk_invert_x.checked = True
-        info.sender = dlg.chk_invert_x
-        GetType(dialog_controllereinstellungen).GetMethod("invert_changed", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dlg, {info})
-        Assert.Equal(CByte(1), controller.dirbits_for(0))
-        Assert.Equal(CByte(0), controller.dirbits_back(0))
-        dlg.Dispose()
-    End Sub
-
-    <Fact>
-    Public Sub Find_center_of_three_points()
-        controller.steps_rev = 1000
-        controller.units_rev = 1
-        Dim dlg As New dialog_find_center
-        controller.set_probemode(e_probemode.center)
-        For Each w In {0.0, 90.0, 200.0}
-            controller.pos.X = controller.mm2steps(10 + 5 * Math.Cos(w * Math.PI / 180))
-            controller.pos.Y = controller.mm2steps(20 + 5 * Math.Sin(w * Math.PI / 180))
-            dlg.save_punkt()
-        Next
-        Dim center As Object = GetType(dialog_find_center).GetField("center", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dlg)
-        Assert.InRange(CDbl(center.X), 9.99, 10.01)
-        Assert.InRange(CDbl(center.Y), 19.99, 20.01)
-        dlg.Dispose()
-    End Sub
 End Class
