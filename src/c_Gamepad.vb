@@ -6,6 +6,10 @@
 Public Class c_Gamepad
 
     Public WithEvents t_gamepad As New Timer
+    ''' <summary>
+    ''' Follows the running jog: under Mono a timer does not tick again while its own tick runs.
+    ''' </summary>
+    Private WithEvents t_jog As New Timer With {.Interval = 25}
     Const totzone As Single = 0.2F
 
     Public Sub New()
@@ -38,7 +42,7 @@ Public Class c_Gamepad
     ''' While a jog runs, later ticks update its direction and speed or end it when the stick is
     ''' released; otherwise a deflected stick starts one.
     ''' </summary>
-    Private Sub t_gamepad_Tick(sender As Object, e As EventArgs) Handles t_gamepad.Tick
+    Private Sub t_gamepad_Tick(sender As Object, e As EventArgs) Handles t_gamepad.Tick, t_jog.Tick
         Dim auslenkung As Single
         Dim vektor As class_controller.split_punkt = stick_vektor(auslenkung)
         t_gamepad.Enabled = False
@@ -50,7 +54,9 @@ Public Class c_Gamepad
             End If
         ElseIf vektor IsNot Nothing AndAlso controller.enabled AndAlso controller.controller_lock(class_controller.controllermodes.gamepad) Then
             t_gamepad.Enabled = True
+            t_jog.Start()
             controller.do_manual_motion(vektor, speed(auslenkung))
+            t_jog.Stop()
             controller.controller_freigeben()
             Exit Sub
         End If

@@ -3,6 +3,7 @@
 ''' and the webcam, opened with the started main window.
 ''' </summary>
 Public Class EinstellungenTests
+    Implements IClassFixture(Of ControllerStandIn)
 
     ''' <summary>
     ''' A user's click on one of the program's buttons: its own mouse path.
@@ -12,6 +13,13 @@ Public Class EinstellungenTests
         For Each methode As String In {"OnMouseDown", "OnMouseUp"}
             GetType(my_button).GetMethod(methode, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b, {e})
         Next
+    End Sub
+
+    ''' <summary>
+    ''' A click on a picture button (its Click handler).
+    ''' </summary>
+    Private Shared Sub anklicken(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
     ''' <summary>
@@ -78,6 +86,79 @@ Public Class EinstellungenTests
         Assert.Equal(-5.0, controller.pos.p_mm.x, 2)
         Assert.Equal(0.0, controller.pos.p_mm.y, 2)
         Assert.False(dlg.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub Gamepad_joggt_nach_Bestaetigung()
+        Dim fenster As mainwindow = starten()
+        If controller.usb.IsOpen Then controller.usb.Close()
+        controller.enabled = True
+        Assert.True(controller.init_usb(ControllerStandIn.port, class_controller.c_baudrate))
+        controller.Reset()
+        controller.Identify()
+        controller.unlock(True, True)
+        controller.ramp_create()
+        Dim dlg As dialog_controllereinstellungen = CType(standardinstanz("dialog_controllereinstellungen"), dialog_controllereinstellungen)
+        dialoge_schliessen(Sub() dlg.anzeigen(fenster))
+        dlg.chk_gamepad_enabled.checked = False
+        ' A message still open (not modal) would take the confirm box's place.
+        CType(standardinstanz("dialog_hinweis"), Form).Hide()
+        Dim x0 As Double = controller.pos.X
+        Dim y0 As Double = controller.pos.Y
+        Dim loslassen As New Timer With {.Interval = 500}
+        AddHandler loslassen.Tick, Sub()
+                                       loslassen.Stop()
+                                       Microsoft.Xna.Framework.Input.GamePad.SetState(Microsoft.Xna.Framework.PlayerIndex.One, Nothing)
+                                   End Sub
+        Try
+            ' The confirm box answered yes; then the left stick fully right.
+            Dim gesehen As List(Of String) = dialoge_schliessen(Sub() dlg.chk_gamepad_enabled.me_click(dlg.chk_gamepad_enabled, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)),
+                                                                Sub(f) anklicken(CType(f, dialog_hinweis).btn_ja))
+            Assert.Equal({"dialog_hinweis"}, gesehen)
+            Assert.True(fenster.chk_gamepad.checked)
+            Microsoft.Xna.Framework.Input.GamePad.SetState(Microsoft.Xna.Framework.PlayerIndex.One, New Microsoft.Xna.Framework.Input.GamePadState(True, New Microsoft.Xna.Framework.Input.GamePadThumbSticks(New Microsoft.Xna.Framework.Vector2(1, 0), New Microsoft.Xna.Framework.Vector2(0, 0))))
+            loslassen.Start()
+            For i = 1 To 150
+                schlafen(10)
+            Next
+            Assert.False(controller.manual_motion)
+            Assert.True(controller.pos.X > x0)
+            Assert.Equal(y0, controller.pos.Y)
+        Finally
+            Microsoft.Xna.Framework.Input.GamePad.SetState(Microsoft.Xna.Framework.PlayerIndex.One, Nothing)
+            If controller.joystick IsNot Nothing Then controller.joystick.t_gamepad.Stop()
+            controller.joystick = Nothing
+            fenster.chk_gamepad.checked = False
+            dlg.Close()
+            controller.usb.Close()
+            controller.enabled = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Webcam_startet_das_Programm_und_schliesst_mit_ihm()
+        Dim fenster As mainwindow = starten()
+        Dim programm As String = System.IO.Path.Combine(System.IO.Path.GetTempPath, "h5_kamera.sh")
+        System.IO.File.WriteAllText(programm, "#!/bin/sh" & vbLf & "sleep 1" & vbLf)
+        Process.Start("chmod", "+x " & programm).WaitForExit()
+        Dim vorher As String = fenster.edt_webcam_path.Text
+        fenster.edt_webcam_path.Text = programm
+        Dim dro As dialog_controller = CType(standardinstanz("dialog_controller"), dialog_controller)
+        Try
+            Dim offen As Integer = Application.OpenForms.Count
+            dialoge_schliessen(Sub() anklicken(dro.btn_webcam))
+            Assert.True(dro.btn_webcam.aktiv)
+            ' The crosshair: two overlay forms while the program runs.
+            Assert.Equal(offen + 2, Application.OpenForms.Count)
+            Dim bis As Date = Now.AddSeconds(5)
+            While dro.btn_webcam.aktiv AndAlso Now < bis
+                schlafen(20)
+            End While
+            Assert.False(dro.btn_webcam.aktiv)
+            Assert.Equal(offen, Application.OpenForms.Count)
+        Finally
+            fenster.edt_webcam_path.Text = vorher
+        End Try
     End Sub
 
 End Class
