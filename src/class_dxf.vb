@@ -44,7 +44,7 @@ Public Class class_dxf
     End Sub
 
     Public Sub svg_import(ByVal dateiname As String, Optional ByVal update As Boolean = False)
-        modus = progmode.dxf
+        modus_start(progmode.DXF)
         If update = False Then
             fräsobjekte.items.Clear()
         End If
@@ -53,7 +53,7 @@ Public Class class_dxf
         For i As Integer = 0 To z_lines - 1
             lines(i).paint = True
         Next i
-        Call mirror_scale(1.0#, -1.0#)
+        If z_lines > 0 Then Call mirror_scale(1.0#, -1.0#)
         Call arbeitsmodusstarten(Arbeitsmodusmodul.am.teil)
     End Sub
 
@@ -714,7 +714,7 @@ weiter:
         Dim currentobjekt As objektstruct
         Dim draw As Boolean = False
         Dim scale As Single = 0.025
-        modus = progmode.dxf
+        modus_start(progmode.DXF)
 
         If update = False Then
             fräsobjekte.items.Clear()
@@ -794,7 +794,7 @@ weiter:
 
     Public Sub import(ByVal dateiname As String, Optional ByVal update As Boolean = False)
         Dim currentobjekt As objektstruct
-        modus = progmode.dxf
+        modus_start(progmode.DXF)
 
         If update = False Then
             fräsobjekte.items.Clear()

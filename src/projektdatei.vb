@@ -43,13 +43,14 @@ Public Module projektdatei
     Public Function projektdatei_öffnen(ByVal dateiname As String, Optional ByVal insert As Boolean = False) As Boolean
         Dim f As New readfile(dateiname)
         If f.invalid Then Return False
-        Dim version As Integer = f.readint32
+        Dim version As Integer = If(f.eof, 0, f.readint32)
         If version < c_version_projekt_min OrElse version > c_version_projekt Then
             f.close()
             hinweisbox("msg_file_error", strlist(dateiname, "", ""))
             Return False
         End If
         projectfileversion = version
+        modus_start(progmode.DXF)
 
         If insert Then
             Dim zeichnung As New c_dxf

@@ -4,6 +4,14 @@
 ''' wie der Code sie prüft.
 ''' </summary>
 Public Class ImportTests
+    Implements IClassFixture(Of ControllerStandIn), IDisposable
+
+    ''' <summary>
+    ''' Jeder Test lässt das Programm beim Auswählen zurück, wie es nach dem Start steht.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Arbeitsmodusmodul.arbeitsmodusstarten(Arbeitsmodusmodul.am.selektieren)
+    End Sub
 
     Private Function datei(ByVal endung As String, ByVal inhalt As String) As String
         Dim name As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h9_test_" & Guid.NewGuid.ToString("N") & "." & endung)
@@ -11,33 +19,91 @@ Public Class ImportTests
         Return name
     End Function
 
+    ''' <summary>
+    ''' Datei › Öffnen nach der Dateiauswahl: open_file des gestarteten Hauptfensters.
+    ''' </summary>
+    Private Function oeffnen(ByVal name As String) As List(Of String)
+        Dim fenster As mainwindow = starten()
+        Return dialoge_schliessen(Sub() fenster.open_file(name))
+    End Function
+
     <Fact>
-    Public Sub dxf_linie_bogen_kreis()
+    Public Sub dxf_linie_bogen_kreis_polylinie()
         Dim text As String = String.Join(vbLf, {"0", "SECTION", "2", "HEADER", "9", "$INSUNITS", "70", "4", "0", "ENDSEC",
             "0", "SECTION", "2", "ENTITIES",
             "0", "LINE", "8", "0", "10", "0", "20", "0", "11", "10", "21", "0",
             "0", "ARC", "8", "0", "10", "10", "20", "10", "40", "10", "50", "270", "51", "360",
             "0", "CIRCLE", "8", "0", "10", "50", "20", "50", "40", "5",
+            "0", "LWPOLYLINE", "8", "0", "90", "2", "70", "0", "10", "50", "20", "60", "10", "50", "20", "70",
             "0", "ENDSEC", "0", "EOF"})
         Dim name As String = datei("dxf", text)
         einheiten.länge_dxf = units.einheit.mm
-        dxf = New c_dxf
-        dxf.import(name, False)
+        oeffnen(name)
 
-        Assert.True(dxf.z_lines >= 3)
+        Assert.True(dxf.z_lines >= 4)
         Dim bereich As minmax = dxf.get_dxf_bereich()
         Assert.InRange(bereich.max.x, 54.9, 55.1)
-        Assert.InRange(bereich.max.y, 54.9, 55.1)
+        Assert.InRange(bereich.max.y, 69.9, 70.1)
+        Assert.Equal(progmode.DXF, m_modus.modus)
         System.IO.File.Delete(name)
     End Sub
 
     <Fact>
     Public Sub svg_pfad()
         Dim name As String = datei("svg", "<svg xmlns=""http://www.w3.org/2000/svg""><path d=""M 0 0 L 10 0 l 0 10 H 0 Z""/></svg>")
-        dxf = New c_dxf
-        dxf.svg_import(name, False)
+        oeffnen(name)
 
         Assert.Equal(4, dxf.z_lines)
+        System.IO.File.Delete(name)
+    End Sub
+
+    <Fact>
+    Public Sub hpgl_linien_und_kreis()
+        Dim name As String = datei("plt", "IN;PU0,0;PD400,0;PD400,400;PU;PU800,800;CI200;")
+        oeffnen(name)
+
+        Dim bereich As minmax = dxf.get_dxf_bereich()
+        Assert.True(dxf.z_lines > 2)
+        Assert.InRange(bereich.max.x, 24.9, 25.1)
+        Assert.InRange(bereich.max.y, 24.9, 25.1)
+        System.IO.File.Delete(name)
+    End Sub
+
+    <Fact>
+    Public Sub leeres_svg_wird_abgewiesen()
+        Dim name As String = datei("svg", "")
+        oeffnen(name)
+
+        Assert.Equal(0, dxf.z_lines)
+        System.IO.File.Delete(name)
+    End Sub
+
+    <Fact>
+    Public Sub bild_in_den_bildmodus()
+        Dim name As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h9_test_" & Guid.NewGuid.ToString("N") & ".png")
+        Using b As New Bitmap(40, 20)
+            b.Save(name, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        oeffnen(name)
+
+        Assert.Equal(progmode.PIC, m_modus.modus)
+        Assert.NotNull(halftoner)
+        System.IO.File.Delete(name)
+    End Sub
+
+    <Fact>
+    Public Sub nc_programm_in_die_programmliste()
+        If controller.usb.IsOpen Then controller.usb.Close()
+        controller.port = ControllerStandIn.port
+        controller.enabled = True
+        controller.init()
+        Dim name As String = datei("nc", "G0 X0 Y0 Z5" & vbLf & "G1 X10 Y5 Z0 F100" & vbLf & "M30" & vbLf)
+        oeffnen(name)
+
+        Assert.Equal(3, CType(standardinstanz("dialog_controller"), dialog_controller).dg_nc.Rows.Count)
+        Assert.True(controller.nc_data.Count > 0)
+        Assert.Equal(progmode.CNC, m_modus.modus)
+        controller.shutdown("")
         System.IO.File.Delete(name)
     End Sub
 
@@ -46,10 +112,10 @@ Public Class ImportTests
         Dim facet As String = "facet normal 0 0 1" & vbLf & "outer loop" & vbLf &
             "vertex 0 0 0" & vbLf & "vertex 10 0 0" & vbLf & "vertex 0 10 5" & vbLf & "endloop" & vbLf & "endfacet" & vbLf
         Dim name As String = datei("stl", "solid t" & vbLf & String.Concat(Enumerable.Repeat(facet, 6)) & "endsolid t" & vbLf)
-        stl = New c_stl
-        stl.import(name)
+        oeffnen(name)
 
         Assert.Equal(6, stl.original.Count)
+        Assert.Equal(progmode.STL_PREVIEW, m_modus.modus)
         System.IO.File.Delete(name)
     End Sub
 
@@ -67,8 +133,7 @@ Public Class ImportTests
             Next
         End Using
         System.IO.File.Move(name, name & ".stl")
-        stl = New c_stl
-        stl.import(name & ".stl")
+        oeffnen(name & ".stl")
 
         Assert.Equal(2, stl.original.Count)
         System.IO.File.Delete(name & ".stl")
@@ -76,28 +141,37 @@ Public Class ImportTests
 
     <Fact>
     Public Sub projekt_speichern_und_oeffnen()
-        fräsobjekte = New c_fraesobjekte
-        dxf = New c_dxf
-        dxf.reset()
-        dxf.add_line(0, 0, 20, 0)
-        dxf.add_line(20, 0, 20, 20)
-        tools.open("")
+        Dim fenster As mainwindow = starten()
+        oeffnen(datei("svg", "<svg xmlns=""http://www.w3.org/2000/svg""><path d=""M 0 0 L 20 0 L 20 20""/></svg>"))
         tk = New c_kontur
         tk.add(punkt_create(0, 0), False)
         tk.add(punkt_create(20, 0), False)
         fräsobjekte.new_fräsobjekt(enumerationen.kt.gravur)
-        Dim name As String = System.IO.Path.GetTempFileName()
-        projektdatei_speichern(name)
+        Dim name As String = datei("e8", "")
+        projekt_is_saved = True
+        projekt_aktuellerdateiname = name
+        dialoge_schliessen(Sub() fenster.save())
+        Dim linien As Integer = dxf.z_lines
 
-        dxf = New c_dxf
-        fräsobjekte = New c_fraesobjekte
-        Assert.True(projektdatei_öffnen(name, False))
+        oeffnen(name)
 
-        Assert.Equal(2, dxf.z_lines)
+        Assert.Equal(linien, dxf.z_lines)
         Assert.Equal(1, fräsobjekte.items.Count)
         Assert.Equal(enumerationen.kt.gravur, fräsobjekte.items(0).typ)
+        Assert.Equal(progmode.DXF, m_modus.modus)
         Assert.True(projekt_is_saved)
         Assert.Equal(name, projekt_aktuellerdateiname)
+        System.IO.File.Delete(name)
+    End Sub
+
+    <Fact>
+    Public Sub leere_projektdatei_wird_abgewiesen()
+        Dim name As String = datei("e8", "")
+        projekt_is_saved = False
+        oeffnen(name)
+
+        Assert.False(projekt_is_saved)
+        Assert.Equal(0, dxf.z_lines)
         System.IO.File.Delete(name)
     End Sub
 
@@ -119,8 +193,7 @@ Public Class ImportTests
     <Fact>
     Public Sub leere_stl_wird_abgewiesen()
         Dim name As String = datei("stl", "")
-        stl = New c_stl
-        stl.import(name)
+        oeffnen(name)
 
         Assert.Equal(0, stl.original.Count)
         System.IO.File.Delete(name)
