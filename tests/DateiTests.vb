@@ -276,4 +276,74 @@ Public Class DateiTests
         Assert.Equal(Color.FromArgb(30, 144, 255).ToArgb, bild.GetPixel(120, 15).ToArgb)
     End Sub
 
+    ''' <summary>
+    ''' Antwortet der Dateiauswahl (Mono: CommonDialog+DialogForm) mit dem Dateinamen und Öffnen/Speichern;
+    ''' eine Ja/Nein-Frage des Programms mit Ja.
+    ''' </summary>
+    Private Function datei_waehlen(ByVal name As String) As Action(Of Form)
+        Return Sub(d As Form)
+                   If TypeOf d Is dialog_hinweis Then
+                       CType(d, dialog_hinweis).yes = True
+                       Return
+                   End If
+                   d.Controls.OfType(Of ComboBox).First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = name
+                   d.Controls.OfType(Of Button).First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+               End Sub
+    End Function
+
+    <Fact>
+    Public Sub maschinenvoreinstellung_speichern_und_oeffnen()
+        Dim fenster As mainwindow = starten()
+        Dim name As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h9_test_" & Guid.NewGuid.ToString("N") & ".cp")
+        Dim klick = Sub(b As my_button) GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b, {New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
+        Dim vorher As Double = fenster.ud_max_feed_x.value
+        dialoge_schliessen(Sub() klick(fenster.btn_cnc_save), datei_waehlen(name))
+        fenster.ud_max_feed_x.value = vorher + 100
+
+        dialoge_schliessen(Sub() klick(fenster.btn_cnc_open), datei_waehlen(name))
+
+        Assert.Equal(vorher, fenster.ud_max_feed_x.value)
+        System.IO.File.Delete(name)
+    End Sub
+
+    <Fact>
+    Public Sub werkzeugliste_als_standard_speichern_und_wiederherstellen()
+        starten()
+        Dim liste As dialog_tool_list = CType(standardinstanz("dialog_tool_list"), dialog_tool_list)
+        Dim anzahl As Integer = tools.items.Count
+        ' Eine noch offene Meldung schließt der Benutzer zuerst; sonst beantwortet sie die Frage mit Nein.
+        CType(standardinstanz("dialog_hinweis"), Form).Close()
+        dialoge_schliessen(Sub() liste.mnu_save_standard.PerformClick(), datei_waehlen(""))
+        tools.items.Add(New c_toolitem)
+
+        dialoge_schliessen(Sub() liste.mnu_restore_standard.PerformClick())
+
+        Assert.Equal(anzahl, tools.items.Count)
+    End Sub
+
+    <Fact>
+    Public Sub gewindeliste_aus_der_eingebauten_tabelle()
+        gewindeliste.Clear()
+        Assert.True(CType(standardinstanz("dialog_threads"), dialog_threads).check_valid())
+        Assert.Contains(gewindeliste, Function(g) g.name = "M6")
+    End Sub
+
+    <Fact>
+    Public Sub auswahl_kopieren_und_einfuegen()
+        Dim fenster As mainwindow = starten()
+        fräsobjekte = New c_fraesobjekte
+        tk = New c_kontur
+        tk.add(punkt_create(0, 0), False)
+        tk.add(punkt_create(20, 0), False)
+        fräsobjekte.new_fräsobjekt(enumerationen.kt.gravur)
+        fräsobjekte.items(0).selected = True
+
+        dialoge_schliessen(Sub() fenster.mnu_copy.PerformClick())
+        dialoge_schliessen(Sub() fenster.mnu_paste.PerformClick())
+
+        Assert.Equal(2, fräsobjekte.items.Count)
+        Assert.False(fräsobjekte.items(0).selected)
+        Assert.True(fräsobjekte.items(1).selected)
+    End Sub
+
 End Class
