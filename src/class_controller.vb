@@ -1203,6 +1203,8 @@ Public Class class_controller
             save_hauptachse_und_richtungsvektor()
             motion_update(feed2ramp_manual(manual_speed))
             schlafen(10)
+            ' Mono fires no timer tick inside its own handler, so the key release is looked at here.
+            If controller_modus(controllermodes.tastatur) Then t_keyboard_Tick(t_keyboard, Nothing)
         End While
         motion_update(0)
         Do While get_controller_state().manual_move
@@ -2708,7 +2710,7 @@ skip_checks:
     ''' receive_buffer, byte1 and byte2 are filled.
     ''' </summary>
     Sub USB_receive(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles usb.DataReceived
-        If usb.BytesToRead > Me.bytes_to_read Then shutdown("cnc_error_too_many")
+        If usb.BytesToRead > Me.bytes_to_read Then shutdown("cnc_error_too_many") : Exit Sub
 
         If usb.BytesToRead < Me.bytes_to_read Then Exit Sub
         usb.Read(receive_buffer, 0, bytes_to_read)
