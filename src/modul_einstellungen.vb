@@ -39,6 +39,8 @@ Module modul_einstellungen
         io(r, w, startstrategie)
         io(r, w, endstrategie)
         io(r, w, kreisauflösung)
+        ' The controller's port, position, feed, speed and keys (since version 7620).
+        If w IsNot Nothing Then controller.write(w) Else controller.read(r)
         Return True
     End Function
 
