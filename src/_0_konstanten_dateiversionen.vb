@@ -3,7 +3,7 @@ Friend Module _0_konstanten_dateiversionen
     Public Const c_version_projekt_min As Integer = 5002   ' min. zu konvertierende Version
     Public Const c_version_projekt As Integer = 7601
 
-    Public Const c_version_einstellungen As Integer = 7620
+    Public Const c_version_einstellungen As Integer = 7619
     Public Const c_version_werkzeugtabelle As Integer = 7600
     Public Const c_version_postprozessor As Integer = 6000
     Public Const c_version_sprache As Integer = 1000

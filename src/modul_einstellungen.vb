@@ -39,7 +39,7 @@ Module modul_einstellungen
         io(r, w, startstrategie)
         io(r, w, endstrategie)
         io(r, w, kreisauflösung)
-        ' The controller's port, position, feed, speed and keys (since version 7620).
+        ' The controller's port, position, feed, speed and keys.
         If w IsNot Nothing Then controller.write(w) Else controller.read(r)
         Return True
     End Function

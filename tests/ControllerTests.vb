@@ -37,7 +37,8 @@ Public Class ControllerTests
     Public Sub New(s As ControllerStandIn)
         standin = s
         If controller Is Nothing Then controller = New class_controller
-        If controller.usb.IsOpen Then controller.usb.Close()
+        ' Closes the port and stops the timers a connect from the main window started.
+        controller.shutdown("")
         controller.enabled = True
         Assert.True(controller.init_usb(ControllerStandIn.port, class_controller.c_baudrate))
         controller.Reset()
@@ -99,5 +100,80 @@ Public Class ControllerTests
         Dim c As New class_controller
         Assert.False(c.init_usb("/dev/ttyUSB_missing", class_controller.c_baudrate))
         Assert.False(c.check_port("/dev/ttyUSB_missing"))
+    End Sub
+    ''' <summary>
+    ''' The main window's port list and a right click on apply connect; an NC file opened through
+    ''' the main window runs from the position dialog's start button, pauses at M0 and, started
+    ''' again, runs to its end.
+    ''' </summary>
+    <Fact>
+    Public Sub NC_program_from_the_main_window_runs_to_its_end()
+        Dim fenster As mainwindow = starten()
+        controller.shutdown("")
+        fenster.lst_ports.auswahl(fenster.lst_ports.liste.Items.Count - 1)
+        fenster.lst_ports.auswahl(fenster.lst_ports.liste.Items.IndexOf(ControllerStandIn.port))
+        klicken(fenster.btn_apply, MouseButtons.Right)
+        Assert.True(controller.usb.IsOpen)
+        Dim datei As String = System.IO.Path.Combine(System.IO.Path.GetTempPath, "controllertest.nc")
+        System.IO.File.WriteAllLines(datei, {"G90", "G0 X0 Y0 Z5", "G1 X5 Y5 F500", "M0", "G1 X10 Y0", "G0 X2 Y0 Z5"})
+        fenster.open_file(datei, False, False)
+        Dim dro As dialog_controller = CType(standardinstanz("dialog_controller"), dialog_controller)
+        Dim start As Action = Sub() dro.GetType.GetMethod("btp_play_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dro, {dro.btn_programmstart, EventArgs.Empty})
+        dialoge_schliessen(start)
+        Assert.Equal(controller.mm2steps(5), CInt(controller.pos.X))
+        Assert.Equal(controller.mm2steps(5), CInt(controller.pos.Y))
+        dialoge_schliessen(start)
+        Assert.Equal(controller.mm2steps(2), CInt(controller.pos.X))
+        Assert.Equal(0, CInt(controller.pos.Y))
+        Assert.Equal(0, controller.aktuelle_programmzeile)
+    End Sub
+
+    ''' <summary>
+    ''' F12 turns on the position dialog's keyboard mode; a held direction key jogs and its
+    ''' release ends the jog (a stop after 3 s means the release was missed).
+    ''' </summary>
+    <Fact>
+    Public Sub Keyboard_jog_ends_when_the_key_is_released()
+        starten()
+        controller.shutdown("")
+        controller.port = ControllerStandIn.port
+        controller.init()
+        Dim taste As Keys = controller.tasten(class_controller.etaste.rechts)
+        Dim x0 As Double = controller.pos.X
+        Dim verpasst As Boolean = False
+        Dim loslassen As New Timer With {.Interval = 300}
+        Dim notstopp As New Timer With {.Interval = 3000}
+        AddHandler loslassen.Tick, Sub()
+                                       loslassen.Stop()
+                                       tastatur.taste_setzen(taste, False)
+                                   End Sub
+        AddHandler notstopp.Tick, Sub()
+                                      notstopp.Stop()
+                                      verpasst = controller.manual_motion
+                                      controller.manual_motion = False
+                                  End Sub
+        dialoge_schliessen(Sub()
+                               tastatur.taste_setzen(Keys.F12, True)
+                               warten_bis(Function() CType(standardinstanz("dialog_controller"), dialog_controller).tastatur_aktiv)
+                               tastatur.taste_setzen(Keys.F12, False)
+                               tastatur.taste_setzen(taste, True)
+                               loslassen.Start()
+                               notstopp.Start()
+                               warten_bis(Function() Not notstopp.Enabled)
+                           End Sub)
+        Assert.False(verpasst)
+        Assert.True(controller.pos.X > x0)
+    End Sub
+
+    Private Shared Sub klicken(ByVal knopf As Control, ByVal taste As MouseButtons)
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(knopf, {New MouseEventArgs(taste, 1, 1, 1, 0)})
+    End Sub
+
+    Private Shared Sub warten_bis(ByVal bedingung As Func(Of Boolean))
+        Dim ende As DateTime = DateTime.Now.AddSeconds(5)
+        While Not bedingung() AndAlso DateTime.Now < ende
+            Application.DoEvents()
+            System.Threading.Thread.Sleep(10)
+        End While
     End Sub
 End Class
