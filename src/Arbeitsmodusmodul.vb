@@ -92,11 +92,52 @@ Public Module Arbeitsmodusmodul
         If zurücksetzen Then
             tk.clear()
             punktsammler.reset()
-            Erzeugungsmodus = enumerationen.em.none
+            Erzeugungsmodus = erzeugungsmodus_von(modus_objekte)
         End If
         arbeitsmodus = modus
+        konturtyp = konturtyp_von(modus, konturtyp)
         If modus = am.order Then am_blockieren = True
         Return True
+    End Function
+
+    ''' <summary>
+    ''' The older creation mode the clicks use (objekte.click) for the creation buttons' mode:
+    ''' auto traces the clicked contour, manual adds the collected points.
+    ''' </summary>
+    Public Function erzeugungsmodus_von(ByVal modus As e_objektmodus) As enumerationen.em
+        Select Case modus
+            Case e_objektmodus.auto
+                Return enumerationen.em.auto
+            Case e_objektmodus.manual
+                Return enumerationen.em.add_punkte
+        End Select
+        Return enumerationen.em.none
+    End Function
+
+    ''' <summary>
+    ''' The contour type a tool button's mode creates; other modes keep the current one (text sets
+    ''' its own).
+    ''' </summary>
+    Public Function konturtyp_von(ByVal modus As am, ByVal bisher As enumerationen.kt) As enumerationen.kt
+        Select Case modus
+            Case am.outside, am.teil
+                Return enumerationen.kt.teil
+            Case am.inside, am.loch
+                Return enumerationen.kt.loch
+            Case am.engraving, am.gravur
+                Return enumerationen.kt.gravur
+            Case am.carve
+                Return enumerationen.kt.vcarve
+            Case am.drill
+                Return enumerationen.kt.bohrung
+            Case am.circular_pocket
+                Return enumerationen.kt.kreistasche
+            Case am.thread
+                Return enumerationen.kt.thread
+            Case am.code
+                Return enumerationen.kt.halt
+        End Select
+        Return bisher
     End Function
 
     ''' <summary>

@@ -293,6 +293,7 @@ Partial Public Class mainwindow
     Private Sub erzeugungsmodusbuttons(ByVal info As eventinfo) Handles btn_manual.changed, btn_auto.changed
         punktsammler.am_reset()
         modus_objekte = CType([Enum].Parse(GetType(e_objektmodus), info.control_tag), e_objektmodus)
+        Erzeugungsmodus = erzeugungsmodus_von(modus_objekte)
         ' Manual creation needs the point collector active, so it is forced to auto. Auto creation
         ' leaves the collector mode unchanged.
         If info.control_tag = "manual" Then

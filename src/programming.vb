@@ -14,7 +14,7 @@ Public Module programming
     ''' in die Steuerung laden und in den CNC-Modus wechseln. speichern: Dateinamen abfragen.
     ''' Ohne speichern und maschine geht das Programm nur in die Arbeitsdatei (Vorschau).
     ''' </summary>
-    Public Sub programmieren(Optional ByVal show_vorschau As Boolean = False, Optional ByVal maschine As Boolean = False, Optional ByVal speichern As Boolean = True)
+    Public Sub programmieren(Optional ByVal show_vorschau As Boolean = False, Optional ByVal maschine As Boolean = False, Optional ByVal speichern As Boolean = False)
         pp_übernehmen()
 
         If modus = progmode.STL_FREI OrElse modus = progmode.STL_BLOCK Then
@@ -37,6 +37,8 @@ Public Module programming
             mainwindow.modus_start(progmode.CNC)
         ElseIf show_vorschau Then
             mainwindow.modus_start(progmode.SIM)
+            ' modus_start hides the dialogs of the previous mode, among them the preview g_code showed.
+            dialog_vorschau.anzeigen()
         End If
     End Sub
 

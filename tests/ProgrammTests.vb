@@ -110,4 +110,115 @@ Public Class ProgrammTests
         Assert.Matches("X-?\d+,\d{3}", text)
     End Sub
 
+    ' --- aus dem Hauptfenster: Werkzeugknöpfe, Klicks in die Zeichnung, Datei › CNC Programm, Vorschau ---
+
+    Private Shared ReadOnly geschützt As System.Reflection.BindingFlags = System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance
+
+    Private Sub aufrufen(ByVal c As Control, ByVal methode As String, ByVal e As EventArgs)
+        c.GetType.GetMethod(methode, geschützt).Invoke(c, {e})
+    End Sub
+
+    ''' <summary>Die Maus fährt auf den Zeichnungspunkt (Fangpunkt) und klickt links.</summary>
+    Private Sub klick(ByVal fenster As mainwindow, ByVal x As Double, ByVal y As Double)
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, CInt(x2screen(x)), CInt(y2screen(y)), 0)
+        aufrufen(fenster.Anzeige, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, e.X + 1, e.Y, 0))
+        aufrufen(fenster.Anzeige, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, e.X, e.Y, 0))
+        aufrufen(fenster.Anzeige, "OnMouseDown", e)
+        aufrufen(fenster.Anzeige, "OnMouseUp", e)
+    End Sub
+
+    Private Sub knopf(ByVal b As my_button)
+        aufrufen(b, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+    End Sub
+
+    Private Sub warten(ByVal ms As Integer)
+        Dim bis As Date = Now.AddMilliseconds(ms)
+        While Now < bis
+            Application.DoEvents()
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' Öffnet Quadrat und Kreis als DXF und legt mit den Werkzeugknöpfen eine Außenkontur um das
+    ''' Quadrat und eine Bohrung in den Kreismittelpunkt.
+    ''' </summary>
+    Private Function fenster_mit_bahnen() As mainwindow
+        Dim fenster As mainwindow = starten()
+        Dim name As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".dxf")
+        System.IO.File.WriteAllText(name, String.Join(vbLf, {"0", "SECTION", "2", "ENTITIES",
+            "0", "LINE", "8", "0", "10", "0", "20", "0", "11", "20", "21", "0",
+            "0", "LINE", "8", "0", "10", "20", "20", "0", "11", "20", "21", "20",
+            "0", "LINE", "8", "0", "10", "20", "20", "20", "11", "0", "21", "20",
+            "0", "LINE", "8", "0", "10", "0", "20", "20", "11", "0", "21", "0",
+            "0", "CIRCLE", "8", "0", "10", "40", "20", "10", "40", "5", "0", "ENDSEC", "0", "EOF"}))
+        dialoge_schliessen(Sub() fenster.open_file(name))
+        System.IO.File.Delete(name)
+        ' Nach dem Öffnen nimmt die Zeichnung erst nach dem Blockier-Timer wieder Klicks an.
+        warten(700)
+        knopf(fenster.btn_outside)
+        knopf(fenster.btn_auto)
+        klick(fenster, 20, 10)
+        knopf(fenster.btn_drill)
+        knopf(fenster.btn_point_auto)
+        klick(fenster, 40, 10)
+        modus_objekte = e_objektmodus.none
+        Assert.Equal({enumerationen.kt.teil, enumerationen.kt.bohrung}, objekte.items.Select(Function(i) CType(i.typ, enumerationen.kt)).ToArray)
+        Return fenster
+    End Function
+
+    <Fact>
+    Public Sub hauptfenster_speichert_das_cnc_programm()
+        Dim fenster As mainwindow = fenster_mit_bahnen()
+        Dim ziel As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".nc")
+        Dim gesehen As List(Of String) = dialoge_schliessen(Sub() fenster.mnu_save_cnc.PerformClick(),
+            Sub(d)
+                If d.GetType.Name <> "DialogForm" Then Exit Sub
+                ' Der Speichern-Dialog von Mono: Dateiname eintragen, "Save" drücken.
+                Dim alle As New List(Of Control)
+                Dim sammeln As Action(Of Control) = Nothing
+                sammeln = Sub(c)
+                              alle.Add(c)
+                              For Each k As Control In c.Controls
+                                  sammeln(k)
+                              Next
+                          End Sub
+                sammeln(d)
+                alle.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = ziel
+                alle.OfType(Of Button).First(Function(c) c.Text = "Save").PerformClick()
+            End Sub)
+
+        Assert.Contains("DialogForm", gesehen)
+        Dim text As String = System.IO.File.ReadAllText(ziel)
+        System.IO.File.Delete(ziel)
+        Assert.Contains("X-1.500", text)
+        Assert.Contains("X21.500", text)
+        Assert.Contains("X40.000 Y10.000", text)
+    End Sub
+
+    <Fact>
+    Public Sub vorschau_spielt_die_simulation()
+        Dim fenster As mainwindow = fenster_mit_bahnen()
+        Dim gesehen As List(Of String) = dialoge_schliessen(Sub() knopf(fenster.btn_preview))
+        Dim vorschau As dialog_vorschau = CType(standardinstanz("dialog_vorschau"), dialog_vorschau)
+        Assert.Equal(progmode.SIM, m_modus.modus)
+        Assert.True(vorschau.Visible)
+        Assert.True(gcode.fräsprogrammlänge > 100)
+
+        Dim abgespielt As Double
+        gesehen.AddRange(dialoge_schliessen(Sub()
+                                                 vorschau.ud_position.value = 0
+                                                 aufrufen(vorschau.btn_play, "OnClick", EventArgs.Empty)
+                                                 warten(500)
+                                                 abgespielt = vorschau.ud_position.value
+                                                 aufrufen(vorschau.btn_play, "OnClick", EventArgs.Empty)
+                                                 vorschau.ud_position.value = 10
+                                                 fenster.Anzeige.Refresh()
+                                             End Sub))
+        Assert.InRange(abgespielt, 1.0, 10.0)
+        Assert.False(vorschau.simtimer.Enabled)
+        Assert.DoesNotContain("ThreadExceptionDialog", gesehen)
+        vorschau.Close()
+        Assert.Equal(progmode.DXF, m_modus.modus)
+    End Sub
+
 End Class
