@@ -44,7 +44,7 @@ Public Class dialog_vorschau : Inherits my_dialog
     Private Sub dialog_vorschau_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         simtimer.Enabled = False
 
-        modus = progmode.DXF
+        modus_start(progmode.DXF)
         unblock()
     End Sub
 

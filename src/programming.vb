@@ -58,7 +58,12 @@ Public Module programming
         pp_2_setup(pp, gcode.setup)
     End Sub
 
+    ' The command word shares its order number with the first coordinate (1 = X): it gets its own
+    ' output rank ahead of it, and the coordinates from that number on move one rank back.
+    Private befehlsrang As Byte
+
     Public Sub pp_2_setup(ByVal quelle As c_postprozessor, ByVal setup As postprozessor)
+        befehlsrang = quelle.cmd_order
         With setup
             .kreise_verwenden = quelle.use_arcs
             .kreise_relativ = quelle.arc_coordinates_relative
@@ -96,7 +101,7 @@ Public Module programming
     Private Sub koordinate_2_setup(ByVal k As c_coordinateitem, ByRef name As String, ByRef format As String, ByRef reihenfolge As Byte, ByRef skalierung As Single, ByRef ausgeben As Boolean, ByRef wiederholen As Boolean)
         name = k.name
         format = k.format
-        reihenfolge = k.order
+        reihenfolge = CByte(If(k.order >= befehlsrang, k.order + 1, k.order))
         skalierung = CSng(k.scale)
         ausgeben = k.enable
         wiederholen = k.repeat

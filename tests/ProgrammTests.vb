@@ -5,6 +5,14 @@
 ''' seine Einstellungen sagen.
 ''' </summary>
 Public Class ProgrammTests
+    Implements IDisposable
+
+    Private gestartet As mainwindow
+
+    ' Wer das Programm nach diesen Tests startet, sieht es wie frisch gestartet.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If gestartet IsNot Nothing Then dialoge_schliessen(Sub() gestartet.Close())
+    End Sub
 
     Private Sub zeichnung()
         dxf = New c_dxf
@@ -144,6 +152,7 @@ Public Class ProgrammTests
     ''' </summary>
     Private Function fenster_mit_bahnen() As mainwindow
         Dim fenster As mainwindow = starten()
+        gestartet = fenster
         Dim name As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".dxf")
         System.IO.File.WriteAllText(name, String.Join(vbLf, {"0", "SECTION", "2", "ENTITIES",
             "0", "LINE", "8", "0", "10", "0", "20", "0", "11", "20", "21", "0",
@@ -206,19 +215,47 @@ Public Class ProgrammTests
 
         Dim abgespielt As Double
         gesehen.AddRange(dialoge_schliessen(Sub()
+                                                 warten(200)
                                                  vorschau.ud_position.value = 0
                                                  aufrufen(vorschau.btn_play, "OnClick", EventArgs.Empty)
-                                                 warten(500)
-                                                 abgespielt = vorschau.ud_position.value
+                                                 Dim bis As Date = Now.AddSeconds(5)
+                                                 While vorschau.ud_position.value = 0 AndAlso Now < bis
+                                                     Application.DoEvents()
+                                                 End While
                                                  aufrufen(vorschau.btn_play, "OnClick", EventArgs.Empty)
+                                                 abgespielt = vorschau.ud_position.value
                                                  vorschau.ud_position.value = 10
                                                  fenster.Anzeige.Refresh()
                                              End Sub))
-        Assert.InRange(abgespielt, 1.0, 10.0)
+        Assert.InRange(abgespielt, 0.5, gcode.fräsprogrammlänge / 2)
         Assert.False(vorschau.simtimer.Enabled)
         Assert.DoesNotContain("ThreadExceptionDialog", gesehen)
         vorschau.Close()
         Assert.Equal(progmode.DXF, m_modus.modus)
+        Assert.Equal(Arbeitsmodusmodul.am.selektieren, Arbeitsmodusmodul.arbeitsmodus)
+        Assert.True(fenster.mnu_save_cnc.Available)
+    End Sub
+
+    <Fact>
+    Public Sub voreinstellung_aus_der_liste_formatiert_das_programm()
+        Dim fenster As mainwindow = fenster_mit_bahnen()
+        Dim wählen As Action(Of String) = Sub(eintrag) fenster.lst_presets.auswahl(fenster.lst_presets.liste.Items.IndexOf(eintrag))
+        Dim gesehen As List(Of String) = dialoge_schliessen(Sub()
+                                                                 wählen("HPGL / PLT")
+                                                                 knopf(fenster.btn_preview)
+                                                             End Sub)
+        Dim datei As String = arbeitsprogramm()
+        Dim text As String = System.IO.File.ReadAllText(datei)
+        CType(standardinstanz("dialog_vorschau"), Form).Close()
+        dialoge_schliessen(Sub() wählen(If(computer_deutsch(), "Standard", "Default")))
+
+        Assert.Contains("dialog_hinweis", gesehen)
+        Assert.EndsWith(".plt", datei)
+        Assert.StartsWith("IN;SP1;", text)
+        ' Stift hoch zur Bohrung (40 mm × 40 Plottereinheiten), Stift ab auf der Kontur.
+        Assert.Contains("PU1600,400;", text)
+        Assert.Matches("PD-\d+,\d+;", text)
+        Assert.DoesNotContain("G0", text)
     End Sub
 
 End Class
