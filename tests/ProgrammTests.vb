@@ -163,7 +163,10 @@ Public Class ProgrammTests
         dialoge_schliessen(Sub() fenster.open_file(name))
         System.IO.File.Delete(name)
         ' Nach dem Öffnen nimmt die Zeichnung erst nach dem Blockier-Timer wieder Klicks an.
-        warten(700)
+        Dim bis As Date = Now.AddSeconds(10)
+        While fenster.blockiert AndAlso Now < bis
+            Application.DoEvents()
+        End While
         knopf(fenster.btn_outside)
         knopf(fenster.btn_auto)
         klick(fenster, 20, 10)
