@@ -242,6 +242,9 @@ Public Class ProgrammTests
     <Fact>
     Public Sub voreinstellung_aus_der_liste_formatiert_das_programm()
         Dim fenster As mainwindow = fenster_mit_bahnen()
+        ' Der Postprozessor wird beim Schließen gespeichert: hinterher wieder der vom Start.
+        Dim gesichert As String = System.IO.Path.GetTempFileName()
+        pp.save(gesichert)
         Dim wählen As Action(Of String) = Sub(eintrag) fenster.lst_presets.auswahl(fenster.lst_presets.liste.Items.IndexOf(eintrag))
         Dim gesehen As List(Of String) = dialoge_schliessen(Sub()
                                                                  wählen("HPGL / PLT")
@@ -250,7 +253,8 @@ Public Class ProgrammTests
         Dim datei As String = arbeitsprogramm()
         Dim text As String = System.IO.File.ReadAllText(datei)
         CType(standardinstanz("dialog_vorschau"), Form).Close()
-        dialoge_schliessen(Sub() wählen(If(computer_deutsch(), "Standard", "Default")))
+        pp.open(gesichert)
+        System.IO.File.Delete(gesichert)
 
         Assert.Contains("dialog_hinweis", gesehen)
         Assert.EndsWith(".plt", datei)
