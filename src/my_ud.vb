@@ -38,6 +38,8 @@ Public Class my_ud
         End Get
         Set(ByVal value As Double)
             MyBase.value = value
+            ' A value set by code is the base of the next user change (its delta).
+            altwert = MyBase.value
         End Set
     End Property
 

@@ -50,6 +50,103 @@ Public Class DialogTests
         Assert.Equal(5.0, dlg.ud_transform_copy_y.value, 6)
     End Sub
 
+    ''' <summary>
+    ''' The main window with a square drawing and one selected hole toolpath along it.
+    ''' </summary>
+    Private Function quadrat_markiert() As mainwindow
+        Dim fenster As mainwindow = starten()
+        fenster.modus_start(progmode.DXF)
+        dxf = New c_dxf
+        dxf.reset()
+        dxf.add_line(0, 0, 20, 0)
+        dxf.add_line(20, 0, 20, 20)
+        dxf.add_line(20, 20, 0, 20)
+        dxf.add_line(0, 20, 0, 0)
+        fräsobjekte = New c_fraesobjekte
+        tk = New c_kontur
+        For Each p As punktstruktur In {punkt_create(0, 0), punkt_create(20, 0), punkt_create(20, 20), punkt_create(0, 20), punkt_create(0, 0)}
+            tk.add(p, False)
+        Next
+        fräsobjekte.new_fräsobjekt(enumerationen.kt.loch, 0)
+        fräsobjekte.items(0).selected = True
+        Return fenster
+    End Function
+
+    <Theory>
+    <InlineData("mnu_grid", "dialog_grid")>
+    <InlineData("mnu_work_area", "dialog_workarea")>
+    <InlineData("mnu_tool_list", "dialog_tool_list")>
+    <InlineData("mnu_layer_list", "dialog_layers")>
+    <InlineData("mnu_controller", "dialog_controller")>
+    <InlineData("mnu_objects", "dialog_auto")>
+    <InlineData("mnu_tabs", "dialog_tabs")>
+    <InlineData("mnu_overcut", "dialog_overcut")>
+    <InlineData("mnu_vektorrenderer", "dialog_vektorrenderer")>
+    Public Sub Menue_oeffnet_seinen_Dialog_ohne_Ausnahme(ByVal menue As String, ByVal dialog As String)
+        Dim fenster As mainwindow = quadrat_markiert()
+        Dim item As ToolStripItem = CType(fenster.GetType.GetProperty(menue, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(fenster, Nothing), ToolStripItem)
+        Dim ausnahmen As New List(Of Exception)
+        Dim melden As Threading.ThreadExceptionEventHandler = Sub(o, e) ausnahmen.Add(e.Exception)
+        AddHandler Application.ThreadException, melden
+        Try
+            Dim gesehen As List(Of String) = dialoge_schliessen(Sub() item.PerformClick())
+            Assert.Empty(ausnahmen)
+            Assert.DoesNotContain(gesehen, Function(n) n.Contains("Exception"))
+            Assert.True(gesehen.Contains(dialog) OrElse CType(standardinstanz(dialog), Form).Visible)
+        Finally
+            RemoveHandler Application.ThreadException, melden
+            fenster.modus_start(progmode.DXF)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Anbindedialog_setzt_Haltestege_auf_die_Auswahl()
+        Dim fenster As mainwindow = quadrat_markiert()
+        ' The tabs follow the contour length at 20 mm spacing, each centred in an equal part.
+        dialoge_schliessen(Sub() fenster.mnu_tabs.PerformClick(), Sub(f)
+                                                                      Dim d As dialog_tabs = CType(f, dialog_tabs)
+                                                                      d.ud_sollabstand.value = 20
+                                                                      d.ud_minimalanzahl.value = 1
+                                                                      d.ud_maximalanzahl.value = 10
+                                                                      d.ok()
+                                                                  End Sub)
+        Dim n As Integer = fräsobjekte.items(0).anbindungen.Count
+        Assert.Equal(CInt(fräsobjekte.items(0).offset.länge() / 20), n)
+        Assert.Equal(0.5 / n, CDbl(fräsobjekte.items(0).anbindungen(0)), 4)
+    End Sub
+
+    <Fact>
+    Public Sub Freifraesdialog_markiert_die_Ecken_der_Auswahl()
+        Dim fenster As mainwindow = quadrat_markiert()
+        ' The hole's four right-angle corners lie between 70 and 110 degrees.
+        dialoge_schliessen(Sub() fenster.mnu_overcut.PerformClick(), Sub(f)
+                                                                         Dim d As dialog_overcut = CType(f, dialog_overcut)
+                                                                         d.ud_mindestwinkel.value = 70
+                                                                         d.ud_maximalwinkel.value = 110
+                                                                         d.ok()
+                                                                     End Sub)
+        Assert.Equal(4, fräsobjekte.items(0).freifräsungen.Count)
+    End Sub
+
+    <Fact>
+    Public Sub Transformdialog_verschiebt_die_Auswahl()
+        Dim fenster As mainwindow = quadrat_markiert()
+        m_transform.modus_selektion = m_transform.e_selektionsmodus.toolpath
+        ' The move button as a mouse click releases it; the mode shows the transform dialog.
+        GetType(my_button).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(fenster.btn_transform_move, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Dim dlg As dialog_transforms = CType(standardinstanz("dialog_transforms"), dialog_transforms)
+        Assert.True(dlg.Visible)
+
+        ' The user types 10 into X.
+        dlg.ud_transform_x.mouse_down(MouseButtons.Left)
+        dlg.ud_transform_x.textbox.Text = "10"
+        dlg.ud_transform_x.read_textbox()
+        fenster.modus_start(progmode.DXF)
+
+        Assert.Equal(10.0, fräsobjekte.items(0).original.get_punkt(0).x, 4)
+        Assert.Equal(0.0, fräsobjekte.items(0).original.get_punkt(0).y, 4)
+    End Sub
+
     <Fact>
     Public Sub Werkzeugliste_findet_Werkzeuge_ueber_die_Guid_und_sortiert()
         Dim liste As New class_tools
