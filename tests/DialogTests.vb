@@ -148,6 +148,22 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub Vorschauknopf_zeigt_die_Simulation_mit_ihrem_Dialog()
+        Dim fenster As mainwindow = quadrat_markiert()
+        fräsobjekte.items(0).tiefe = 2
+        fräsobjekte.neuberechnen(True, True, True)
+        ' The preview writes the work file and asks for no file name.
+        Dim gesehen As List(Of String) = dialoge_schliessen(Sub() GetType(my_button).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(fenster.btn_preview, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)}))
+        Dim sim As Boolean = (m_modus.modus = progmode.SIM)
+        Dim sichtbar As Boolean = CType(standardinstanz("dialog_vorschau"), Form).Visible
+        fenster.modus_start(progmode.DXF)
+
+        Assert.Empty(gesehen)
+        Assert.True(sim)
+        Assert.True(sichtbar)
+    End Sub
+
+    <Fact>
     Public Sub Werkzeugliste_findet_Werkzeuge_ueber_die_Guid_und_sortiert()
         Dim liste As New class_tools
         Dim a As New c_toolitem
