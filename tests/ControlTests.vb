@@ -78,13 +78,15 @@ Public Class ControlTests
         AddHandler u.changed, Sub(info As eventinfo) erhalten.Add(info)
 
         ' The main window clears updating at the end of its init; user changes come after that.
+        Dim vorher As Boolean = init.updating
         init.updating = False
         Try
             u.mouse_down(MouseButtons.Left)
             u.textbox.Text = "12"
             u.read_textbox()
         Finally
-            init.updating = True
+            ' As it was: the started main window keeps it cleared for the tests after this one.
+            init.updating = vorher
         End Try
 
         Assert.Single(erhalten)
@@ -102,11 +104,13 @@ Public Class ControlTests
         Dim erhalten As New List(Of eventinfo)
         AddHandler c.Changed, Sub(info As eventinfo) erhalten.Add(info)
 
+        Dim vorher As Boolean = init.updating
         init.updating = False
         Try
             c.me_click(c, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
         Finally
-            init.updating = True
+            ' As it was: the started main window keeps it cleared for the tests after this one.
+            init.updating = vorher
         End Try
 
         Assert.Single(erhalten)

@@ -104,7 +104,8 @@ Public Class DialogTests
         Dim fenster As mainwindow = quadrat_markiert()
         ' The tabs follow the contour length at 20 mm spacing, each centred in an equal part.
         dialoge_schliessen(Sub() fenster.mnu_tabs.PerformClick(), Sub(f)
-                                                                      Dim d As dialog_tabs = CType(f, dialog_tabs)
+                                                                      Dim d As dialog_tabs = TryCast(f, dialog_tabs)
+                                                                      If d Is Nothing Then Exit Sub ' the menu's licence reminder
                                                                       d.ud_sollabstand.value = 20
                                                                       d.ud_minimalanzahl.value = 1
                                                                       d.ud_maximalanzahl.value = 10
@@ -120,7 +121,8 @@ Public Class DialogTests
         Dim fenster As mainwindow = quadrat_markiert()
         ' The hole's four right-angle corners lie between 70 and 110 degrees.
         dialoge_schliessen(Sub() fenster.mnu_overcut.PerformClick(), Sub(f)
-                                                                         Dim d As dialog_overcut = CType(f, dialog_overcut)
+                                                                         Dim d As dialog_overcut = TryCast(f, dialog_overcut)
+                                                                         If d Is Nothing Then Exit Sub ' the menu's licence reminder
                                                                          d.ud_mindestwinkel.value = 70
                                                                          d.ud_maximalwinkel.value = 110
                                                                          d.ok()
@@ -161,6 +163,34 @@ Public Class DialogTests
         Assert.Empty(gesehen)
         Assert.True(sim)
         Assert.True(sichtbar)
+    End Sub
+
+    <Fact>
+    Public Sub Bild_und_Modell_oeffnen_die_Dialoge_ihres_Modus()
+        Dim fenster As mainwindow = starten()
+        Dim bild As String = System.IO.Path.GetTempFileName() & ".png"
+        Using b As New Bitmap(20, 10)
+            b.Save(bild, System.Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Dim facette As String = "facet normal 0 0 1" & vbLf & "outer loop" & vbLf & "vertex 0 0 0" & vbLf & "vertex 10 0 0" & vbLf & "vertex 0 10 5" & vbLf & "endloop" & vbLf & "endfacet" & vbLf
+        Dim modell As String = System.IO.Path.GetTempFileName() & ".stl"
+        System.IO.File.WriteAllText(modell, "solid t" & vbLf & String.Concat(Enumerable.Repeat(facette, 6)) & "endsolid t" & vbLf)
+        Dim ausnahmen As New List(Of Exception)
+        Dim melden As Threading.ThreadExceptionEventHandler = Sub(o, e) ausnahmen.Add(e.Exception)
+        AddHandler Application.ThreadException, melden
+        Try
+            dialoge_schliessen(Sub() fenster.open_file(bild))
+            Assert.True(CType(standardinstanz("dialog_halftoner"), Form).Visible)
+            dialoge_schliessen(Sub() fenster.open_file(modell))
+            Assert.False(CType(standardinstanz("dialog_halftoner"), Form).Visible)
+            Assert.True(CType(standardinstanz("dialog_3d_preview"), Form).Visible)
+            Assert.Empty(ausnahmen)
+        Finally
+            RemoveHandler Application.ThreadException, melden
+            fenster.modus_start(progmode.DXF)
+            System.IO.File.Delete(bild)
+            System.IO.File.Delete(modell)
+        End Try
     End Sub
 
     <Fact>
