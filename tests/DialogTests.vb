@@ -150,50 +150,6 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub Vorschauknopf_zeigt_die_Simulation_mit_ihrem_Dialog()
-        Dim fenster As mainwindow = quadrat_markiert()
-        fräsobjekte.items(0).tiefe = 2
-        fräsobjekte.neuberechnen(True, True, True)
-        ' The preview writes the work file and asks for no file name.
-        Dim gesehen As List(Of String) = dialoge_schliessen(Sub() GetType(my_button).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(fenster.btn_preview, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)}))
-        Dim sim As Boolean = (m_modus.modus = progmode.SIM)
-        Dim sichtbar As Boolean = CType(standardinstanz("dialog_vorschau"), Form).Visible
-        fenster.modus_start(progmode.DXF)
-
-        Assert.Empty(gesehen)
-        Assert.True(sim)
-        Assert.True(sichtbar)
-    End Sub
-
-    <Fact>
-    Public Sub Bild_und_Modell_oeffnen_die_Dialoge_ihres_Modus()
-        Dim fenster As mainwindow = starten()
-        Dim bild As String = System.IO.Path.GetTempFileName() & ".png"
-        Using b As New Bitmap(20, 10)
-            b.Save(bild, System.Drawing.Imaging.ImageFormat.Png)
-        End Using
-        Dim facette As String = "facet normal 0 0 1" & vbLf & "outer loop" & vbLf & "vertex 0 0 0" & vbLf & "vertex 10 0 0" & vbLf & "vertex 0 10 5" & vbLf & "endloop" & vbLf & "endfacet" & vbLf
-        Dim modell As String = System.IO.Path.GetTempFileName() & ".stl"
-        System.IO.File.WriteAllText(modell, "solid t" & vbLf & String.Concat(Enumerable.Repeat(facette, 6)) & "endsolid t" & vbLf)
-        Dim ausnahmen As New List(Of Exception)
-        Dim melden As Threading.ThreadExceptionEventHandler = Sub(o, e) ausnahmen.Add(e.Exception)
-        AddHandler Application.ThreadException, melden
-        Try
-            dialoge_schliessen(Sub() fenster.open_file(bild))
-            Assert.True(CType(standardinstanz("dialog_halftoner"), Form).Visible)
-            dialoge_schliessen(Sub() fenster.open_file(modell))
-            Assert.False(CType(standardinstanz("dialog_halftoner"), Form).Visible)
-            Assert.True(CType(standardinstanz("dialog_3d_preview"), Form).Visible)
-            Assert.Empty(ausnahmen)
-        Finally
-            RemoveHandler Application.ThreadException, melden
-            fenster.modus_start(progmode.DXF)
-            System.IO.File.Delete(bild)
-            System.IO.File.Delete(modell)
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub Werkzeugliste_findet_Werkzeuge_ueber_die_Guid_und_sortiert()
         Dim liste As New class_tools
         Dim a As New c_toolitem

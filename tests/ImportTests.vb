@@ -88,12 +88,13 @@ Public Class ImportTests
 
         Assert.Equal(progmode.PIC, m_modus.modus)
         Assert.NotNull(halftoner)
+        Assert.True(CType(standardinstanz("dialog_halftoner"), Form).Visible)
         System.IO.File.Delete(name)
     End Sub
 
     <Fact>
     Public Sub nc_programm_in_die_programmliste()
-        If controller.usb.IsOpen Then controller.usb.Close()
+        controller.shutdown("")
         controller.port = ControllerStandIn.port
         controller.enabled = True
         controller.init()
@@ -116,6 +117,7 @@ Public Class ImportTests
 
         Assert.Equal(6, stl.original.Count)
         Assert.Equal(progmode.STL_PREVIEW, m_modus.modus)
+        Assert.True(CType(standardinstanz("dialog_3d_preview"), Form).Visible)
         System.IO.File.Delete(name)
     End Sub
 
