@@ -105,35 +105,24 @@ Partial Public Class dialog_controllereinstellungen
 	Private Sub chk_invert_grbl_enable_Changed(info As eventinfo) Handles chk_invert_grbl_enable.Changed
 	End Sub
 
+	''' <summary>
+	''' Apply, open, save, restore and the gamepad box do what the main window's controller tab does
+	''' (cnc_settings_changed) with this dialog's port and gamepad choice; open and restore then show
+	''' the new values here.
+	''' </summary>
 	Private Sub buttons_changed(info As eventinfo) Handles btn_apply.changed, btn_cnc_open.changed, btn_cnc_save.changed, btn_controller_restore.changed, btn_ok.changed, chk_gamepad_enabled.Changed
 		Select Case info.controltag
-			Case "apply"
-				mainwindow.lst_ports.Text = lst_ports.Text
-				If info.rechtsklick Then
-					controller.port = lst_ports.Text
-					controller.enabled = True
-					controller.init()
-				Else
-					controller.upload()
-				End If
-			Case "open"
-				If openfiledialog(filter.cp, dir_cnc_presets) Then opensave_machine_preset(New readfile(dlg_file_open.FileName, False), Nothing)
-				dialog_controllereinstellungen_Load(Me, EventArgs.Empty)
-			Case "save"
-				If savefiledialog(filter.cp, dir_cnc_presets, "", "") Then opensave_machine_preset(Nothing, New writefile(dlg_file_save.FileName, False))
-			Case "restore"
-				controller.restore()
-				dialog_controllereinstellungen_Load(Me, EventArgs.Empty)
 			Case "ok"
 				Me.Close()
+				Exit Sub
+			Case "apply"
+				mainwindow.lst_ports.Text = lst_ports.Text
 			Case "gamepad"
-				If chk_gamepad_enabled.checked AndAlso yesnobox("msg_gamepad", Nothing) Then
-					controller.joystick = New c_Gamepad
-				Else
-					chk_gamepad_enabled.checked = False
-				End If
 				mainwindow.chk_gamepad.checked = chk_gamepad_enabled.checked
 		End Select
+		mainwindow.cnc_settings_changed(info)
+		chk_gamepad_enabled.checked = mainwindow.chk_gamepad.checked
+		If info.controltag = "open" OrElse info.controltag = "restore" Then dialog_controllereinstellungen_Load(Me, EventArgs.Empty)
 	End Sub
 
 	''' <summary>

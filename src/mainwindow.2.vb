@@ -18,7 +18,7 @@ Partial Public Class mainwindow
 
 #Region "Controller"
 
-    Private Sub cnc_settings_changed(info As eventinfo) Handles chk_invert_x.Changed, chk_invert_y.Changed, chk_invert_z.Changed, chk_gamepad.Changed,
+    Friend Sub cnc_settings_changed(info As eventinfo) Handles chk_invert_x.Changed, chk_invert_y.Changed, chk_invert_z.Changed, chk_gamepad.Changed,
                     lst_controller_preset.changed, lst_pin_layout.changed, lst_ports.changed,
                     btn_cnc_open.changed, btn_cnc_save.changed, btn_controller_restore.changed, btn_search.changed, btn_apply.changed
 

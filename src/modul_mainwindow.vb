@@ -105,9 +105,12 @@ Public Module modul_mainwindow
     End Function
 
     ''' <summary>
-    ''' Hides the dialogs of the previous program mode; the main window and the tool list stay.
+    ''' Hides the dialogs of the previous program mode; the main window and the tool list stay. An
+    ''' open message is closed (infobox_close): under Mono a hidden one no longer closes when it is
+    ''' next shown as a question.
     ''' </summary>
     Public Sub close_dialogs()
+        infobox_close()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             If f IsNot My.Forms.mainwindow AndAlso Not TypeOf f Is dialog_tool_list Then f.Hide()
         Next

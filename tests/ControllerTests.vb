@@ -165,10 +165,6 @@ Public Class ControllerTests
         Assert.True(controller.pos.X > x0)
     End Sub
 
-    Private Shared Sub klicken(ByVal knopf As Control, ByVal taste As MouseButtons)
-        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(knopf, {New MouseEventArgs(taste, 1, 1, 1, 0)})
-    End Sub
-
     Private Shared Sub warten_bis(ByVal bedingung As Func(Of Boolean))
         Dim ende As DateTime = DateTime.Now.AddSeconds(5)
         While Not bedingung() AndAlso DateTime.Now < ende

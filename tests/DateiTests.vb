@@ -295,12 +295,11 @@ Public Class DateiTests
     Public Sub maschinenvoreinstellung_speichern_und_oeffnen()
         Dim fenster As mainwindow = starten()
         Dim name As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h9_test_" & Guid.NewGuid.ToString("N") & ".cp")
-        Dim klick = Sub(b As my_button) GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b, {New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
         Dim vorher As Double = fenster.ud_max_feed_x.value
-        dialoge_schliessen(Sub() klick(fenster.btn_cnc_save), datei_waehlen(name))
+        dialoge_schliessen(Sub() klicken(fenster.btn_cnc_save), datei_waehlen(name))
         fenster.ud_max_feed_x.value = vorher + 100
 
-        dialoge_schliessen(Sub() klick(fenster.btn_cnc_open), datei_waehlen(name))
+        dialoge_schliessen(Sub() klicken(fenster.btn_cnc_open), datei_waehlen(name))
 
         Assert.Equal(vorher, fenster.ud_max_feed_x.value)
         System.IO.File.Delete(name)

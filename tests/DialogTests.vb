@@ -135,7 +135,7 @@ Public Class DialogTests
         Dim fenster As mainwindow = quadrat_markiert()
         m_transform.modus_selektion = m_transform.e_selektionsmodus.toolpath
         ' The move button as a mouse click releases it; the mode shows the transform dialog.
-        GetType(my_button).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(fenster.btn_transform_move, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        klicken(fenster.btn_transform_move)
         Dim dlg As dialog_transforms = CType(standardinstanz("dialog_transforms"), dialog_transforms)
         Assert.True(dlg.Visible)
 

@@ -8,18 +8,16 @@ Public Class EinstellungenTests
     ''' <summary>
     ''' A user's click on one of the program's buttons: its own mouse path.
     ''' </summary>
-    Private Shared Sub klicken(ByVal b As my_button)
-        Dim e As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
-        For Each methode As String In {"OnMouseDown", "OnMouseUp"}
-            GetType(my_button).GetMethod(methode, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b, {e})
-        Next
+    Private Shared Sub drücken(ByVal b As my_button)
+        aufrufen(b, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        klicken(b)
     End Sub
 
     ''' <summary>
     ''' A click on a picture button (its Click handler).
     ''' </summary>
     Private Shared Sub anklicken(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+        aufrufen(c, "OnClick", EventArgs.Empty)
     End Sub
 
     ''' <summary>
@@ -79,9 +77,9 @@ Public Class EinstellungenTests
         dialoge_schliessen(Sub() dlg.anzeigen(fenster))
         For Each p As Double() In {New Double() {15, 20}, New Double() {10, 25}, New Double() {5, 20}}
             controller.pos.p_mm = punkt_create(p(0), p(1), 0, 0)
-            klicken(dlg.btn_save_point)
+            drücken(dlg.btn_save_point)
         Next
-        klicken(dlg.btn_ok)
+        drücken(dlg.btn_ok)
         ' The centre (10, 20) is the new origin.
         Assert.Equal(-5.0, controller.pos.p_mm.x, 2)
         Assert.Equal(0.0, controller.pos.p_mm.y, 2)
@@ -102,7 +100,7 @@ Public Class EinstellungenTests
         dialoge_schliessen(Sub() dlg.anzeigen(fenster))
         dlg.chk_gamepad_enabled.checked = False
         ' A message still open (not modal) would take the confirm box's place.
-        CType(standardinstanz("dialog_hinweis"), Form).Hide()
+        infobox_close()
         Dim x0 As Double = controller.pos.X
         Dim y0 As Double = controller.pos.Y
         Dim loslassen As New Timer With {.Interval = 500}

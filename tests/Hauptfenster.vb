@@ -35,6 +35,20 @@ Friend Module Hauptfenster
     End Function
 
     ''' <summary>
+    ''' A protected event method of a control (OnClick, OnMouseUp …), called as Windows Forms calls it.
+    ''' </summary>
+    Public Sub aufrufen(ByVal c As Control, ByVal methode As String, ByVal e As EventArgs)
+        c.GetType.GetMethod(methode, System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance).Invoke(c, {e})
+    End Sub
+
+    ''' <summary>
+    ''' A user's click on one of the program's buttons (they act on the mouse's release).
+    ''' </summary>
+    Public Sub klicken(ByVal c As Control, Optional ByVal taste As MouseButtons = MouseButtons.Left)
+        aufrufen(c, "OnMouseUp", New MouseEventArgs(taste, 1, 1, 1, 0))
+    End Sub
+
+    ''' <summary>
     ''' Runs aktion; every modal form it opens is handed to antwort (when given) and then closed.
     ''' Returns the type names of those forms, in order.
     ''' </summary>

@@ -120,12 +120,6 @@ Public Class ProgrammTests
 
     ' --- aus dem Hauptfenster: Werkzeugknöpfe, Klicks in die Zeichnung, Datei › CNC Programm, Vorschau ---
 
-    Private Shared ReadOnly geschützt As System.Reflection.BindingFlags = System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance
-
-    Private Sub aufrufen(ByVal c As Control, ByVal methode As String, ByVal e As EventArgs)
-        c.GetType.GetMethod(methode, geschützt).Invoke(c, {e})
-    End Sub
-
     ''' <summary>Die Maus fährt auf den Zeichnungspunkt (Fangpunkt) und klickt links.</summary>
     Private Sub klick(ByVal fenster As mainwindow, ByVal x As Double, ByVal y As Double)
         Dim e As New MouseEventArgs(MouseButtons.Left, 1, CInt(x2screen(x)), CInt(y2screen(y)), 0)
@@ -133,10 +127,6 @@ Public Class ProgrammTests
         aufrufen(fenster.Anzeige, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, e.X, e.Y, 0))
         aufrufen(fenster.Anzeige, "OnMouseDown", e)
         aufrufen(fenster.Anzeige, "OnMouseUp", e)
-    End Sub
-
-    Private Sub knopf(ByVal b As my_button)
-        aufrufen(b, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
     End Sub
 
     Private Sub warten(ByVal ms As Integer)
@@ -167,11 +157,11 @@ Public Class ProgrammTests
         While fenster.blockiert AndAlso Now < bis
             Application.DoEvents()
         End While
-        knopf(fenster.btn_outside)
-        knopf(fenster.btn_auto)
+        klicken(fenster.btn_outside)
+        klicken(fenster.btn_auto)
         klick(fenster, 20, 10)
-        knopf(fenster.btn_drill)
-        knopf(fenster.btn_point_auto)
+        klicken(fenster.btn_drill)
+        klicken(fenster.btn_point_auto)
         klick(fenster, 40, 10)
         modus_objekte = e_objektmodus.none
         Assert.Equal({enumerationen.kt.teil, enumerationen.kt.bohrung}, objekte.items.Select(Function(i) CType(i.typ, enumerationen.kt)).ToArray)
@@ -210,7 +200,7 @@ Public Class ProgrammTests
     <Fact>
     Public Sub vorschau_spielt_die_simulation()
         Dim fenster As mainwindow = fenster_mit_bahnen()
-        Dim gesehen As List(Of String) = dialoge_schliessen(Sub() knopf(fenster.btn_preview))
+        Dim gesehen As List(Of String) = dialoge_schliessen(Sub() klicken(fenster.btn_preview))
         Dim vorschau As dialog_vorschau = CType(standardinstanz("dialog_vorschau"), dialog_vorschau)
         Assert.Equal(progmode.SIM, m_modus.modus)
         Assert.True(vorschau.Visible)
@@ -248,7 +238,7 @@ Public Class ProgrammTests
         Dim wählen As Action(Of String) = Sub(eintrag) fenster.lst_presets.auswahl(fenster.lst_presets.liste.Items.IndexOf(eintrag))
         Dim gesehen As List(Of String) = dialoge_schliessen(Sub()
                                                                  wählen("HPGL / PLT")
-                                                                 knopf(fenster.btn_preview)
+                                                                 klicken(fenster.btn_preview)
                                                              End Sub)
         Dim datei As String = arbeitsprogramm()
         Dim text As String = System.IO.File.ReadAllText(datei)

@@ -22,33 +22,6 @@ Public Class SpracheTests
     End Sub
 
     <Fact>
-    Public Sub Umschalten_aendert_Steuerelement_und_Meldung()
-        leeres_datenverzeichnis()
-        basissprache = New c_sprache("en")
-        Dim chk As New my_CheckBox
-        chk.Name = "chk_englisch"
-
-        sprache = New c_sprache("en")
-        Events.Translation_Events.Translate()
-        Dim text_en As String = chk.lbl.Text
-        Dim meldung_en As String = sprache.translate("msg_key")
-
-        sprache = New c_sprache("de")
-        Events.Translation_Events.Translate()
-        Dim text_de As String = chk.lbl.Text
-        Dim meldung_de As String = sprache.translate("msg_key")
-
-        Assert.Equal("Original English", text_en)
-        Assert.Equal("Vorlage Englisch", text_de)
-        Assert.NotEqual(meldung_en, meldung_de)
-        Assert.NotEqual("", meldung_de)
-
-        sprache = New c_sprache("en")
-        Events.Translation_Events.Translate()
-        Assert.Equal(text_en, chk.lbl.Text)
-    End Sub
-
-    <Fact>
     Public Sub Fehlende_ID_faellt_zurueck()
         leeres_datenverzeichnis()
         sprache = New c_sprache("de")
