@@ -43,17 +43,15 @@ Public Class class_dxf
         End If
     End Sub
 
-    Public Sub svg_import(ByVal dateiname As String, Optional ByVal update As Boolean = False)
+    Public Sub svg_import(ByVal dateiname As String, Optional ByVal neu As Boolean = True)
         modus_start(progmode.DXF)
-        If update = False Then
-            fräsobjekte.items.Clear()
-        End If
-        Me.reset()
+        If neu Then Me.reset()
+        Dim ab As Integer = z_lines, ellipsen_ab As Integer = ellipsen.Count
         extract(read_textdatei(dateiname))
         For i As Integer = 0 To z_lines - 1
             lines(i).paint = True
         Next i
-        If z_lines > 0 Then Call mirror_scale(1.0#, -1.0#)
+        If z_lines > ab Then Call mirror_scale(1.0#, -1.0#, ab, ellipsen_ab)
         Call arbeitsmodusstarten(Arbeitsmodusmodul.am.teil)
     End Sub
 
@@ -363,10 +361,10 @@ Public Class class_dxf
         Next
     End Sub
 
-    Function get_dxf_bereich() As minmax
+    Function get_dxf_bereich(Optional ByVal ab As Integer = 0) As minmax
         Dim bereich As New minmax
 
-        For i As Integer = 0 To z_lines - 1
+        For i As Integer = ab To z_lines - 1
             bereich.check(lines(i).p1)
             bereich.check(lines(i).p2)
         Next i
@@ -677,18 +675,18 @@ weiter:
     End Function
 
 
-    Sub mirror_scale(ByVal x As Double, Optional ByVal y As Double = Double.MinValue)
+    Sub mirror_scale(ByVal x As Double, Optional ByVal y As Double = Double.MinValue, Optional ByVal ab As Integer = 0, Optional ByVal ellipsen_ab As Integer = 0)
         Debug.Print("Mirror Scale " & x & " " & y)
         If y = Double.MinValue Then y = x
-        For i As Integer = 0 To z_lines - 1
+        For i As Integer = ab To z_lines - 1
             lines(i).p1 = punkt_multiply(lines(i).p1, CSng(x), CSng(y))
             lines(i).p2 = punkt_multiply(lines(i).p2, CSng(x), CSng(y))
         Next i
-        For Each e As class_ellipse In dxf.ellipsen
+        For Each e As class_ellipse In dxf.ellipsen.Skip(ellipsen_ab)
             e.p = punkt_multiply(e.p, CSng(x), CSng(y))
             e.d *= Math.Abs(x)
         Next e
-        Call normieren()
+        Call normieren(ab, ellipsen_ab)
         Call neuzeichnen()
     End Sub
 
@@ -696,9 +694,9 @@ weiter:
         Dim ss() As String
         zeile = zeile.Substring(2, zeile.Length - 3).Replace(",", " ")
         ss = zeile.Split(" "c)
-        If UBound(ss) = 1 Then
-            tk.add(punkt_multiply(punkt_create(str2s(ss(0)), str2s(ss(1)), 0.0#), scale))
-        End If
+        For k As Integer = 0 To UBound(ss) - 1 Step 2
+            tk.add(punkt_multiply(punkt_create(str2s(ss(k)), str2s(ss(k + 1)), 0.0#), scale))
+        Next
     End Sub
 
     Function get_dia(ByVal zeile As String, ByVal scale As Single) As Single
@@ -710,16 +708,14 @@ weiter:
         End If
     End Function
 
-    Public Sub hpgl_import(ByVal dateiname As String, Optional ByVal update As Boolean = False)
+    Public Sub hpgl_import(ByVal dateiname As String, Optional ByVal neu As Boolean = True)
         Dim currentobjekt As objektstruct
         Dim draw As Boolean = False
         Dim scale As Single = 0.025
         modus_start(progmode.DXF)
 
-        If update = False Then
-            fräsobjekte.items.Clear()
-        End If
-        Me.reset()
+        If neu Then Me.reset()
+        Dim ab As Integer = z_lines, ellipsen_ab As Integer = ellipsen.Count
 
         Dim s As New read_text(dateiname, encoders.ascii)
         If s.invalid Then Exit Sub
@@ -765,8 +761,8 @@ weiter:
         draw = False
         Call objektende(currentobjekt)
         dxf_file.Clear()
-        If z_lines > 0 Then
-            If normieren() Then Call arbeitsmodusstarten(Arbeitsmodusmodul.am.teil)
+        If z_lines > ab Then
+            If normieren(ab, ellipsen_ab) Then Call arbeitsmodusstarten(Arbeitsmodusmodul.am.teil)
             If problemdxf Then Call hinweisbox("hw_zeichnung")
         Else
             Call arbeitsmodusstarten(Arbeitsmodusmodul.am.selektieren)
@@ -792,14 +788,12 @@ weiter:
         nullpunkt = punkt_create(0.0#)
     End Sub
 
-    Public Sub import(ByVal dateiname As String, Optional ByVal update As Boolean = False)
+    Public Sub import(ByVal dateiname As String, Optional ByVal neu As Boolean = True)
         Dim currentobjekt As objektstruct
         modus_start(progmode.DXF)
 
-        If update = False Then
-            fräsobjekte.items.Clear()
-        End If
-        Me.reset()
+        If neu Then Me.reset() Else inserts.Clear()
+        Dim ab As Integer = z_lines, ellipsen_ab As Integer = ellipsen.Count
         importeinheit = dialog_dxf_einheit.get_unit
         Dim s As New read_text(dateiname, encoders.ascii)
         If s.invalid Then Exit Sub
@@ -843,12 +837,12 @@ weiter:
             End Select
         Next i
         dxf_file.Clear()
-        If z_lines > 0 Then
+        If z_lines > ab Then
             Call add_inserts()
         End If
 
-        If z_lines > 0 Then
-            If normieren() Then Call arbeitsmodusstarten(Arbeitsmodusmodul.am.teil)
+        If z_lines > ab Then
+            If normieren(ab, ellipsen_ab) Then Call arbeitsmodusstarten(Arbeitsmodusmodul.am.teil)
             If problemdxf Then Call hinweisbox("hw_zeichnung")
         Else
             Call arbeitsmodusstarten(Arbeitsmodusmodul.am.selektieren)
@@ -1142,23 +1136,25 @@ weiter:
     End Sub
 
 
-    Function normieren() As Boolean
+    Function normieren(Optional ByVal ab As Integer = 0, Optional ByVal ellipsen_ab As Integer = 0) As Boolean
         Dim bereich As minmax
 
-        bereich = get_dxf_bereich()
+        bereich = get_dxf_bereich(ab)
         If bereich.Delta.x < 0.01 OrElse bereich.Delta.y < 0.01 Then
             lines(z_lines) = linie_create(punkt_create(CSng(bereich.min.x + 10.0#), CSng(bereich.min.y + 10.0#)), punkt_create(CSng(bereich.min.x + 10.0#), CSng(bereich.min.y + 10.0#)))
             z_lines += 1
-            bereich = get_dxf_bereich()
+            bereich = get_dxf_bereich(ab)
         End If
 
-        For i As Integer = 0 To z_lines - 1
+        For i As Integer = ab To z_lines - 1
             lines(i).p1 = punkt_minus(lines(i).p1, bereich.min)
             lines(i).p2 = punkt_minus(lines(i).p2, bereich.min)
         Next i
-        For Each e As class_ellipse In ellipsen
+        For Each e As class_ellipse In ellipsen.Skip(ellipsen_ab)
             e.p = punkt_minus(e.p, bereich.min)
         Next e
+        ' An inserted part is placed at the origin by itself, then the whole drawing is normalised.
+        If ab > 0 Then Return normieren()
 
         abmessungen = punkt_minus(bereich.max, bereich.min)
         Call check_dublicates()

@@ -59,7 +59,7 @@ Public Class ImportTests
 
     <Fact>
     Public Sub hpgl_linien_und_kreis()
-        Dim name As String = datei("plt", "IN;PU0,0;PD400,0;PD400,400;PU;PU800,800;CI200;")
+        Dim name As String = datei("plt", "IN;PU0,0;PD400,0,400,400;PU;PU800,800;CI200;")
         oeffnen(name)
 
         Dim bereich As minmax = dxf.get_dxf_bereich()
@@ -67,6 +67,38 @@ Public Class ImportTests
         Assert.InRange(bereich.max.x, 24.9, 25.1)
         Assert.InRange(bereich.max.y, 24.9, 25.1)
         System.IO.File.Delete(name)
+    End Sub
+
+    ''' <summary>
+    ''' Datei › Hinzufügen legt die Zeichnung der Datei zur vorhandenen (deren Linien bleiben, wo sie
+    ''' sind); Zeichnung aktualisieren ersetzt sie. Beide behalten die Werkzeugwege.
+    ''' </summary>
+    <Fact>
+    Public Sub hinzufuegen_und_aktualisieren_behalten_die_werkzeugwege()
+        Dim fenster As mainwindow = starten()
+        Dim quadrat As String = datei("svg", "<svg xmlns=""http://www.w3.org/2000/svg""><path d=""M 0 0 L 10 0 l 0 10 H 0 Z""/></svg>")
+        Dim strich As String = datei("svg", "<svg xmlns=""http://www.w3.org/2000/svg""><path d=""M 0 0 L 30 0 L 30 5""/></svg>")
+        oeffnen(quadrat)
+        tk = New c_kontur
+        tk.add(punkt_create(0, 0), False)
+        tk.add(punkt_create(10, 0), False)
+        fräsobjekte.new_fräsobjekt(enumerationen.kt.gravur)
+        Dim vorher As linienstruktur() = dxf.lines.Take(4).ToArray
+
+        dialoge_schliessen(Sub() fenster.open_file(strich, True, False))
+        Assert.Equal(6, dxf.z_lines)
+        For i As Integer = 0 To 3
+            Assert.Equal(vorher(i).p1, dxf.lines(i).p1)
+            Assert.Equal(vorher(i).p2, dxf.lines(i).p2)
+        Next
+        Assert.Equal(30.0, dxf.get_dxf_bereich().max.x, 3)
+        Assert.Equal(1, fräsobjekte.items.Count)
+
+        dialoge_schliessen(Sub() fenster.open_file(strich, False, True))
+        Assert.Equal(2, dxf.z_lines)
+        Assert.Equal(1, fräsobjekte.items.Count)
+        System.IO.File.Delete(quadrat)
+        System.IO.File.Delete(strich)
     End Sub
 
     <Fact>
