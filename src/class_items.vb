@@ -312,6 +312,7 @@ Public Class class_items
         f.io(räumoptionen)
         f.io(räumeintauchpunkt)
         f.io(räumwinkel)
+        If Me.typ = kt.thread Then Me.gewinde.opensave(Nothing, f)
     End Sub
 
     ''' <summary>
@@ -398,6 +399,7 @@ Public Class class_items
             f.io(räumeintauchpunkt)
             f.io(räumwinkel)
         End If
+        If Me.typ = kt.thread Then Me.gewinde = New c_gewinde(f)
 
         ' Loaded objects come in selected.
         Me.selected = True
@@ -416,6 +418,7 @@ Public Class class_items
             .typ = Me.typ
 
             .werkzeug = Me.werkzeug
+            .gewinde = Me.gewinde
             .tiefe = Me.tiefe
             .starttiefe = Me.starttiefe
             .reihenfolge = Me.reihenfolge
@@ -602,7 +605,7 @@ Public Class class_items
         anfahrinfo.nearestsegment = -1
 
         Select Case typ
-            Case kt.bohrung, kt.kreistasche, kt.vcarve, kt.halt
+            Case kt.bohrung, kt.kreistasche, kt.vcarve, kt.halt, kt.thread
                 anfahrinfo.punkt = original.first()
                 anfahrinfo.abstand = stuct_punkt.abstand_3d(anfahrinfo.punkt, lastpos)
             Case kt.gravur
@@ -663,7 +666,7 @@ Public Class class_items
     End Function
 
     Public Function typ_ohne_offsetberechnung() As Boolean
-        Return typ = kt.bohrung Or typ = kt.halt Or typ = kt.kreistasche Or typ = kt.vcarve
+        Return typ = kt.bohrung Or typ = kt.halt Or typ = kt.kreistasche Or typ = kt.vcarve Or typ = kt.thread
     End Function
 
     Public Function typ_räumbar() As Boolean
@@ -970,7 +973,7 @@ Public Class class_items
         Dim punkt As stuct_punkt.punktstruktur
 
         Select Case typ
-            Case kt.bohrung, kt.vcarve, kt.halt
+            Case kt.bohrung, kt.vcarve, kt.halt, kt.thread
                 punkt = original.first()
             Case kt.kreistasche
                 ' A pocket no wider than the tool after allowance is only drilled, so it starts at
@@ -1029,6 +1032,33 @@ Public Class class_items
 
         helix_2_level(original.first, radius, tatsächlichetiefe)
 
+        modul_mainwindow.gcode.ausfahren()
+    End Sub
+
+    ''' <summary>
+    ''' Thread milling: down to the thread depth in the middle of the hole (beside the pin for an
+    ''' outside thread), out to the thread radius, then one full circle per pitch up to the start
+    ''' depth. Counter-clockwise while climbing cuts a right-hand thread, clockwise a left-hand one.
+    ''' </summary>
+    Public Sub prog_gewinde()
+        Dim werkzeugradius As Single = modul_mainwindow.tools.g(te.radius, Me.werkzeug)
+        Dim radius As Single = CSng(gewinde.nenndurchmesser / 2) - werkzeugradius
+        Dim frei As stuct_punkt.punktstruktur = original.first()
+        If gewinde.external Then
+            radius = CSng(gewinde.nenndurchmesser / 2 - gewinde.thread_height_external) + werkzeugradius
+            frei = stuct_punkt.punkt_winkel_abstand(original.first(), 0, radius + 2 * werkzeugradius)
+        End If
+        Dim z As Single = Math.Min(starttiefe + CSng(gewinde.thread_depth), tatsächlichetiefe)
+
+        modul_mainwindow.gcode.anfahren(frei)
+        modul_mainwindow.gcode.g00z(starttiefe - modul_mainwindow.einstellungen.abbremshöhe)
+        modul_mainwindow.gcode.g01(z, False)
+        modul_mainwindow.gcode.g01(stuct_punkt.punkt_winkel_abstand(original.first(), 0, radius), True)
+        Do While z > starttiefe AndAlso gewinde.thread_pitch > 0
+            z = Math.Max(z - CSng(gewinde.thread_pitch), starttiefe)
+            modul_mainwindow.gcode.g23_vollkreis(original.first(), radius, gewinde.lefthand, z, True)
+        Loop
+        modul_mainwindow.gcode.g01(frei, True)
         modul_mainwindow.gcode.ausfahren()
     End Sub
 

@@ -250,7 +250,7 @@ Partial Public Class mainwindow
                         Dim neu As c_item = objekte.neu(New c_kontur(punktsammler.punkt), kt.thread, 0, False)
                         neu.gewinde = dialog_threads.get_fields()
                         neu.name = sprache.translate("kt_gewinde", Nothing, True, True) & " " & neu.gewinde.name & " " & objekte.konturtypenzähler(kt.thread)
-                        neu.werkzeug = neu.gewinde.thread_tool
+                        neu.werkzeug = tools.guid2index(neu.gewinde.thread_tool)
                         neu.tiefe = neu.gewinde.hole_depth
                     End If
                 End If

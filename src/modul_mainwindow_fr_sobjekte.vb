@@ -445,7 +445,7 @@ Public Class class_fräsobjekte
                     ' Drillings, circular pockets and stops are measured from their first point,
                     ' parts, holes and engravings from their offset path, and vcarves from their
                     ' original.
-                    Case enumerationen.kt.bohrung, enumerationen.kt.kreistasche, enumerationen.kt.halt
+                    Case enumerationen.kt.bohrung, enumerationen.kt.kreistasche, enumerationen.kt.halt, enumerationen.kt.thread
                         dist = abstand_3d(items(i).original.punkte(0), punkt)
                     Case enumerationen.kt.teil, enumerationen.kt.loch, enumerationen.kt.gravur
                         dist = If(offsetkontur, items(i).offset, items(i).original).abstand(punkt)
@@ -466,7 +466,7 @@ Public Class class_fräsobjekte
         If result.index >= 0 AndAlso selectedonly = False Then
             For i = 0 To items.Count - 1
                 Select Case items(i).typ
-                    Case enumerationen.kt.bohrung, enumerationen.kt.kreistasche, enumerationen.kt.halt
+                    Case enumerationen.kt.bohrung, enumerationen.kt.kreistasche, enumerationen.kt.halt, enumerationen.kt.thread
                         dist = abstand_3d(items(i).original.punkte(0), punkt)
                     Case enumerationen.kt.teil, enumerationen.kt.loch, enumerationen.kt.gravur
                         dist = If(offsetkontur, items(i).offset, items(i).original).abstand(punkt)
@@ -534,6 +534,7 @@ Public Class class_fräsobjekte
                     Case enumerationen.kt.halt : .prog_stop()
                     Case enumerationen.kt.teil, enumerationen.kt.gravur, enumerationen.kt.loch : .prog_kontur()
                     Case enumerationen.kt.vcarve : .prog_vcarve()
+                    Case enumerationen.kt.thread : .prog_gewinde()
                 End Select
             End If
 
@@ -725,7 +726,7 @@ Public Class class_fräsobjekte
     End Function
 
     Public Function typ_hat_anbindung(ByVal typ As enumerationen.kt) As Boolean
-        Return Not (typ = enumerationen.kt.bohrung Or typ = enumerationen.kt.kreistasche Or typ = enumerationen.kt.halt Or typ = enumerationen.kt.vcarve)
+        Return Not (typ = enumerationen.kt.bohrung Or typ = enumerationen.kt.kreistasche Or typ = enumerationen.kt.halt Or typ = enumerationen.kt.vcarve Or typ = enumerationen.kt.thread)
     End Function
 
     Public Sub set_name(ByVal name As String)

@@ -229,6 +229,33 @@ Public Class ProgrammTests
         Assert.True(fenster.mnu_save_cnc.Available)
     End Sub
 
+    ''' <summary>
+    ''' Gewindefräsen: der Gewindeknopf und ein Klick in den Kreismittelpunkt legen ein M10 an; die
+    ''' Vorschau ordnet es ein und fräst es als Schraubenlinie (G03, Rechtsgewinde) im Loch.
+    ''' </summary>
+    <Fact>
+    Public Sub gewinde_aus_dem_hauptfenster()
+        Dim fenster As mainwindow = fenster_mit_bahnen()
+        klicken(fenster.btn_thread)
+        Dim gewinde As dialog_threads = CType(standardinstanz("dialog_threads"), dialog_threads)
+        gewinde.update_listen()
+        gewinde.set_fields(gewindeliste.First(Function(g) g.name = "M10"))
+        klick(fenster, 40, 10)
+        modus_objekte = e_objektmodus.none
+        Assert.Equal(enumerationen.kt.thread, CType(objekte.items.Last.typ, enumerationen.kt))
+        Assert.Equal(20.0!, objekte.items.Last.tiefe)
+
+        dialoge_schliessen(Sub() klicken(fenster.btn_preview))
+        Dim text As String = System.IO.File.ReadAllText(arbeitsprogramm())
+        CType(standardinstanz("dialog_vorschau"), Form).Close()
+
+        Dim x As String = System.Text.RegularExpressions.Regex.Escape((45 - tools.g(enumerationen.te.radius, objekte.items.Last.werkzeug)).ToString("0.000", Globalization.CultureInfo.InvariantCulture))
+        ' Unten (Gewindetiefe 19) hinaus auf den Radius, dann eine Steigung (1,5) je Umlauf nach oben.
+        Assert.Matches("G01 Z-19\.000\s+G01 X" & x, text)
+        Assert.Matches("G03 X" & x & " Y10\.000 Z-17\.500", text)
+        Assert.DoesNotMatch("G02 .*Z-1\d\.", text)
+    End Sub
+
     <Fact>
     Public Sub voreinstellung_aus_der_liste_formatiert_das_programm()
         Dim fenster As mainwindow = fenster_mit_bahnen()
