@@ -96,6 +96,7 @@ Public Class dialog_3d_3
         btn_abbrechen.Visible = True
 
         If modul_einstellungen.steuerung = "" Then postprozessorabfrage()
+        pp_übernehmen()
         get_arbeitsgangdaten()
         scr.suppress_paint = True
         stl.prog(ud_tiefenbegrenzung.value, ud_versenken.value)

@@ -129,7 +129,9 @@ Public Class dialog_3d_parameters
                 modus_start(progmode.STL_PREVIEW)
                 dialog_3d_preview.anzeigen(mainwindow)
                 dialog_3d_preview.init_preview()
-            Case "prog" : programming.programmieren(False, False, True)
+            Case "prog"
+                get_arbeitsgangdaten()
+                programming.programmieren(False, False, True)
         End Select
     End Sub
 

@@ -168,26 +168,29 @@ Public Class ProgrammTests
         Return fenster
     End Function
 
+    ''' <summary>Antwortet dem Speichern-Dialog von Mono: Dateiname eintragen, "Save" drücken.</summary>
+    Private Function speichern_unter(ByVal ziel As String) As Action(Of Form)
+        Return Sub(d)
+                   If d.GetType.Name <> "DialogForm" Then Exit Sub
+                   Dim alle As New List(Of Control)
+                   Dim sammeln As Action(Of Control) = Nothing
+                   sammeln = Sub(c)
+                                 alle.Add(c)
+                                 For Each k As Control In c.Controls
+                                     sammeln(k)
+                                 Next
+                             End Sub
+                   sammeln(d)
+                   alle.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = ziel
+                   alle.OfType(Of Button).First(Function(c) c.Text = "Save").PerformClick()
+               End Sub
+    End Function
+
     <Fact>
     Public Sub hauptfenster_speichert_das_cnc_programm()
         Dim fenster As mainwindow = fenster_mit_bahnen()
         Dim ziel As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".nc")
-        Dim gesehen As List(Of String) = dialoge_schliessen(Sub() fenster.mnu_save_cnc.PerformClick(),
-            Sub(d)
-                If d.GetType.Name <> "DialogForm" Then Exit Sub
-                ' Der Speichern-Dialog von Mono: Dateiname eintragen, "Save" drücken.
-                Dim alle As New List(Of Control)
-                Dim sammeln As Action(Of Control) = Nothing
-                sammeln = Sub(c)
-                              alle.Add(c)
-                              For Each k As Control In c.Controls
-                                  sammeln(k)
-                              Next
-                          End Sub
-                sammeln(d)
-                alle.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = ziel
-                alle.OfType(Of Button).First(Function(c) c.Text = "Save").PerformClick()
-            End Sub)
+        Dim gesehen As List(Of String) = dialoge_schliessen(Sub() fenster.mnu_save_cnc.PerformClick(), speichern_unter(ziel))
 
         Assert.Contains("DialogForm", gesehen)
         Dim text As String = System.IO.File.ReadAllText(ziel)
@@ -256,6 +259,44 @@ Public Class ProgrammTests
         Assert.DoesNotMatch("G02 .*Z-1\d\.", text)
     End Sub
 
+    ''' <summary>
+    ''' 3D: ein STL-Dach geht über die Vorschau (Weiter) in die Bearbeitungsdaten; deren Weiter schreibt
+    ''' Schruppen und Schlichten in die gewählte Datei.
+    ''' </summary>
+    <Fact>
+    Public Sub stl_modell_schruppen_und_schlichten()
+        Dim fenster As mainwindow = starten()
+        gestartet = fenster
+        Dim facette As Func(Of String, String) = Function(ecken) "facet normal 0 0 1" & vbLf & "outer loop" & vbLf & ecken & "endloop" & vbLf & "endfacet" & vbLf
+        Dim modell As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".stl")
+        ' Doppelt: als Text gilt eine STL erst mit mehr als fünf Facetten.
+        System.IO.File.WriteAllText(modell, "solid dach" & vbLf & String.Concat(Enumerable.Repeat(
+            facette("vertex 0 0 0" & vbLf & "vertex 20 0 0" & vbLf & "vertex 20 10 5" & vbLf) &
+            facette("vertex 0 0 0" & vbLf & "vertex 20 10 5" & vbLf & "vertex 0 10 5" & vbLf) &
+            facette("vertex 0 10 5" & vbLf & "vertex 20 10 5" & vbLf & "vertex 20 20 0" & vbLf) &
+            facette("vertex 0 10 5" & vbLf & "vertex 20 20 0" & vbLf & "vertex 0 20 0" & vbLf), 2)) & "endsolid dach" & vbLf)
+        dialoge_schliessen(Sub() fenster.open_file(modell))
+        System.IO.File.Delete(modell)
+
+        Dim ziel As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".nc")
+        aufrufen(CType(standardinstanz("dialog_3d_preview"), dialog_3d_preview).nrm_weiter, "OnClick", EventArgs.Empty)
+        Dim daten As dialog_3d_3 = CType(standardinstanz("dialog_3d_3"), dialog_3d_3)
+        Assert.True(daten.Visible)
+        daten.ud_zustellung.value = 1
+        Dim gesehen As List(Of String) = dialoge_schliessen(Sub() aufrufen(daten.nrm_weiter, "OnClick", EventArgs.Empty), speichern_unter(ziel))
+
+        Assert.Contains("DialogForm", gesehen)
+        Dim text As String = System.IO.File.ReadAllText(ziel)
+        System.IO.File.Delete(ziel)
+        ' Im Format des Postprozessors (drei Stellen); Schruppen je Zustellung (1 mm) eine Ebene
+        ' tiefer, nie unter den Boden des 5 mm hohen Dachs.
+        Dim ebenen = System.Text.RegularExpressions.Regex.Matches(text, "(?m)^G01 Z(-\d+\.\d{3})\s*$").Cast(Of System.Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value).Distinct
+        Assert.True(ebenen.Count >= 4, String.Join(" ", ebenen))
+        For Each m As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(text, "Z(-?[\d.]+)")
+            Assert.InRange(Double.Parse(m.Groups(1).Value, Globalization.CultureInfo.InvariantCulture), -5.0, 5.0)
+        Next
+    End Sub
+
     <Fact>
     Public Sub voreinstellung_aus_der_liste_formatiert_das_programm()
         Dim fenster As mainwindow = fenster_mit_bahnen()
@@ -271,6 +312,7 @@ Public Class ProgrammTests
         Dim text As String = System.IO.File.ReadAllText(datei)
         CType(standardinstanz("dialog_vorschau"), Form).Close()
         pp.open(gesichert)
+        pp.set_steuerelemente()
         System.IO.File.Delete(gesichert)
 
         Assert.Contains("dialog_hinweis", gesehen)
