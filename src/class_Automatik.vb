@@ -18,6 +18,21 @@ Public Class class_Automatik
                 Else
                     hinweisbox("hw_sackgasse", strlist(sprache.translate("kt_" & konturtyp.ToString, Nothing, True, True), "", ""))
                 End If
+            Case kt.vcarve
+                ' The area inside the closed contour is carved like a letter: its centre lines
+                ' (vcarve, radius per point) become the items. The search runs on the left of a
+                ' counter-clockwise contour.
+                If tk.geschlossen(0.1) Then
+                    Dim v As New vcarve
+                    v.add_kontur(If(tk.uhrzeigersinn, tk.umdrehen, tk), kt.loch)
+                    v.start_vcarve()
+                    For Each k As c_kontur In v.items
+                        tk = k
+                        fräsobjekte.new_fräsobjekt(konturtyp, 0)
+                    Next
+                Else
+                    hinweisbox("hw_sackgasse", strlist(sprache.translate("kt_" & konturtyp.ToString, Nothing, True, True), "", ""))
+                End If
         End Select
 
         ' The traced contour is discarded in every case once it has been handed over.

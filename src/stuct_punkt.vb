@@ -176,9 +176,11 @@ Public Module stuct_punkt
 
     ''' <summary>
     ''' Punkt im Abstand abstand von p in Richtung winkel (Grad, 0 = +x, gegen den Uhrzeigersinn).
+    ''' Er übernimmt z, aber keinen Radius: die V-Carve-Suche (find_mitte) misst ihn neu.
     ''' </summary>
     Public Function punkt_winkel_abstand(ByVal p As punktstruktur, ByVal winkel As Double, ByVal abstand As Double) As punktstruktur
         punkt_winkel_abstand = p
+        punkt_winkel_abstand.r = 0
         punkt_winkel_abstand.x = p.x + Math.Cos(winkel * PI / 180) * abstand
         punkt_winkel_abstand.y = p.y + Math.Sin(winkel * PI / 180) * abstand
     End Function
@@ -239,12 +241,14 @@ Public Module stuct_punkt
     End Function
 
     ''' <summary>
-    ''' Spiegelt/skaliert p um mitte mit den Faktoren x und y (-1 spiegelt).
+    ''' Spiegelt/skaliert p um mitte mit den Faktoren x und y (-1 spiegelt); der Radius (V-Carve)
+    ''' wächst mit x, wie der Durchmesser einer Ellipse in class_dxf.mirror_scale.
     ''' </summary>
     Public Function punkt_mirror_scale(ByVal p As punktstruktur, ByVal mitte As punktstruktur, ByVal x As Double, ByVal y As Double) As punktstruktur
         punkt_mirror_scale = p
         punkt_mirror_scale.x = mitte.x + (p.x - mitte.x) * x
         punkt_mirror_scale.y = mitte.y + (p.y - mitte.y) * y
+        punkt_mirror_scale.r = p.r * Math.Abs(x)
     End Function
 
     Public Sub punkt_plus_me_xy(ByRef p As punktstruktur, ByVal shift As punktstruktur)

@@ -323,7 +323,9 @@ Public Class DateiTests
     <Fact>
     Public Sub gewindeliste_aus_der_eingebauten_tabelle()
         gewindeliste.Clear()
-        Assert.True(CType(standardinstanz("dialog_threads"), dialog_threads).check_valid())
+        Dim gewinde As dialog_threads = CType(standardinstanz("dialog_threads"), dialog_threads)
+        gewinde.update_listen()
+        Assert.True(gewinde.check_valid())
         Assert.Contains(gewindeliste, Function(g) g.name = "M6")
     End Sub
 

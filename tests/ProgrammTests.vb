@@ -297,6 +297,34 @@ Public Class ProgrammTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' V-Carve: Carve-Knopf und ein automatischer Klick auf das Quadrat legen dessen Mittellinien an
+    ''' (Radius je Punkt); die Vorschau fräst sie, in der Mitte so tief, wie der Spitzenwinkel bei
+    ''' Radius 10 verlangt.
+    ''' </summary>
+    <Fact>
+    Public Sub vcarve_aus_dem_hauptfenster()
+        Dim fenster As mainwindow = fenster_mit_bahnen()
+        ' Ein V-Fräser mit 90° Spitze: die Tiefe ist dann gleich dem Radius.
+        Dim winkel As Single = tools.g(enumerationen.te.spitzenwinkel, -1)
+        tools.s(enumerationen.te.spitzenwinkel, 90)
+        klicken(fenster.btn_carve)
+        klicken(fenster.btn_auto)
+        klick(fenster, 20, 10)
+        modus_objekte = e_objektmodus.none
+        Dim carves As List(Of class_items) = objekte.items.Where(Function(i) i.typ = enumerationen.kt.vcarve).ToList
+        Assert.NotEmpty(carves)
+        Dim mitte As punktstruktur = carves.SelectMany(Function(i) i.original.punkte.Take(i.original.count)).OrderByDescending(Function(p) p.r).First
+        Assert.InRange(mitte.r, 9.8, 10.2)
+        Assert.InRange(mitte.x, 9.5, 10.5)
+
+        dialoge_schliessen(Sub() klicken(fenster.btn_preview))
+        Dim text As String = System.IO.File.ReadAllText(arbeitsprogramm())
+        CType(standardinstanz("dialog_vorschau"), Form).Close()
+        tools.s(enumerationen.te.spitzenwinkel, winkel)
+        Assert.Matches("Z-(9\.9|10\.0)\d\d\s", text)
+    End Sub
+
     <Fact>
     Public Sub voreinstellung_aus_der_liste_formatiert_das_programm()
         Dim fenster As mainwindow = fenster_mit_bahnen()
