@@ -53,6 +53,7 @@ Public Module modul_paint_funktionen
             Case Else
                 dxf.paint(g)
                 For Each item As c_item In fräsobjekte.items
+                    paint_item(g, item)
                     item.paint_räumkontur(g)
                 Next
                 fräsobjekte.paint_tempkontur(g)
@@ -60,6 +61,26 @@ Public Module modul_paint_funktionen
                 abschneider.paint(g)
         End Select
         paint_overlay(g)
+    End Sub
+
+    ''' <summary>
+    ''' A toolpath in the drawing: the path of the tool centre as wide as the tool; drill holes,
+    ''' circular pockets and threads as the circle they cut, v-carves with the radius of each point.
+    ''' </summary>
+    Private Sub paint_item(ByVal g As Graphics, ByVal item As c_item)
+        If item.ausgeblendet Then Exit Sub
+        Dim werkzeug As Double = tools.g(enumerationen.te.durchmesser, item.werkzeug)
+        Dim stift As Pen = createpen(werkzeug, item)
+        Select Case item.typ
+            Case enumerationen.kt.bohrung, enumerationen.kt.kreistasche, enumerationen.kt.thread, enumerationen.kt.halt
+                If item.typ = enumerationen.kt.kreistasche Then werkzeug = item.durchmesser
+                If item.typ = enumerationen.kt.thread Then werkzeug = item.gewinde.nenndurchmesser
+                drawkreis_zoomed(g, New SolidBrush(stift.Color), item.original.first, werkzeug / 2)
+            Case enumerationen.kt.vcarve
+                item.original.paint(g, createpen(0, item), New SolidBrush(stift.Color))
+            Case Else
+                item.offset.paint(g, stift, Brushes.Transparent)
+        End Select
     End Sub
 
     Public Function x2screen(ByVal x As Double) As Single
@@ -186,7 +207,7 @@ Public Module modul_paint_funktionen
     ''' </summary>
     Public Function createpen(ByVal breite As Double, ByVal item As c_item) As Pen
         Dim farbe As Color = iftrue(item.selected, Color.FromArgb(160, 0, 102, 204), Color.FromArgb(80, 0, 102, 204))
-        Dim p As New Pen(farbe, CSng(Max(1, breite * scr.zoom)))
+        Dim p As New Pen(farbe, CSng(Math.Max(1, breite * scr.zoom)))
         p.StartCap = Drawing2D.LineCap.Round
         p.EndCap = Drawing2D.LineCap.Round
         Return p
@@ -197,7 +218,7 @@ Public Module modul_paint_funktionen
     ''' </summary>
     Public Function createpen(ByVal z As Single, ByVal zmax As Single) As Pen
         Dim anteil As Double = 0
-        If zmax <> 0 Then anteil = Min(1, Max(0, z / zmax))
+        If zmax <> 0 Then anteil = Min(1, Math.Max(0, z / zmax))
         Return New Pen(Color.FromArgb(CInt(200 - 200 * anteil), CInt(200 - 150 * anteil), 255), 1)
     End Function
 
@@ -215,7 +236,7 @@ Public Module modul_paint_funktionen
     ''' </summary>
     Public Function round_box(ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single, ByVal r As Single) As Drawing2D.GraphicsPath
         Dim pfad As New Drawing2D.GraphicsPath
-        Dim d As Single = Max(2 * r, 1)
+        Dim d As Single = Math.Max(2 * r, 1)
         d = Min(d, Min(w, h))
         pfad.AddArc(x, y, d, d, 180, 90)
         pfad.AddArc(x + w - d, y, d, d, 270, 90)

@@ -240,14 +240,11 @@ Public Class DateiTests
 
     <Fact>
     Public Sub gravurschrift_und_vektorbild_lesbar()
-        Dim r As New readfile(get_resource("Calleza_Gravur_1"))
-        For i As Integer = 0 To 255
-            Dim breite As Single
-            r.io(breite)
-            Assert.True(breite > 0)
-            Assert.Equal(0, r.readint32)
-        Next
-        r.close()
+        Dim gravur As New c_schrift
+        gravur.open_gravurschrift(New readfile(get_resource("Calleza_Gravur_1")))
+        Assert.All(gravur.buchstaben, Sub(b) Assert.True(b.breite > 0))
+        Assert.Equal(2, gravur.buchstaben(Asc("A")).konturen.Count)
+        Assert.Empty(gravur.buchstaben(Asc(" ")).konturen)
 
         Dim bild As readfile = New readfile(get_resource("img_align"))
         Assert.Equal(0, bild.readint32)

@@ -189,6 +189,14 @@ Public Class ProgrammTests
     <Fact>
     Public Sub hauptfenster_speichert_das_cnc_programm()
         Dim fenster As mainwindow = fenster_mit_bahnen()
+        ' Die Bahnen stehen in der Zeichnung: die Bohrung als Kreis, die Außenkontur neben der Linie.
+        Using bild As New Bitmap(fenster.Anzeige.Width, fenster.Anzeige.Height)
+            fenster.Anzeige.DrawToBitmap(bild, New Rectangle(0, 0, bild.Width, bild.Height))
+            For Each p As PointF In {New PointF(40, 10), New PointF(20 + 1.5, 10)}
+                Dim farbe As Color = bild.GetPixel(CInt(x2screen(p.X)), CInt(y2screen(p.Y)))
+                Assert.True(farbe.B > farbe.R + 40, farbe.ToString)
+            Next
+        End Using
         Dim ziel As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".nc")
         Dim gesehen As List(Of String) = dialoge_schliessen(Sub() fenster.mnu_save_cnc.PerformClick(), speichern_unter(ziel))
 
@@ -323,6 +331,41 @@ Public Class ProgrammTests
         CType(standardinstanz("dialog_vorschau"), Form).Close()
         tools.s(enumerationen.te.spitzenwinkel, winkel)
         Assert.Matches("Z-(9\.9|10\.0)\d\d\s", text)
+    End Sub
+
+    ''' <summary>
+    ''' Text: Textknopf, Klick an die Stelle, Text tippen und OK schreiben ihn in der eingebauten
+    ''' Gravurschrift als Gravuren (I aus drei Strichen, O ein Zug); die Vorschau fräst sie in der
+    ''' Gravurtiefe des Textes.
+    ''' </summary>
+    <Fact>
+    Public Sub text_aus_dem_hauptfenster()
+        Dim fenster As mainwindow = fenster_mit_bahnen()
+        Dim vorher As Integer = objekte.items.Count
+        klicken(fenster.btn_text)
+        klick(fenster, 40, 10)
+        Dim dialog As dialog_text = CType(standardinstanz("dialog_text"), dialog_text)
+        Assert.True(dialog.Visible)
+        dialog.edt_text.Text = "IO"
+        klicken(dialog.btn_ok)
+        modus_objekte = e_objektmodus.none
+
+        Dim text = objekte.items.Skip(vorher).ToList
+        Assert.Equal(4, text.Count)
+        Assert.All(text, Sub(i)
+                             Assert.Equal(enumerationen.kt.gravur, CType(i.typ, enumerationen.kt))
+                             Assert.False(i.temporary)
+                         End Sub)
+        Assert.Contains(aktuellertext, objekte.texte)
+        ' Das O beginnt hinter dem I und ist so hoch wie der Text.
+        Dim o As minmax = text(3).get_area()
+        Assert.True(o.min.x > text(0).get_area().max.x)
+        Assert.Equal(aktuellertext.schrifthöhe, CSng(o.Delta.y), 3)
+
+        dialoge_schliessen(Sub() klicken(fenster.btn_preview))
+        Dim programm As String = System.IO.File.ReadAllText(arbeitsprogramm())
+        CType(standardinstanz("dialog_vorschau"), Form).Close()
+        Assert.Matches("G01 Z-1\.000", programm)
     End Sub
 
     <Fact>
