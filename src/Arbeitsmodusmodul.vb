@@ -10,14 +10,10 @@ Public Module Arbeitsmodusmodul
     Public Enum am
         none
         selektieren
-        teil
-        loch
-        insel
         island
         outside
         inside
         engraving
-        gravur
         carve
         text
         text_border
@@ -31,9 +27,6 @@ Public Module Arbeitsmodusmodul
         lead_in
         tab
         overcut
-        verschieben
-        drehen
-        kacheln
         transform_move
         transform_rotate
         transform_flip_h
@@ -46,10 +39,21 @@ Public Module Arbeitsmodusmodul
         stl_select_area
         stl_deselect_area
         cnc_einmessen
-        anbinden
-        anfahrpunkt
-        startpunkt
-        eckenfreifräsen
+        ''' <summary>
+        ''' The older dialogs' names of the same modes: same values, so a click in either runs the
+        ''' same case.
+        ''' </summary>
+        teil = outside
+        loch = inside
+        insel = island
+        gravur = engraving
+        verschieben = transform_move
+        drehen = transform_rotate
+        kacheln = transform_tile
+        anbinden = tab
+        anfahrpunkt = lead_in
+        startpunkt = start
+        eckenfreifräsen = overcut
     End Enum
 
     Public arbeitsmodus As am = am.none

@@ -137,8 +137,8 @@ Public Class ProgrammTests
     End Sub
 
     ''' <summary>
-    ''' Öffnet Quadrat und Kreis als DXF und legt mit den Werkzeugknöpfen eine Außenkontur um das
-    ''' Quadrat und eine Bohrung in den Kreismittelpunkt.
+    ''' Öffnet Quadrat und Kreis als DXF, klickt im Außenkonturmodus, den das Öffnen setzt, auf das
+    ''' Quadrat und legt mit dem Bohrknopf eine Bohrung in den Kreismittelpunkt.
     ''' </summary>
     Private Function fenster_mit_bahnen() As mainwindow
         Dim fenster As mainwindow = starten()
@@ -157,7 +157,7 @@ Public Class ProgrammTests
         While fenster.blockiert AndAlso Now < bis
             Application.DoEvents()
         End While
-        klicken(fenster.btn_outside)
+        ' Nach dem Öffnen steht die Zeichnung im Außenkonturmodus (class_dxf.import: am.teil).
         klicken(fenster.btn_auto)
         klick(fenster, 20, 10)
         klicken(fenster.btn_drill)
@@ -366,6 +366,68 @@ Public Class ProgrammTests
         Dim programm As String = System.IO.File.ReadAllText(arbeitsprogramm())
         CType(standardinstanz("dialog_vorschau"), Form).Close()
         Assert.Matches("G01 Z-1\.000", programm)
+    End Sub
+
+    ''' <summary>
+    ''' Bild: ein dunkles Feld im hellen Bild wird gerastert; die Vorschau schreibt das Programm des
+    ''' Halftoners (mit einem 90°-Stichel statt des flachen Fräsers, wie die Abfrage vorschlägt).
+    ''' </summary>
+    <Fact>
+    Public Sub bild_programm_aus_dem_hauptfenster()
+        Dim fenster As mainwindow = starten()
+        gestartet = fenster
+        Dim name As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".png")
+        Using b As New Bitmap(40, 40)
+            Using g As Graphics = Graphics.FromImage(b)
+                g.Clear(Color.White)
+                g.FillRectangle(Brushes.Black, 10, 10, 20, 20)
+            End Using
+            b.Save(name, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        dialoge_schliessen(Sub() fenster.open_file(name))
+        System.IO.File.Delete(name)
+        Assert.Equal(progmode.PIC, m_modus.modus)
+
+        Dim winkel As Single = tools.g(enumerationen.te.spitzenwinkel, -1)
+        dialoge_schliessen(Sub() klicken(fenster.btn_preview))
+        tools.s(enumerationen.te.spitzenwinkel, winkel)
+        Dim text As String = System.IO.File.ReadAllText(arbeitsprogramm())
+        CType(standardinstanz("dialog_vorschau"), Form).Close()
+        Assert.Matches("G01 .*Z-\d", text)
+        Assert.True(System.Text.RegularExpressions.Regex.Matches(text, "(?m)^G01 ").Count > 100)
+    End Sub
+
+    ''' <summary>
+    ''' Eigenschaften der Außenkontur: "Anbinden" und ein Klick auf die Bahn setzen einen Haltesteg,
+    ''' "Startpunkt" und ein Klick den Start; das Programm hebt am Steg an und beginnt am Start.
+    ''' </summary>
+    Private Function vorschau(ByVal fenster As mainwindow) As String
+        dialoge_schliessen(Sub() klicken(fenster.btn_preview))
+        vorschau = System.IO.File.ReadAllText(arbeitsprogramm())
+        CType(standardinstanz("dialog_vorschau"), Form).Close()
+    End Function
+
+    <Fact>
+    Public Sub haltesteg_und_startpunkt_aus_dem_eigenschaftendialog()
+        Dim fenster As mainwindow = fenster_mit_bahnen()
+        Dim kontur As class_items = objekte.items(0)
+        objekte.unselect_all()
+        kontur.selected = True
+        Dim eigenschaften As dialog_properties = CType(standardinstanz("dialog_properties"), dialog_properties)
+
+        aufrufen(eigenschaften.btn_anbinden, "OnClick", EventArgs.Empty)
+        klick(fenster, 21.5, 10)
+        Assert.Equal(1, kontur.anbindungen.Count)
+        ' Der Steg (Länge und Fräser 3 mm) bleibt stehen: vor ihm hoch auf die Oberfläche, dahinter wieder hinab.
+        Assert.Matches("G01 Y7\.750\s+G00 Z0\.000\s+G01 Y12\.250\s+G00 Z-", vorschau(fenster))
+
+        ' Ein Startpunkt ersetzt die Stege (die Vorschau hat die Auswahl aufgehoben).
+        kontur.selected = True
+        aufrufen(eigenschaften.btn_startpunkt, "OnClick", EventArgs.Empty)
+        klick(fenster, 10, -1.5)
+        Assert.True(kontur.has_startpunkt)
+        Assert.Empty(kontur.anbindungen.Skip(1))
+        Assert.Matches("G00 Z5\.000\s+G00 X(9\.99|10\.00)0 Y-1\.500\s+G00 Z0\.500\s+G01 Z-1\.000", vorschau(fenster))
     End Sub
 
     <Fact>
