@@ -498,6 +498,7 @@ Partial Public Class mainwindow
             Case "order"
                 If check_objekte() Then
                     arbeitsmodusstarten(am.order)
+                    dialog_reihenfolge.anzeigen(Me)
                 End If
 
             Case "zoom in"

@@ -430,6 +430,29 @@ Public Class ProgrammTests
         Assert.Matches("G00 Z5\.000\s+G00 X(9\.99|10\.00)0 Y-1\.500\s+G00 Z0\.500\s+G01 Z-1\.000", vorschau(fenster))
     End Sub
 
+    ''' <summary>
+    ''' Bearbeiten › Reihenfolge: der Dialog erscheint, Klicks erst auf die Außenkontur, dann auf die
+    ''' Bohrung legen die Reihenfolge fest, OK gibt den Auswahlmodus frei; das Programm fräst die
+    ''' Kontur vor der Bohrung (ohne Vorgabe kämen die Löcher zuerst).
+    ''' </summary>
+    <Fact>
+    Public Sub reihenfolge_aus_dem_hauptfenster()
+        Dim fenster As mainwindow = fenster_mit_bahnen()
+        dialoge_schliessen(Sub() fenster.mnu_order.PerformClick())
+        Dim dialog As dialog_reihenfolge = CType(standardinstanz("dialog_reihenfolge"), dialog_reihenfolge)
+        Assert.True(dialog.Visible)
+        Assert.Equal(Arbeitsmodusmodul.am.order, Arbeitsmodusmodul.arbeitsmodus)
+        klick(fenster, 21.5, 10)
+        klick(fenster, 40, 10)
+        Assert.Equal({1, 2}, objekte.items.Select(Function(i) i.reihenfolge).ToArray)
+        aufrufen(dialog.btn_ok, "OnClick", EventArgs.Empty)
+        Assert.False(Arbeitsmodusmodul.am_blockieren)
+        Assert.Equal(Arbeitsmodusmodul.am.selektieren, Arbeitsmodusmodul.arbeitsmodus)
+
+        Dim text As String = vorschau(fenster)
+        Assert.True(text.IndexOf("X21.500") < text.IndexOf("X40.000 Y10.000"))
+    End Sub
+
     <Fact>
     Public Sub voreinstellung_aus_der_liste_formatiert_das_programm()
         Dim fenster As mainwindow = fenster_mit_bahnen()
