@@ -168,8 +168,8 @@ Public Class ProgrammTests
         Return fenster
     End Function
 
-    ''' <summary>Antwortet dem Speichern-Dialog von Mono: Dateiname eintragen, "Save" drücken.</summary>
-    Private Function speichern_unter(ByVal ziel As String) As Action(Of Form)
+    ''' <summary>Antwortet dem Dateidialog von Mono: Dateiname eintragen, "Save" (oder knopf) drücken.</summary>
+    Private Function datei_im_dialog(ByVal ziel As String, Optional ByVal knopf As String = "Save") As Action(Of Form)
         Return Sub(d)
                    If d.GetType.Name <> "DialogForm" Then Exit Sub
                    Dim alle As New List(Of Control)
@@ -182,7 +182,7 @@ Public Class ProgrammTests
                              End Sub
                    sammeln(d)
                    alle.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = ziel
-                   alle.OfType(Of Button).First(Function(c) c.Text = "Save").PerformClick()
+                   alle.OfType(Of Button).First(Function(c) c.Text = knopf).PerformClick()
                End Sub
     End Function
 
@@ -198,7 +198,7 @@ Public Class ProgrammTests
             Next
         End Using
         Dim ziel As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".nc")
-        Dim gesehen As List(Of String) = dialoge_schliessen(Sub() fenster.mnu_save_cnc.PerformClick(), speichern_unter(ziel))
+        Dim gesehen As List(Of String) = dialoge_schliessen(Sub() fenster.mnu_save_cnc.PerformClick(), datei_im_dialog(ziel))
 
         Assert.Contains("DialogForm", gesehen)
         Dim text As String = System.IO.File.ReadAllText(ziel)
@@ -291,7 +291,7 @@ Public Class ProgrammTests
         Dim daten As dialog_3d_3 = CType(standardinstanz("dialog_3d_3"), dialog_3d_3)
         Assert.True(daten.Visible)
         daten.ud_zustellung.value = 1
-        Dim gesehen As List(Of String) = dialoge_schliessen(Sub() aufrufen(daten.nrm_weiter, "OnClick", EventArgs.Empty), speichern_unter(ziel))
+        Dim gesehen As List(Of String) = dialoge_schliessen(Sub() aufrufen(daten.nrm_weiter, "OnClick", EventArgs.Empty), datei_im_dialog(ziel))
 
         Assert.Contains("DialogForm", gesehen)
         Dim text As String = System.IO.File.ReadAllText(ziel)
@@ -451,6 +451,35 @@ Public Class ProgrammTests
 
         Dim text As String = vorschau(fenster)
         Assert.True(text.IndexOf("X21.500") < text.IndexOf("X40.000 Y10.000"))
+    End Sub
+
+    ''' <summary>
+    ''' Postprozessor im Hauptfenster: Starttext, G01-Befehl und "Bögen verwenden" auf den
+    ''' Einstellungsseiten formatieren das Programm; als .pp gespeichert und wieder geöffnet, stehen
+    ''' die Felder wieder so.
+    ''' </summary>
+    <Fact>
+    Public Sub postprozessor_felder_und_datei_im_hauptfenster()
+        Dim fenster As mainwindow = fenster_mit_bahnen()
+        Dim gesichert As String = System.IO.Path.GetTempFileName()
+        pp.save(gesichert)
+        fenster.edt_program_start.Text = "(HALLO)"
+        fenster.edt_cmd_g01.Text = "G1"
+        fenster.chk_use_arcs.checked = False
+        Dim text As String = vorschau(fenster)
+        Assert.StartsWith("(HALLO)", text)
+        Assert.Matches("(?m)^G1 X", text)
+        Assert.DoesNotMatch("G0[23]", text)
+
+        Dim datei As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".pp")
+        dialoge_schliessen(Sub() klicken(fenster.btn_pp_save), datei_im_dialog(datei))
+        fenster.edt_program_start.Text = "(ANDERS)"
+        dialoge_schliessen(Sub() klicken(fenster.btn_pp_open), datei_im_dialog(datei, "Open"))
+        Dim gelesen As String = fenster.edt_program_start.Text
+        pp.open(gesichert)
+        System.IO.File.Delete(gesichert)
+        System.IO.File.Delete(datei)
+        Assert.Equal("(HALLO)", gelesen)
     End Sub
 
     <Fact>
