@@ -482,6 +482,62 @@ Public Class ProgrammTests
         Assert.Equal("(HALLO)", gelesen)
     End Sub
 
+    ''' <summary>
+    ''' Tasche mit Insel: Innenkontur auf dem großen Quadrat, Außenkontur auf dem kleinen darin; die
+    ''' Eigenschaften ("Insel") machen das kleine zur Insel und räumen das große aus. Das Programm
+    ''' räumt die Tasche, ohne in die Insel zu fahren.
+    ''' </summary>
+    <Fact>
+    Public Sub tasche_mit_insel_aus_dem_eigenschaftendialog()
+        Dim fenster As mainwindow = starten()
+        gestartet = fenster
+        Dim name As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".dxf")
+        Dim linien As New List(Of String) From {"0", "SECTION", "2", "ENTITIES"}
+        For Each q As String() In {New String() {"0", "40"}, New String() {"15", "25"}}
+            Dim a As String = q(0), b As String = q(1)
+            For Each l As String() In {New String() {a, a, b, a}, New String() {b, a, b, b}, New String() {b, b, a, b}, New String() {a, b, a, a}}
+                linien.AddRange({"0", "LINE", "8", "0", "10", l(0), "20", l(1), "11", l(2), "21", l(3)})
+            Next
+        Next
+        linien.AddRange({"0", "ENDSEC", "0", "EOF"})
+        System.IO.File.WriteAllText(name, String.Join(vbLf, linien))
+        dialoge_schliessen(Sub() fenster.open_file(name))
+        System.IO.File.Delete(name)
+        Dim bis As Date = Now.AddSeconds(10)
+        While fenster.blockiert AndAlso Now < bis
+            Application.DoEvents()
+        End While
+        klicken(fenster.btn_auto)
+        klick(fenster, 25, 20)
+        klicken(fenster.btn_inside)
+        klick(fenster, 40, 20)
+        modus_objekte = e_objektmodus.none
+        Assert.Equal({enumerationen.kt.teil, enumerationen.kt.loch}, objekte.items.Select(Function(i) CType(i.typ, enumerationen.kt)).ToArray)
+
+        objekte.unselect_all()
+        objekte.items(1).selected = True
+        aufrufen(CType(standardinstanz("dialog_properties"), dialog_properties).btn_insel, "OnClick", EventArgs.Empty)
+        Assert.True(objekte.items(1).räumen)
+        Assert.Equal({0}, objekte.items(1).inseln.ToArray)
+
+        ' Die Bahnen (X und Y gelten weiter, bis sie sich ändern) reichen von Rand zu Rand der Tasche
+        ' und bleiben einen Fräserradius vor der Insel.
+        Dim x, y As Double
+        Dim xs As New List(Of Double)
+        For Each zeile As String In vorschau(fenster).Split({vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries)
+            For Each m As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(zeile, "([XY])(-?[\d.]+)")
+                Dim wert As Double = Double.Parse(m.Groups(2).Value, Globalization.CultureInfo.InvariantCulture)
+                If m.Groups(1).Value = "X" Then x = wert Else y = wert
+            Next
+            If Not zeile.StartsWith("G01") Then Continue For
+            xs.Add(x)
+            Dim dx As Double = Math.Max(Math.Max(15 - x, x - 25), 0), dy As Double = Math.Max(Math.Max(15 - y, y - 25), 0)
+            Assert.True(Math.Sqrt(dx * dx + dy * dy) > 1.45, zeile)
+        Next
+        Assert.InRange(xs.Min, 1.4, 2.1)
+        Assert.InRange(xs.Max, 37.9, 38.6)
+    End Sub
+
     <Fact>
     Public Sub voreinstellung_aus_der_liste_formatiert_das_programm()
         Dim fenster As mainwindow = fenster_mit_bahnen()
