@@ -74,4 +74,22 @@ Friend Module Hauptfenster
         Return gesehen
     End Function
 
+    ''' <summary>Antwortet dem Dateidialog von Mono: Dateiname eintragen, "Save" (oder knopf) drücken.</summary>
+    Public Function datei_im_dialog(ByVal ziel As String, Optional ByVal knopf As String = "Save") As Action(Of Form)
+        Return Sub(d)
+                   If d.GetType.Name <> "DialogForm" Then Exit Sub
+                   Dim alle As New List(Of Control)
+                   Dim sammeln As Action(Of Control) = Nothing
+                   sammeln = Sub(c)
+                                 alle.Add(c)
+                                 For Each k As Control In c.Controls
+                                     sammeln(k)
+                                 Next
+                             End Sub
+                   sammeln(d)
+                   alle.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = ziel
+                   alle.OfType(Of Button).First(Function(c) c.Text = knopf).PerformClick()
+               End Sub
+    End Function
+
 End Module

@@ -20,11 +20,11 @@ Public Class ImportTests
     End Function
 
     ''' <summary>
-    ''' Datei › Öffnen nach der Dateiauswahl: open_file des gestarteten Hauptfensters.
+    ''' Datei › Öffnen im gestarteten Hauptfenster, die Datei im Dateidialog gewählt.
     ''' </summary>
     Private Function oeffnen(ByVal name As String) As List(Of String)
         Dim fenster As mainwindow = starten()
-        Return dialoge_schliessen(Sub() fenster.open_file(name))
+        Return dialoge_schliessen(Sub() fenster.mnu_open.PerformClick(), datei_im_dialog(name, "Open"))
     End Function
 
     <Fact>
