@@ -96,13 +96,43 @@ Public Module Arbeitsmodusmodul
         If zurücksetzen Then
             tk.clear()
             punktsammler.reset()
-            Erzeugungsmodus = erzeugungsmodus_von(modus_objekte)
         End If
+        untermodi_setzen(modus)
+        If zurücksetzen Then Erzeugungsmodus = erzeugungsmodus_von(modus_objekte)
         arbeitsmodus = modus
         konturtyp = konturtyp_von(modus, konturtyp)
         If modus = am.order Then am_blockieren = True
         Return True
     End Function
+
+    ''' <summary>
+    ''' The choices a working mode offers (their buttons show while they are not none) start at their
+    ''' first one, the others are off: automatic or manual creation for the contour modes, the side
+    ''' for engravings, point capture for the point modes, text and manual creation.
+    ''' </summary>
+    Private Sub untermodi_setzen(ByVal modus As am)
+        If modus <> am.text Then
+            modus_text = e_textmodus.none
+        ElseIf modus_text = e_textmodus.none Then
+            modus_text = e_textmodus.rectangular
+        End If
+        If modus = am.outside OrElse modus = am.inside OrElse modus = am.engraving OrElse modus = am.carve OrElse modus_text = e_textmodus.shape Then
+            If modus_objekte = e_objektmodus.none Then modus_objekte = e_objektmodus.auto
+        Else
+            modus_objekte = e_objektmodus.none
+        End If
+        If modus <> am.engraving Then
+            modus_gravur = e_gravurmodus.none
+        ElseIf modus_gravur = e_gravurmodus.none Then
+            modus_gravur = e_gravurmodus.direct
+        End If
+        Select Case modus
+            Case am.drill, am.circular_pocket, am.thread, am.code, am.zero, am.text
+                If punktsammler.modus = enumerationen.pm.none Then punktsammler.modus = enumerationen.pm.auto
+            Case Else
+                If modus_objekte = e_objektmodus.manual Then punktsammler.modus = enumerationen.pm.auto
+        End Select
+    End Sub
 
     ''' <summary>
     ''' The older creation mode the clicks use (objekte.click) for the creation buttons' mode:

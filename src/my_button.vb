@@ -85,10 +85,11 @@ Public Class my_button
     End Sub
 
     ''' <summary>
-    ''' The button is active when its _controltag is the status's name; "none" hides it.
+    ''' The button is active when its _controltag names the status's value (an enum value may have
+    ''' several names, e.g. am.teil and am.outside); "none" hides it.
     ''' </summary>
     Public Overrides Sub upd(ByVal status As [Enum])
-        aktiv = (_controltag = status.ToString)
+        aktiv = [Enum].IsDefined(status.GetType, _controltag) AndAlso status.Equals([Enum].Parse(status.GetType, _controltag))
         ' The dock point for a group lies 5 pixels right of the active button at mid-height.
         If aktiv Then andockposition = punkt_create(Me.Location.X + Me.Width + 5, Me.Location.Y + Me.Height / 2, 0, 0)
         Me.Visible = (status.ToString <> "none")

@@ -157,11 +157,14 @@ Public Class ProgrammTests
         While fenster.blockiert AndAlso Now < bis
             Application.DoEvents()
         End While
-        ' Nach dem Öffnen steht die Zeichnung im Außenkonturmodus (class_dxf.import: am.teil).
-        klicken(fenster.btn_auto)
+        ' Nach dem Öffnen steht die Zeichnung im Außenkonturmodus (class_dxf.import: am.teil), mit
+        ' automatischer Erzeugung; der Bohrmodus fängt Punkte automatisch. Beide zeigen ihre Knöpfe.
+        Assert.True(fenster.btn_auto.Visible AndAlso fenster.btn_auto.aktiv)
+        Assert.True(fenster.btn_outside.aktiv)
         klick(fenster, 20, 10)
         klicken(fenster.btn_drill)
-        klicken(fenster.btn_point_auto)
+        Assert.True(fenster.btn_point_auto.Visible AndAlso fenster.btn_point_auto.aktiv)
+        Assert.False(fenster.btn_auto.Visible)
         klick(fenster, 40, 10)
         modus_objekte = e_objektmodus.none
         Assert.Equal({enumerationen.kt.teil, enumerationen.kt.bohrung}, objekte.items.Select(Function(i) CType(i.typ, enumerationen.kt)).ToArray)
@@ -300,7 +303,6 @@ Public Class ProgrammTests
         Dim winkel As Single = tools.g(enumerationen.te.spitzenwinkel, -1)
         tools.s(enumerationen.te.spitzenwinkel, 90)
         klicken(fenster.btn_carve)
-        klicken(fenster.btn_auto)
         klick(fenster, 20, 10)
         modus_objekte = e_objektmodus.none
         Dim carves As List(Of class_items) = objekte.items.Where(Function(i) i.typ = enumerationen.kt.vcarve).ToList
@@ -490,7 +492,6 @@ Public Class ProgrammTests
         While fenster.blockiert AndAlso Now < bis
             Application.DoEvents()
         End While
-        klicken(fenster.btn_auto)
         klick(fenster, 25, 20)
         klicken(fenster.btn_inside)
         klick(fenster, 40, 20)

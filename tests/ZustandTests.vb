@@ -35,8 +35,9 @@ Public Class ZustandTests
         Arbeitsmodusmodul.arbeitsmodus_setzen(Arbeitsmodusmodul.am.inside, False)
         Assert.Equal(enumerationen.em.add_punkte, Arbeitsmodusmodul.Erzeugungsmodus)
 
+        ' Der neu begonnene Konturmodus erzeugt automatisch, bis ein Knopf anderes wählt.
         Arbeitsmodusmodul.arbeitsmodus_setzen(Arbeitsmodusmodul.am.outside, True)
-        Assert.Equal(enumerationen.em.none, Arbeitsmodusmodul.Erzeugungsmodus)
+        Assert.Equal(enumerationen.em.auto, Arbeitsmodusmodul.Erzeugungsmodus)
         Assert.Equal(0, modul_mainwindow.tk.count)
     End Sub
 
