@@ -630,10 +630,16 @@ weitery2:
 
 	''' <summary>
 	''' Wie get_randpixelliste, aber über das ganze Bild (2 Pixel Abstand zum Bildrand für follow):
-	''' 0-Pixel mit einem 255-Nachbarn werden mit 128 markiert und zurückgegeben.
+	''' 0-Pixel mit einem 255-Nachbarn werden mit 128 markiert und zurückgegeben. Graue Pixel (die
+	''' geglättete Kante einer Schrift) zählen vorher bis zur Hälfte als 0, darüber als 255.
 	''' </summary>
 	Public Function get_räumrandpixelliste() As List(Of punktstruktur)
 		Dim result As New List(Of punktstruktur)
+		For x As Integer = 0 To lx - 1
+			For y As Integer = 0 To ly - 1
+				bmp(x)(y) = If(bmp(x)(y) < 128, CByte(0), CByte(255))
+			Next
+		Next
 		For x As Integer = 2 To lx - 3
 			For y As Integer = 2 To ly - 3
 				If randpixel(x, y) Then

@@ -522,6 +522,28 @@ Public Class ProgrammTests
         Assert.InRange(xs.Max, 37.9, 38.6)
     End Sub
 
+    ''' <summary>
+    ''' Eine TrueType-Schrift (etwa aus einer Projektdatei) wird nachgezeichnet: das A gibt seinen
+    ''' Umriss und das Dreieck darin.
+    ''' </summary>
+    <Fact>
+    Public Sub truetype_schrift_wird_nachgezeichnet()
+        starten()
+        Dim vorher As Integer = objekte.items.Count
+        Dim text As New c_text(New c_kontur(punkt_create(0, 0)))
+        text.schriftart = "Liberation Sans"
+        text.schrifthöhe = 20
+        text.update("A")
+        Dim a = objekte.items.Skip(vorher).ToList
+        objekte.delete_temporary()
+
+        Assert.Equal(2, a.Count)
+        Dim umriss As minmax = a(0).get_area(), dreieck As minmax = a(1).get_area()
+        ' Großbuchstaben sind etwa drei Viertel der Schrifthöhe hoch (mindestens 20 Fräserdurchmesser).
+        Assert.InRange(umriss.Delta.y / text.schrifthöhe, 0.6, 0.85)
+        Assert.True(dreieck.min.x > umriss.min.x AndAlso dreieck.max.x < umriss.max.x AndAlso dreieck.max.y < umriss.max.y)
+    End Sub
+
     <Fact>
     Public Sub voreinstellung_aus_der_liste_formatiert_das_programm()
         Dim fenster As mainwindow = fenster_mit_bahnen()
