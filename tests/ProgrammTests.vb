@@ -162,7 +162,8 @@ Public Class ProgrammTests
         Assert.True(fenster.btn_auto.Visible AndAlso fenster.btn_auto.aktiv)
         Assert.True(fenster.btn_outside.aktiv)
         klick(fenster, 20, 10)
-        klicken(fenster.btn_drill)
+        klicken(fenster.btn_group_drill)
+        Assert.True(fenster.btn_drill.Visible AndAlso fenster.btn_drill.aktiv)
         Assert.True(fenster.btn_point_auto.Visible AndAlso fenster.btn_point_auto.aktiv)
         Assert.False(fenster.btn_auto.Visible)
         klick(fenster, 40, 10)
@@ -354,8 +355,9 @@ Public Class ProgrammTests
     End Sub
 
     ''' <summary>
-    ''' Bild: ein dunkles Feld im hellen Bild wird gerastert; die Vorschau schreibt das Programm des
-    ''' Halftoners (mit einem 90°-Stichel statt des flachen Fräsers, wie die Abfrage vorschlägt).
+    ''' Bild: ein dunkles Feld im hellen Bild wird gerastert; Datei › CNC-Programm speichern schreibt
+    ''' das Programm des Halftoners (mit einem 90°-Stichel statt des flachen Fräsers, wie die Abfrage
+    ''' vorschlägt).
     ''' </summary>
     <Fact>
     Public Sub bild_programm_aus_dem_hauptfenster()
@@ -374,10 +376,12 @@ Public Class ProgrammTests
         Assert.Equal(progmode.PIC, m_modus.modus)
 
         Dim winkel As Single = tools.g(enumerationen.te.spitzenwinkel, -1)
-        dialoge_schliessen(Sub() klicken(fenster.btn_preview))
+        Dim ziel As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".nc")
+        Assert.True(fenster.mnu_save_cnc.Available)
+        dialoge_schliessen(Sub() fenster.mnu_save_cnc.PerformClick(), datei_im_dialog(ziel))
         tools.s(enumerationen.te.spitzenwinkel, winkel)
-        Dim text As String = System.IO.File.ReadAllText(arbeitsprogramm())
-        CType(standardinstanz("dialog_vorschau"), Form).Close()
+        Dim text As String = System.IO.File.ReadAllText(ziel)
+        System.IO.File.Delete(ziel)
         Assert.Matches("G01 .*Z-\d", text)
         Assert.True(System.Text.RegularExpressions.Regex.Matches(text, "(?m)^G01 ").Count > 100)
     End Sub
