@@ -4,6 +4,10 @@
 ''' </summary>
 Public Class dialog_threads
 
+    Private Sub dialog_threads_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        If lst_threads.selected_index = -1 Then update_listen()
+    End Sub
+
     ''' <summary>
     ''' Lists the threads of gewindeliste; an empty list is read from the thread file first.
     ''' </summary>

@@ -187,6 +187,12 @@ Partial Public Class mainwindow
             Else
                 dialog_transforms.Hide()
             End If
+            ' Thread mode makes the thread chosen in its dialog.
+            If arbeitsmodus = am.thread Then
+                dialog_threads.anzeigen(Me)
+            Else
+                dialog_threads.Hide()
+            End If
 
             btn_complete.Visible = ((arbeitsmodus = am.engraving OrElse arbeitsmodus = am.carve _
                                      OrElse arbeitsmodus = am.text) _

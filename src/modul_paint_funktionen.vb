@@ -74,7 +74,8 @@ Public Module modul_paint_funktionen
         Select Case item.typ
             Case enumerationen.kt.bohrung, enumerationen.kt.kreistasche, enumerationen.kt.thread, enumerationen.kt.halt
                 If item.typ = enumerationen.kt.kreistasche Then werkzeug = item.durchmesser
-                If item.typ = enumerationen.kt.thread Then werkzeug = item.gewinde.nenndurchmesser
+                ' A new thread item gets its thread right after it is made (and painted).
+                If item.typ = enumerationen.kt.thread AndAlso item.gewinde IsNot Nothing Then werkzeug = item.gewinde.nenndurchmesser
                 drawkreis_zoomed(g, New SolidBrush(stift.Color), item.original.first, werkzeug / 2)
             Case enumerationen.kt.vcarve
                 item.original.paint(g, createpen(0, item), New SolidBrush(stift.Color))

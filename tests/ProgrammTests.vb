@@ -228,16 +228,17 @@ Public Class ProgrammTests
     End Sub
 
     ''' <summary>
-    ''' Gewindefräsen: der Gewindeknopf und ein Klick in den Kreismittelpunkt legen ein M10 an; die
-    ''' Vorschau ordnet es ein und fräst es als Schraubenlinie (G03, Rechtsgewinde) im Loch.
+    ''' Gewindefräsen: der Gewindeknopf zeigt den Gewindedialog; M10 darin und ein Klick in den
+    ''' Kreismittelpunkt legen ein M10 an; die Vorschau ordnet es ein und fräst es als Schraubenlinie
+    ''' (G03, Rechtsgewinde) im Loch.
     ''' </summary>
     <Fact>
     Public Sub gewinde_aus_dem_hauptfenster()
         Dim fenster As mainwindow = fenster_mit_bahnen()
         klicken(fenster.btn_thread)
         Dim gewinde As dialog_threads = CType(standardinstanz("dialog_threads"), dialog_threads)
-        gewinde.update_listen()
-        gewinde.set_fields(gewindeliste.First(Function(g) g.name = "M10"))
+        Assert.True(gewinde.Visible)
+        gewinde.lst_threads.set_str_tag("M10")
         klick(fenster, 40, 10)
         modus_objekte = e_objektmodus.none
         Assert.Equal(enumerationen.kt.thread, CType(objekte.items.Last.typ, enumerationen.kt))
@@ -408,7 +409,8 @@ Public Class ProgrammTests
         klick(fenster, 21.5, 10)
         Assert.Equal(1, kontur.anbindungen.Count)
         ' Der Steg (Länge und Fräser 3 mm) bleibt stehen: vor ihm hoch auf die Oberfläche, dahinter wieder hinab.
-        Assert.Matches("G01 Y7\.750\s+G00 Z0\.000\s+G01 Y12\.250\s+G00 Z-", vorschau(fenster))
+        ' (in der Fräsrichtung der Einstellungen, Gleich- oder Gegenlauf)
+        Assert.Matches("G01 Y(7\.750\s+G00 Z0\.000\s+G01 Y12\.250|12\.250\s+G00 Z0\.000\s+G01 Y7\.750)\s+G00 Z-", vorschau(fenster))
 
         ' Ein Startpunkt ersetzt die Stege (die Vorschau hat die Auswahl aufgehoben).
         kontur.selected = True
