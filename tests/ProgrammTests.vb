@@ -238,7 +238,7 @@ Public Class ProgrammTests
         klicken(fenster.btn_thread)
         Dim gewinde As dialog_threads = CType(standardinstanz("dialog_threads"), dialog_threads)
         Assert.True(gewinde.Visible)
-        gewinde.lst_threads.set_str_tag("M10")
+        gewinde.lst_threads.auswahl(gewindeliste.FindIndex(Function(g) g.name = "M10"))
         klick(fenster, 40, 10)
         modus_objekte = e_objektmodus.none
         Assert.Equal(enumerationen.kt.thread, CType(objekte.items.Last.typ, enumerationen.kt))
