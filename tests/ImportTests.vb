@@ -200,6 +200,35 @@ Public Class ImportTests
         System.IO.File.Delete(name)
     End Sub
 
+    ''' <summary>
+    ''' Projekt fräsen: das Projekt wird gespeichert, das Programm geht in die Steuerung und das
+    ''' Fenster in den CNC-Modus; "Zurück" öffnet das Projekt wieder mit seinen Werkzeugwegen.
+    ''' </summary>
+    <Fact>
+    Public Sub projekt_fraesen_und_zurueck()
+        controller.shutdown("")
+        controller.port = ControllerStandIn.port
+        controller.enabled = True
+        controller.init()
+        Dim fenster As mainwindow = starten()
+        oeffnen(datei("svg", "<svg xmlns=""http://www.w3.org/2000/svg""><path d=""M 0 0 L 20 0 L 20 20""/></svg>"))
+        tk = New c_kontur
+        tk.add(punkt_create(0, 0), False)
+        tk.add(punkt_create(20, 0), False)
+        fräsobjekte.new_fräsobjekt(enumerationen.kt.gravur)
+
+        dialoge_schliessen(Sub() fenster.mnu_machine.PerformClick())
+        Assert.Equal(progmode.CNC, m_modus.modus)
+        Assert.True(fenster.mnu_machine_return.Available)
+        Assert.True(controller.nc_data.Count > 0)
+
+        dialoge_schliessen(Sub() fenster.mnu_machine_return.PerformClick())
+        Assert.Equal(progmode.DXF, m_modus.modus)
+        Assert.Equal(1, fräsobjekte.items.Count)
+        Assert.Equal(2, dxf.z_lines)
+        controller.shutdown("")
+    End Sub
+
     <Fact>
     Public Sub leere_projektdatei_wird_abgewiesen()
         Dim name As String = datei("e8", "")
