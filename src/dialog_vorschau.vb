@@ -6,6 +6,8 @@ Public Class dialog_vorschau : Inherits my_dialog
         ud_position.value = gcode.fräsprogrammlänge
 
         Show()
+        ' A hidden preview shown again loads no more: the timer that lets the drawing paint starts here too.
+        update_timer.Enabled = True
         Location = mainwindow.btn_select.PointToScreen(New Point(mainwindow.btn_select.ClientRectangle.Right + 15, mainwindow.btn_select.ClientRectangle.Top + 15))
     End Sub
 

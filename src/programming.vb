@@ -30,7 +30,8 @@ Public Module programming
             progs_created += 1
         End If
 
-        gcode.programmieren(dateiname, show_vorschau)
+        ' The machine takes the program without a simulation (which would keep the drawing unpainted).
+        gcode.programmieren(dateiname, show_vorschau AndAlso Not maschine)
 
         If maschine Then
             controller.open(dateiname)

@@ -219,6 +219,7 @@ Public Class ImportTests
 
         dialoge_schliessen(Sub() fenster.mnu_machine.PerformClick())
         Assert.Equal(progmode.CNC, m_modus.modus)
+        Assert.False(scr.suppress_paint)
         Assert.True(fenster.mnu_machine_return.Available)
         Assert.True(controller.nc_data.Count > 0)
 

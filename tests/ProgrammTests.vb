@@ -550,6 +550,20 @@ Public Class ProgrammTests
         Assert.True(dreieck.min.x > umriss.min.x AndAlso dreieck.max.x < umriss.max.x AndAlso dreieck.max.y < umriss.max.y)
     End Sub
 
+    ''' <summary>
+    ''' Eine zweite Vorschau, nachdem ein Werkzeugknopf die erste beiseitegelegt hat, zeichnet wieder.
+    ''' </summary>
+    <Fact>
+    Public Sub zweite_vorschau_zeichnet_wieder()
+        Dim fenster As mainwindow = fenster_mit_bahnen()
+        For Each i As Integer In {1, 2}
+            dialoge_schliessen(Sub() klicken(fenster.btn_preview))
+            warten(1000)
+            Assert.False(scr.suppress_paint)
+            klicken(fenster.btn_outside)
+        Next
+    End Sub
+
     <Fact>
     Public Sub voreinstellung_aus_der_liste_formatiert_das_programm()
         Dim fenster As mainwindow = fenster_mit_bahnen()
