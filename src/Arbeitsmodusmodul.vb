@@ -108,7 +108,8 @@ Public Module Arbeitsmodusmodul
     ''' <summary>
     ''' The choices a working mode offers (their buttons show while they are not none) start at their
     ''' first one, the others are off: automatic or manual creation for the contour modes, the side
-    ''' for engravings, point capture for the point modes, text and manual creation.
+    ''' for engravings, point capture for the point modes, text and manual creation, toolpath or
+    ''' drawing for selecting and transforming.
     ''' </summary>
     Private Sub untermodi_setzen(ByVal modus As am)
         If modus <> am.text Then
@@ -131,6 +132,13 @@ Public Module Arbeitsmodusmodul
                 If punktsammler.modus = enumerationen.pm.none Then punktsammler.modus = enumerationen.pm.auto
             Case Else
                 If modus_objekte = e_objektmodus.manual Then punktsammler.modus = enumerationen.pm.auto
+        End Select
+        Select Case modus
+            Case am.selektieren, am.transform_move, am.transform_rotate, am.transform_flip_h, am.transform_flip_v,
+                 am.transform_scale, am.transform_align, am.transform_tile, am.transform_stamp
+                If m_transform.modus_selektion = m_transform.e_selektionsmodus.none Then m_transform.modus_selektion = m_transform.e_selektionsmodus.toolpath
+            Case Else
+                m_transform.modus_selektion = m_transform.e_selektionsmodus.none
         End Select
     End Sub
 

@@ -133,9 +133,10 @@ Public Class DialogTests
     <Fact>
     Public Sub Transformdialog_verschiebt_die_Auswahl()
         Dim fenster As mainwindow = quadrat_markiert()
-        m_transform.modus_selektion = m_transform.e_selektionsmodus.toolpath
-        ' The move button as a mouse click releases it; the mode shows the transform dialog.
+        ' The move button as a mouse click releases it; the mode shows the transform dialog and
+        ' offers the toolpath selection first.
         klicken(fenster.btn_transform_move)
+        Assert.True(fenster.btn_toolpath.Visible AndAlso fenster.btn_toolpath.aktiv)
         Dim dlg As dialog_transforms = CType(standardinstanz("dialog_transforms"), dialog_transforms)
         Assert.True(dlg.Visible)
 
