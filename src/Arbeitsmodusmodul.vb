@@ -109,7 +109,7 @@ Public Module Arbeitsmodusmodul
     ''' The choices a working mode offers (their buttons show while they are not none) start at their
     ''' first one, the others are off: automatic or manual creation for the contour modes, the side
     ''' for engravings, point capture for the point modes, text and manual creation, toolpath or
-    ''' drawing for selecting and transforming.
+    ''' drawing for selecting and transforming, the centre for aligning.
     ''' </summary>
     Private Sub untermodi_setzen(ByVal modus As am)
         If modus <> am.text Then
@@ -140,6 +140,11 @@ Public Module Arbeitsmodusmodul
             Case Else
                 m_transform.modus_selektion = m_transform.e_selektionsmodus.none
         End Select
+        If modus <> am.transform_align Then
+            modus_align = e_alignmodus.none
+        ElseIf modus_align = e_alignmodus.none Then
+            modus_align = e_alignmodus.mm
+        End If
     End Sub
 
     ''' <summary>

@@ -151,6 +151,16 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub Ausrichten_bietet_die_Lagen_an()
+        Dim fenster As mainwindow = quadrat_markiert()
+        klicken(fenster.btn_transform_align)
+        Assert.True(fenster.btn_align_mm.Visible AndAlso fenster.btn_align_mm.aktiv)
+        Assert.True(fenster.btn_align_lo.Visible)
+        fenster.modus_start(progmode.DXF)
+        Assert.False(fenster.btn_align_mm.Visible)
+    End Sub
+
+    <Fact>
     Public Sub Werkzeugliste_findet_Werkzeuge_ueber_die_Guid_und_sortiert()
         Dim liste As New class_tools
         Dim a As New c_toolitem
