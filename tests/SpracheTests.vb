@@ -19,6 +19,9 @@ Public Class SpracheTests
         Assert.Equal(de.tabelle.Count, en.tabelle.Count)
         Assert.Equal("Registrieren", de.translate("mnu_register"))
         Assert.Equal("Register", en.translate("mnu_register"))
+        ' Die Wertabfragen des Programms haben ihren Text.
+        Assert.Equal("Werkstückdicke", de.translate("f_werkstückdicke"))
+        Assert.Equal("Diameter", en.translate("f_durchmesser"))
     End Sub
 
     <Fact>
