@@ -112,40 +112,31 @@ Public Module Arbeitsmodusmodul
     ''' drawing for selecting and transforming, the centre for aligning.
     ''' </summary>
     Private Sub untermodi_setzen(ByVal modus As am)
-        If modus <> am.text Then
-            modus_text = e_textmodus.none
-        ElseIf modus_text = e_textmodus.none Then
-            modus_text = e_textmodus.rectangular
-        End If
-        If modus = am.outside OrElse modus = am.inside OrElse modus = am.engraving OrElse modus = am.carve OrElse modus_text = e_textmodus.shape Then
-            If modus_objekte = e_objektmodus.none Then modus_objekte = e_objektmodus.auto
-        Else
-            modus_objekte = e_objektmodus.none
-        End If
-        If modus <> am.engraving Then
-            modus_gravur = e_gravurmodus.none
-        ElseIf modus_gravur = e_gravurmodus.none Then
-            modus_gravur = e_gravurmodus.direct
-        End If
+        Dim auswahl As Boolean = {am.selektieren, am.transform_move, am.transform_rotate, am.transform_flip_h, am.transform_flip_v,
+                                  am.transform_scale, am.transform_align, am.transform_tile, am.transform_stamp}.Contains(modus)
+        modus_text = wahl(modus = am.text, modus_text, e_textmodus.rectangular)
+        modus_objekte = wahl(modus = am.outside OrElse modus = am.inside OrElse modus = am.engraving OrElse modus = am.carve OrElse
+                             modus_text = e_textmodus.shape, modus_objekte, e_objektmodus.auto)
+        modus_gravur = wahl(modus = am.engraving, modus_gravur, e_gravurmodus.direct)
+        m_transform.modus_selektion = wahl(auswahl, m_transform.modus_selektion, m_transform.e_selektionsmodus.toolpath)
+        modus_align = wahl(modus = am.transform_align, modus_align, e_alignmodus.mm)
         Select Case modus
             Case am.drill, am.circular_pocket, am.thread, am.code, am.zero, am.text
                 If punktsammler.modus = enumerationen.pm.none Then punktsammler.modus = enumerationen.pm.auto
             Case Else
                 If modus_objekte = e_objektmodus.manual Then punktsammler.modus = enumerationen.pm.auto
         End Select
-        Select Case modus
-            Case am.selektieren, am.transform_move, am.transform_rotate, am.transform_flip_h, am.transform_flip_v,
-                 am.transform_scale, am.transform_align, am.transform_tile, am.transform_stamp
-                If m_transform.modus_selektion = m_transform.e_selektionsmodus.none Then m_transform.modus_selektion = m_transform.e_selektionsmodus.toolpath
-            Case Else
-                m_transform.modus_selektion = m_transform.e_selektionsmodus.none
-        End Select
-        If modus <> am.transform_align Then
-            modus_align = e_alignmodus.none
-        ElseIf modus_align = e_alignmodus.none Then
-            modus_align = e_alignmodus.mm
-        End If
     End Sub
+
+    ''' <summary>
+    ''' A choice the mode offers keeps its value, or takes erste while it is none; a choice the mode
+    ''' does not offer is none (the first member, 0, of each of these enums).
+    ''' </summary>
+    Private Function wahl(Of T As Structure)(ByVal angeboten As Boolean, ByVal wert As T, ByVal erste As T) As T
+        If Not angeboten Then Return Nothing
+        If wert.Equals(CType(Nothing, T)) Then Return erste
+        Return wert
+    End Function
 
     ''' <summary>
     ''' The older creation mode the clicks use (objekte.click) for the creation buttons' mode:

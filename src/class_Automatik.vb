@@ -10,26 +10,11 @@ Public Class class_Automatik
                     If abstand_2d(punkt, tk.first) > abstand_2d(punkt, tk.last) Then tk = tk.umdrehen
                 End If
                 fräsobjekte.new_fräsobjekt(konturtyp, 0)
-            Case kt.teil, kt.loch
-                ' Parts and holes must close within 0.1. Otherwise a hint is shown and no object
-                ' is created.
+            Case kt.teil, kt.loch, kt.vcarve
+                ' Parts, holes and carved areas must close within 0.1. Otherwise a hint is shown and
+                ' no object is created.
                 If tk.geschlossen(0.1) Then
-                    fräsobjekte.new_fräsobjekt(konturtyp, 0)
-                Else
-                    hinweisbox("hw_sackgasse", strlist(sprache.translate("kt_" & konturtyp.ToString, Nothing, True, True), "", ""))
-                End If
-            Case kt.vcarve
-                ' The area inside the closed contour is carved like a letter: its centre lines
-                ' (vcarve, radius per point) become the items. The search runs on the left of a
-                ' counter-clockwise contour.
-                If tk.geschlossen(0.1) Then
-                    Dim v As New vcarve
-                    v.add_kontur(If(tk.uhrzeigersinn, tk.umdrehen, tk), kt.loch)
-                    v.start_vcarve()
-                    For Each k As c_kontur In v.items
-                        tk = k
-                        fräsobjekte.new_fräsobjekt(konturtyp, 0)
-                    Next
+                    If konturtyp = kt.vcarve Then carve() Else fräsobjekte.new_fräsobjekt(konturtyp, 0)
                 Else
                     hinweisbox("hw_sackgasse", strlist(sprache.translate("kt_" & konturtyp.ToString, Nothing, True, True), "", ""))
                 End If
@@ -37,6 +22,20 @@ Public Class class_Automatik
 
         ' The traced contour is discarded in every case once it has been handed over.
         tk.clear()
+    End Sub
+
+    ''' <summary>
+    ''' The area inside the closed contour tk is carved like a letter: its centre lines (vcarve,
+    ''' radius per point) become the items. The search runs on the left of a counter-clockwise contour.
+    ''' </summary>
+    Private Sub carve()
+        Dim v As New vcarve
+        v.add_kontur(If(tk.uhrzeigersinn, tk.umdrehen, tk), kt.loch)
+        v.start_vcarve()
+        For Each k As c_kontur In v.items
+            tk = k
+            fräsobjekte.new_fräsobjekt(kt.vcarve, 0)
+        Next
     End Sub
 
     ''' <summary>

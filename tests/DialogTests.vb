@@ -56,12 +56,7 @@ Public Class DialogTests
     Private Function quadrat_markiert() As mainwindow
         Dim fenster As mainwindow = starten()
         fenster.modus_start(progmode.DXF)
-        dxf = New c_dxf
-        dxf.reset()
-        dxf.add_line(0, 0, 20, 0)
-        dxf.add_line(20, 0, 20, 20)
-        dxf.add_line(20, 20, 0, 20)
-        dxf.add_line(0, 20, 0, 0)
+        quadrat_zeichnen()
         fräsobjekte = New c_fraesobjekte
         tk = New c_kontur
         For Each p As punktstruktur In {punkt_create(0, 0), punkt_create(20, 0), punkt_create(20, 20), punkt_create(0, 20), punkt_create(0, 0)}

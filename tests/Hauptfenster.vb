@@ -92,4 +92,14 @@ Friend Module Hauptfenster
                End Sub
     End Function
 
+    ''' <summary>Eine neue Zeichnung: das Quadrat 0..20 aus vier Linien.</summary>
+    Public Sub quadrat_zeichnen()
+        dxf = New c_dxf
+        dxf.reset()
+        dxf.add_line(0, 0, 20, 0)
+        dxf.add_line(20, 0, 20, 20)
+        dxf.add_line(20, 20, 0, 20)
+        dxf.add_line(0, 20, 0, 0)
+    End Sub
+
 End Module

@@ -20,6 +20,16 @@ Public Class ImportTests
     End Function
 
     ''' <summary>
+    ''' Die Steuerung neu mit dem Stand-in verbunden, wie die Steuerungstests beginnen.
+    ''' </summary>
+    Private Sub steuerung_verbinden()
+        controller.shutdown("")
+        controller.port = ControllerStandIn.port
+        controller.enabled = True
+        controller.init()
+    End Sub
+
+    ''' <summary>
     ''' Datei › Öffnen im gestarteten Hauptfenster, die Datei im Dateidialog gewählt.
     ''' </summary>
     Private Function oeffnen(ByVal name As String) As List(Of String)
@@ -126,10 +136,7 @@ Public Class ImportTests
 
     <Fact>
     Public Sub nc_programm_in_die_programmliste()
-        controller.shutdown("")
-        controller.port = ControllerStandIn.port
-        controller.enabled = True
-        controller.init()
+        steuerung_verbinden()
         Dim name As String = datei("nc", "G0 X0 Y0 Z5" & vbLf & "G1 X10 Y5 Z0 F100" & vbLf & "M30" & vbLf)
         oeffnen(name)
 
@@ -206,10 +213,7 @@ Public Class ImportTests
     ''' </summary>
     <Fact>
     Public Sub projekt_fraesen_und_zurueck()
-        controller.shutdown("")
-        controller.port = ControllerStandIn.port
-        controller.enabled = True
-        controller.init()
+        steuerung_verbinden()
         Dim fenster As mainwindow = starten()
         oeffnen(datei("svg", "<svg xmlns=""http://www.w3.org/2000/svg""><path d=""M 0 0 L 20 0 L 20 20""/></svg>"))
         tk = New c_kontur

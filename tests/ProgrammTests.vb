@@ -15,12 +15,7 @@ Public Class ProgrammTests
     End Sub
 
     Private Sub zeichnung()
-        dxf = New c_dxf
-        dxf.reset()
-        dxf.add_line(0, 0, 20, 0)
-        dxf.add_line(20, 0, 20, 20)
-        dxf.add_line(20, 20, 0, 20)
-        dxf.add_line(0, 20, 0, 0)
+        quadrat_zeichnen()
         dxf.create_kreissegment(40, 10, 5, 0, 360, 0)
         fräsobjekte = New c_fraesobjekte
         If tools.tools.Count = 0 Then tools.init_tool_list()
@@ -137,26 +132,33 @@ Public Class ProgrammTests
     End Sub
 
     ''' <summary>
+    ''' Öffnet die DXF-Zeilen als Datei im Hauptfenster; die Zeichnung nimmt erst nach dem
+    ''' Blockier-Timer wieder Klicks an.
+    ''' </summary>
+    Private Sub dxf_oeffnen(ByVal fenster As mainwindow, ByVal zeilen As IEnumerable(Of String))
+        Dim name As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".dxf")
+        System.IO.File.WriteAllText(name, String.Join(vbLf, zeilen))
+        dialoge_schliessen(Sub() fenster.open_file(name))
+        System.IO.File.Delete(name)
+        Dim bis As Date = Now.AddSeconds(10)
+        While fenster.blockiert AndAlso Now < bis
+            Application.DoEvents()
+        End While
+    End Sub
+
+    ''' <summary>
     ''' Öffnet Quadrat und Kreis als DXF, klickt im Außenkonturmodus, den das Öffnen setzt, auf das
     ''' Quadrat und legt mit dem Bohrknopf eine Bohrung in den Kreismittelpunkt.
     ''' </summary>
     Private Function fenster_mit_bahnen() As mainwindow
         Dim fenster As mainwindow = starten()
         gestartet = fenster
-        Dim name As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".dxf")
-        System.IO.File.WriteAllText(name, String.Join(vbLf, {"0", "SECTION", "2", "ENTITIES",
+        dxf_oeffnen(fenster, {"0", "SECTION", "2", "ENTITIES",
             "0", "LINE", "8", "0", "10", "0", "20", "0", "11", "20", "21", "0",
             "0", "LINE", "8", "0", "10", "20", "20", "0", "11", "20", "21", "20",
             "0", "LINE", "8", "0", "10", "20", "20", "20", "11", "0", "21", "20",
             "0", "LINE", "8", "0", "10", "0", "20", "20", "11", "0", "21", "0",
-            "0", "CIRCLE", "8", "0", "10", "40", "20", "10", "40", "5", "0", "ENDSEC", "0", "EOF"}))
-        dialoge_schliessen(Sub() fenster.open_file(name))
-        System.IO.File.Delete(name)
-        ' Nach dem Öffnen nimmt die Zeichnung erst nach dem Blockier-Timer wieder Klicks an.
-        Dim bis As Date = Now.AddSeconds(10)
-        While fenster.blockiert AndAlso Now < bis
-            Application.DoEvents()
-        End While
+            "0", "CIRCLE", "8", "0", "10", "40", "20", "10", "40", "5", "0", "ENDSEC", "0", "EOF"})
         ' Nach dem Öffnen steht die Zeichnung im Außenkonturmodus (class_dxf.import: am.teil), mit
         ' automatischer Erzeugung; der Bohrmodus fängt Punkte automatisch. Beide zeigen ihre Knöpfe.
         Assert.True(fenster.btn_auto.Visible AndAlso fenster.btn_auto.aktiv)
@@ -244,9 +246,7 @@ Public Class ProgrammTests
         Assert.Equal(enumerationen.kt.thread, CType(objekte.items.Last.typ, enumerationen.kt))
         Assert.Equal(20.0!, objekte.items.Last.tiefe)
 
-        dialoge_schliessen(Sub() klicken(fenster.btn_preview))
-        Dim text As String = System.IO.File.ReadAllText(arbeitsprogramm())
-        CType(standardinstanz("dialog_vorschau"), Form).Close()
+        Dim text As String = vorschau(fenster)
 
         Dim x As String = System.Text.RegularExpressions.Regex.Escape((45 - tools.g(enumerationen.te.radius, objekte.items.Last.werkzeug)).ToString("0.000", Globalization.CultureInfo.InvariantCulture))
         ' Unten (Gewindetiefe 19) hinaus auf den Radius, dann eine Steigung (1,5) je Umlauf nach oben.
@@ -313,9 +313,7 @@ Public Class ProgrammTests
         Assert.InRange(mitte.r, 9.8, 10.2)
         Assert.InRange(mitte.x, 9.5, 10.5)
 
-        dialoge_schliessen(Sub() klicken(fenster.btn_preview))
-        Dim text As String = System.IO.File.ReadAllText(arbeitsprogramm())
-        CType(standardinstanz("dialog_vorschau"), Form).Close()
+        Dim text As String = vorschau(fenster)
         tools.s(enumerationen.te.spitzenwinkel, winkel)
         Assert.Matches("Z-(9\.9|10\.0)\d\d\s", text)
     End Sub
@@ -349,9 +347,7 @@ Public Class ProgrammTests
         Assert.True(o.min.x > text(0).get_area().max.x)
         Assert.Equal(aktuellertext.schrifthöhe, CSng(o.Delta.y), 3)
 
-        dialoge_schliessen(Sub() klicken(fenster.btn_preview))
-        Dim programm As String = System.IO.File.ReadAllText(arbeitsprogramm())
-        CType(standardinstanz("dialog_vorschau"), Form).Close()
+        Dim programm As String = vorschau(fenster)
         Assert.Matches("G01 Z-1\.000", programm)
     End Sub
 
@@ -482,7 +478,6 @@ Public Class ProgrammTests
     Public Sub tasche_mit_insel_aus_dem_eigenschaftendialog()
         Dim fenster As mainwindow = starten()
         gestartet = fenster
-        Dim name As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".dxf")
         Dim linien As New List(Of String) From {"0", "SECTION", "2", "ENTITIES"}
         For Each q As String() In {New String() {"0", "40"}, New String() {"15", "25"}}
             Dim a As String = q(0), b As String = q(1)
@@ -491,13 +486,7 @@ Public Class ProgrammTests
             Next
         Next
         linien.AddRange({"0", "ENDSEC", "0", "EOF"})
-        System.IO.File.WriteAllText(name, String.Join(vbLf, linien))
-        dialoge_schliessen(Sub() fenster.open_file(name))
-        System.IO.File.Delete(name)
-        Dim bis As Date = Now.AddSeconds(10)
-        While fenster.blockiert AndAlso Now < bis
-            Application.DoEvents()
-        End While
+        dxf_oeffnen(fenster, linien)
         klick(fenster, 25, 20)
         klicken(fenster.btn_inside)
         klick(fenster, 40, 20)
