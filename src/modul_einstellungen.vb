@@ -41,6 +41,13 @@ Module modul_einstellungen
         io(r, w, kreisauflösung)
         ' The controller's port, position, feed, speed and keys.
         If w IsNot Nothing Then controller.write(w) Else controller.read(r)
+        ' The chosen language and base language (lst_language, lst_baselanguage, dialog_preset).
+        io(r, w, sprachcode)
+        io(r, w, basissprachcode)
+        If r IsNot Nothing Then
+            If sprachcode <> "" Then sprache = New c_sprache(sprachcode)
+            basissprache = New c_sprache(basissprachcode)
+        End If
         Return True
     End Function
 

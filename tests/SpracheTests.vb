@@ -73,6 +73,23 @@ Public Class SpracheTests
     End Sub
 
     <Fact>
+    Public Sub Gewaehlte_Sprache_bleibt_nach_Neustart()
+        Dim fenster As mainwindow = starten()
+        threadsafe_message = "" : infobox_close()
+        waehlen(fenster, "en")
+        fenster.Close()
+        sprache = New c_sprache("de")
+        Try
+            fenster = starten(True)
+            Assert.Equal("en", sprache.code)
+            Assert.Equal("Register", fenster.mnu_register.Text)
+        Finally
+            waehlen(fenster, "de")
+            einstellungen_speichern(f_e)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Bearbeiteter_Eintrag_gespeichert_und_gelesen()
         ' The translation editor: an entry edited and saved with OK shows at once in the main window
         ' and is read back from the user's language file.
