@@ -599,38 +599,45 @@ Public Class class_dxf
         Next i
     End Function
 
+    ''' <summary>
+    ''' A layer cleared in the layer list (bit 0 of its flag) is not drawn while it is cleared.
+    ''' </summary>
+    Function layer_ausgeblendet(ByVal layer As Integer) As Boolean
+        Return bitset(CByte(layers(layer).flag), 0)
+    End Function
+
     Sub paint(ByVal e As Graphics)
         If dxf_ausgeblendet Then Exit Sub
         If scr.zoom < 50.0# Then
             For i As Integer = 0 To z_lines - 1
-                If lines(i).paint Then
+                If lines(i).paint AndAlso Not layer_ausgeblendet(lines(i).layer) Then
                     drawline(e, Pens.Black, lines(i).p1, lines(i).p2)
                 End If
             Next i
             For Each ellipse As class_ellipse In ellipsen
-                If ellipse.d > 0.0# Then
+                If ellipse.d > 0.0# AndAlso Not layer_ausgeblendet(ellipse.layer) Then
                     draw_dxf_bogen(e, Pens.Black, ellipse)
                 End If
             Next
         Else
             For i As Integer = 0 To z_lines - 1
-                drawline(e, Pens.Black, lines(i).p1, lines(i).p2)
+                If Not layer_ausgeblendet(lines(i).layer) Then drawline(e, Pens.Black, lines(i).p1, lines(i).p2)
             Next i
         End If
 
         For i As Integer = 0 To z_lines - 1
-            If lines(i).markiert Then drawline(e, Pens.Blue, lines(i).p1, lines(i).p2)
+            If lines(i).markiert AndAlso Not layer_ausgeblendet(lines(i).layer) Then drawline(e, Pens.Blue, lines(i).p1, lines(i).p2)
         Next i
 
         If punktsammler.modus = pm.konturpunkt OrElse punktsammler.modus = pm.dreipunkt Then
             For z As Integer = 0 To z_lines - 1
-                If bildschirmabstand(abstand_3d(lines(z).p1, lines(z).p2)) > 15.0# Then
+                If bildschirmabstand(abstand_3d(lines(z).p1, lines(z).p2)) > 15.0# AndAlso Not layer_ausgeblendet(lines(z).layer) Then
                     drawloch(e, Pens.Black, lines(z).p1, 4)
                     drawloch(e, Pens.Black, lines(z).p2, 4)
                 End If
             Next
             For Each this As class_ellipse In ellipsen
-                If this.mittelpunkt Then
+                If this.mittelpunkt AndAlso Not layer_ausgeblendet(this.layer) Then
                     drawkreuz(e, Pens.Black, this.p, 3)
                 End If
             Next
@@ -994,6 +1001,7 @@ weiter:
             .ea = endwinkel
             .hash = hash
             .block = current_block
+            .layer = layer
             If rx = ry Then
                 .d = rx * 2
                 If abs(endwinkel - startwinkel) > 359.9 Then
@@ -1117,6 +1125,7 @@ weiter:
             linie.objekt = objektnummer
         End If
         linie.block = current_block
+        linie.layer = layer
         linie.paint = paint
 
         lines(z_lines) = linie

@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Layer list of the drawing (dxf.layers): a layer whose box is cleared is frozen (bit 0 of its
-''' flag), as a frozen layer of a DXF file is, so the next import of the drawing leaves it out.
+''' flag), as a frozen layer of a DXF file is: the drawing leaves its lines out while it is
+''' cleared, and the next import of the drawing leaves it out.
 ''' </summary>
 Public Class dialog_layers
 
@@ -33,6 +34,7 @@ Public Class dialog_layers
                 Dim l As class_dxf.layerstruct = dxf.layers(i)
                 If chk_layer_visible.checked Then l.flag = l.flag And Not 1 Else l.flag = l.flag Or 1
                 dxf.layers(i) = l
+                neuzeichnen()
             Case "ok" : Me.Hide()
         End Select
     End Sub
