@@ -18,6 +18,7 @@ Public Module modul_paint_funktionen
     ''' </summary>
     Public verbindungspen As New Pen(Color.Gray, 1) With {.DashStyle = Drawing2D.DashStyle.Dash}
     Public redthickpen As New Pen(Color.Red, 3)
+    Public rohmaterialpen As New Pen(Color.Green, 2)
 
     ''' <summary>
     ''' Asks the drawing area to paint again. With timeout the paint waits for the next idle
@@ -51,6 +52,7 @@ Public Module modul_paint_funktionen
             Case progmode.PIC
                 If halftoner IsNot Nothing Then halftoner.paint(g)
             Case Else
+                paint_rohmaterial(g)
                 dxf.paint(g)
                 For Each item As c_item In fräsobjekte.items
                     paint_item(g, item)
@@ -230,6 +232,15 @@ Public Module modul_paint_funktionen
     Public Sub paint_wegmessung(ByVal g As Graphics)
         drawline(g, Pens.Black, maus.p1, maus.p2)
         drawstring(g, font_9_bold, Brushes.Black, Format(abstand_2d(maus.p1, maus.p2), "0.00"), maus.p2, 5)
+    End Sub
+
+    ''' <summary>
+    ''' The work area (Ansicht › Arbeitsbereich): the raw material from the origin to
+    ''' scr.rohmaterial, once it has a size.
+    ''' </summary>
+    Public Sub paint_rohmaterial(ByVal g As Graphics)
+        If scr.rohmaterial.x <= 0 OrElse scr.rohmaterial.y <= 0 Then Exit Sub
+        drawrectangle(g, rohmaterialpen, punkt_create(0.0#), scr.rohmaterial)
     End Sub
 
     ''' <summary>
