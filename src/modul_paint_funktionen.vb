@@ -61,6 +61,7 @@ Public Module modul_paint_funktionen
                 fräsobjekte.paint_tempkontur(g)
                 punktsammler.paint(g)
                 abschneider.paint(g)
+                If scr.measure Then paint_wegmessung(g)
         End Select
         paint_overlay(g)
     End Sub
@@ -226,8 +227,8 @@ Public Module modul_paint_funktionen
     End Function
 
     ''' <summary>
-    ''' Measured distance in the simulation: the line from the mouse-down point to the mouse and
-    ''' its length.
+    ''' Measured distance (middle button held) in the drawing and the simulation: the line from the
+    ''' mouse-down point to the mouse and its length.
     ''' </summary>
     Public Sub paint_wegmessung(ByVal g As Graphics)
         drawline(g, Pens.Black, maus.p1, maus.p2)
