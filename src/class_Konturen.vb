@@ -457,9 +457,18 @@ Public Class class_konturen
             drawkreis(g, b, punkte(i), punkte(i).r * scr.zoom)
         Next
 
-        For i = 0 To count - 2
-            drawline(g, p, punkte(i), punkte(i + 1))
+        ' One line through the points, each at least drawline's two pixels from the last one taken:
+        ' a round path of many shorter segments is drawn too, and a see-through pen is not laid
+        ' over itself at every joint.
+        Dim linie As New List(Of Drawing.PointF)
+        Dim von As Integer = 0
+        For i = 0 To count - 1
+            If i = 0 OrElse do_paint(punkte(von), punkte(i)) Then
+                linie.Add(New Drawing.PointF(x2screen(punkte(i).x), y2screen(punkte(i).y)))
+                von = i
+            End If
         Next
+        If linie.Count > 1 Then g.DrawLines(p, linie.ToArray)
     End Sub
 
 

@@ -214,6 +214,7 @@ Public Module modul_paint_funktionen
         Dim p As New Pen(farbe, CSng(Math.Max(1, breite * scr.zoom)))
         p.StartCap = Drawing2D.LineCap.Round
         p.EndCap = Drawing2D.LineCap.Round
+        p.LineJoin = Drawing2D.LineJoin.Round
         Return p
     End Function
 
