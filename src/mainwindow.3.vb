@@ -423,7 +423,7 @@ Partial Public Class mainwindow
         freigeben()
 
         ' The build number is shown with three decimals, e.g. 11.245.
-        Me.Text = "Calleza Version " & Format(c_build, "0.000") & " " & str_von(dateiname, "\", False)
+        Me.Text = "Calleza Version " & Format(c_build, "0.000") & " " & System.IO.Path.GetFileName(dateiname.Replace("\", "/"))
     End Sub
 
     Sub save()
