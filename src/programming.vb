@@ -31,7 +31,11 @@ Public Module programming
         End If
 
         ' The machine takes the program without a simulation (which would keep the drawing unpainted).
+        Dim bild As Boolean = modus = progmode.PIC
         gcode.programmieren(dateiname, show_vorschau AndAlso Not maschine)
+        ' g_code ends a program without a preview in DXF mode; the picture stays shown, so its mode
+        ' stays for the next program.
+        If bild AndAlso modus = progmode.DXF Then modus = progmode.PIC
 
         If maschine Then
             controller.open(dateiname)

@@ -376,8 +376,12 @@ Public Class ProgrammTests
         Dim ziel As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".nc")
         Assert.True(fenster.mnu_save_cnc.Available)
         dialoge_schliessen(Sub() fenster.mnu_save_cnc.PerformClick(), datei_im_dialog(ziel))
-        tools.s(enumerationen.te.spitzenwinkel, winkel)
         Dim text As String = System.IO.File.ReadAllText(ziel)
+        ' Das Bild bleibt gezeigt: ein zweites Speichern schreibt dasselbe Programm.
+        System.IO.File.Delete(ziel)
+        dialoge_schliessen(Sub() fenster.mnu_save_cnc.PerformClick(), datei_im_dialog(ziel))
+        tools.s(enumerationen.te.spitzenwinkel, winkel)
+        Assert.Equal(text, System.IO.File.ReadAllText(ziel))
         System.IO.File.Delete(ziel)
         Assert.Matches("G01 .*Z-\d", text)
         Assert.True(System.Text.RegularExpressions.Regex.Matches(text, "(?m)^G01 ").Count > 100)
