@@ -79,6 +79,11 @@ Partial Public Class dialog_controllereinstellungen
 			lst_ports.add(portname, 0, "")
 		Next
 		lst_ports.Text = controller.port
+		' The boards under the names lst_controller_changed looks up.
+		lst_controller.clear()
+		For Each h As c_Hardwareinfo In New c_Hardwareliste().Items
+			lst_controller.add(iftrue(computer_deutsch(), h.Name_DE, h.Name_EN), h, "", CInt(h.Firmware))
+		Next
 		For i = 0 To 19
 			Controls.Find("edt_key_" & Format(i, "00"), True)(0).Text = controller.tasten(i).ToString
 		Next
