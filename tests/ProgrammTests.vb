@@ -371,6 +371,7 @@ Public Class ProgrammTests
         dialoge_schliessen(Sub() fenster.open_file(name))
         System.IO.File.Delete(name)
         Assert.Equal(progmode.PIC, m_modus.modus)
+        Assert.EndsWith(" " & System.IO.Path.GetFileName(name), fenster.Text)
 
         Dim winkel As Single = tools.g(enumerationen.te.spitzenwinkel, -1)
         Dim ziel As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".nc")
