@@ -139,7 +139,7 @@ Public Class class_textobjekt
     ''' <summary>
     ''' Übernimmt den Text und schreibt ihn mit der Schrift neu als temporäre Fräsobjekte: Basispunkt
     ''' ist der erste Punkt der Kontur, eine Kontur aus mehreren Punkten gibt die Zeilenbreite vor
-    ''' (ihre Länge, wie c_arranger).
+    ''' (ihre Länge, wie c_arranger), und die Zeile läuft an ihr entlang.
     ''' </summary>
     Public Sub update(ByVal text As String)
         Me.text = text

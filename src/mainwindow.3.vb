@@ -293,6 +293,7 @@ Partial Public Class mainwindow
             punktsammler.modus = pm.none
             konturtyp = kt.engraving
         End If
+        Erzeugungsmodus = erzeugungsmodus_von(modus_objekte)
         update_steuerelemente()
     End Sub
 

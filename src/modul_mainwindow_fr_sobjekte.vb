@@ -111,6 +111,13 @@ Public Class class_fräsobjekte
 
         If tk.count = 0 Then Exit Sub
 
+        ' Shape text: the traced line becomes the line of a new text, and the text dialog opens for it.
+        If Arbeitsmodusmodul.arbeitsmodus = Arbeitsmodusmodul.am.text AndAlso modus_text = e_textmodus.shape AndAlso typ = enumerationen.kt.gravur Then
+            dialog_text.start(New c_text(tk.copy))
+            tk.clear()
+            Exit Sub
+        End If
+
         ' For closed types the last traced point, which closes onto the start, is dropped so the
         ' start point is not stored twice.
         If typ = enumerationen.kt.loch OrElse typ = enumerationen.kt.teil Then

@@ -311,7 +311,17 @@ Public Class schriftklasse
 
         For I As Integer = 0 To text.Length - 1
             zeichen = Asc(text.Chars(I))
-            schreiben(zeichen, stuct_punkt.punkt_create(x, y, 0, 0), höhe, frästiefe, Nothing, zerlegen)
+            If textobjekt.kontur.count > 1 Then
+                ' Along a contour the character stands at length x of it, turned to that segment
+                ' (past the ends the line runs on straight). schreiben adds basispunkt, the
+                ' contour's first point, after turning.
+                Dim ip As class_konturen.interpolationsstruct = textobjekt.kontur.interpolieren(Math.Min(x, textobjekt.kontur.länge * 0.9999F))
+                Dim p1 As stuct_punkt.punktstruktur = textobjekt.kontur.punkte(ip.index), p2 As stuct_punkt.punktstruktur = textobjekt.kontur.punkte(ip.index + 1)
+                Dim a As stuct_punkt.punktstruktur = punkt_minus(punkt_interpolate_position(p1, p2, x - ip.position), textobjekt.basispunkt)
+                schreiben(zeichen, punkt_plus(a, 0, y, 0), höhe, frästiefe, New stuct_punkt.rotationsmatrix(linienwinkel(p1, p2), a), zerlegen)
+            Else
+                schreiben(zeichen, stuct_punkt.punkt_create(x, y, 0, 0), höhe, frästiefe, Nothing, zerlegen)
+            End If
             If I < text.Length - 1 Then
                 x += kerning(text.Chars(I), text.Chars(I + 1)) * höhe + ldelta
             End If

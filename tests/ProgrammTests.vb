@@ -352,6 +352,35 @@ Public Class ProgrammTests
     End Sub
 
     ''' <summary>
+    ''' Text an einer Kontur: Textknopf, Form, Klick auf die gezeichnete Linie (ein L, 200 lang und
+    ''' 200 hoch) macht sie zur Zeile des Textes; der Text läuft die Linie entlang, um die Ecke und
+    ''' daran hinauf, statt geradeaus weiter.
+    ''' </summary>
+    <Fact>
+    Public Sub text_laeuft_an_der_kontur_entlang()
+        Dim fenster As mainwindow = starten()
+        gestartet = fenster
+        dxf_oeffnen(fenster, {"0", "SECTION", "2", "ENTITIES",
+            "0", "LINE", "8", "0", "10", "0", "20", "0", "11", "200", "21", "0",
+            "0", "LINE", "8", "0", "10", "200", "20", "0", "11", "200", "21", "200", "0", "ENDSEC", "0", "EOF"})
+        Dim vorher As Integer = objekte.items.Count
+        klicken(fenster.btn_text)
+        klicken(fenster.btn_shape)
+        klick(fenster, 50, 0)
+        Dim dialog As dialog_text = CType(standardinstanz("dialog_text"), dialog_text)
+        Assert.True(dialog.Visible)
+        dialog.edt_text.Text = "TEXT AN DER KANTE"
+        klicken(dialog.btn_ok)
+        modus_objekte = e_objektmodus.none
+
+        Assert.True(schrift.measurestring(aktuellertext.text, aktuellertext.schrifthöhe) > 250)
+        Dim punkte = objekte.items.Skip(vorher).SelectMany(Function(i) i.original.punkte.Take(i.original.count)).ToList
+        ' Nur die Letter an der Ecke ragt über sie hinaus, um weniger als ihre Breite.
+        Assert.All(punkte, Sub(p) Assert.True(p.x < 200 + aktuellertext.schrifthöhe AndAlso p.y > -0.1, p.x & " " & p.y))
+        Assert.Contains(punkte, Function(p) p.y > 50)
+    End Sub
+
+    ''' <summary>
     ''' Bild: ein dunkles Feld im hellen Bild wird gerastert; Datei › CNC-Programm speichern schreibt
     ''' das Programm des Halftoners (mit einem 90°-Stichel statt des flachen Fräsers, wie die Abfrage
     ''' vorschlägt).
