@@ -139,13 +139,15 @@ Public Class class_textobjekt
     ''' <summary>
     ''' Übernimmt den Text und schreibt ihn mit der Schrift neu als temporäre Fräsobjekte: Basispunkt
     ''' ist der erste Punkt der Kontur, eine Kontur aus mehreren Punkten gibt die Zeilenbreite vor
-    ''' (ihre Länge, wie c_arranger), und die Zeile läuft an ihr entlang.
+    ''' (ihre Länge, wie c_arranger), und die Zeile läuft an ihr entlang. check_schrift ersetzt
+    ''' schrift bei der ersten Verwendung einer TrueType-Schrift; erst danach schreibt schrift.
     ''' </summary>
     Public Sub update(ByVal text As String)
         Me.text = text
         If kontur.count > 0 Then basispunkt = kontur.first
         If kontur.count > 1 Then zeilenbreite = kontur.länge
         schrifttypen.textobjekt = Me
+        schrift.check_schrift()
         schrift.textausgeben(False)
     End Sub
 End Class

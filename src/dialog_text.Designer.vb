@@ -21,6 +21,7 @@ Partial Class dialog_text
     Private Sub InitializeComponent()
         Me.edt_text = New Calleza.my_textbox()
         Me.ud_text_height = New Calleza.my_ud()
+        Me.lst_font = New Calleza.my_dropdown()
         Me.chk_style_engraving = New Calleza.my_checkbox()
         Me.chk_style_inside = New Calleza.my_checkbox()
         Me.chk_style_outside = New Calleza.my_checkbox()
@@ -51,11 +52,23 @@ Partial Class dialog_text
         Me.ud_text_height.Name = "ud_text_height"
         Me.ud_text_height.Size = New System.Drawing.Size(240, 25)
         '
+        'lst_font
+        '
+        Me.lst_font._controltag = "font"
+        Me.lst_font._sprachtag = "lst_font"
+        Me.lst_font._textboxsize = 140
+        Me.lst_font._typ = my_dropdown.e_dropdown.regular
+        Me.lst_font.BackColor = System.Drawing.Color.White
+        Me.lst_font.Location = New System.Drawing.Point(5, 100)
+        Me.lst_font.Margin = New System.Windows.Forms.Padding(5)
+        Me.lst_font.Name = "lst_font"
+        Me.lst_font.Size = New System.Drawing.Size(240, 21)
+        '
         'chk_style_engraving
         '
         Me.chk_style_engraving._controltag = "gravur"
         Me.chk_style_engraving._sprachtag = "chk_style_engraving"
-        Me.chk_style_engraving.Location = New System.Drawing.Point(5, 100)
+        Me.chk_style_engraving.Location = New System.Drawing.Point(5, 125)
         Me.chk_style_engraving.Name = "chk_style_engraving"
         Me.chk_style_engraving.Size = New System.Drawing.Size(240, 20)
         '
@@ -63,7 +76,7 @@ Partial Class dialog_text
         '
         Me.chk_style_inside._controltag = "innen"
         Me.chk_style_inside._sprachtag = "chk_style_inside"
-        Me.chk_style_inside.Location = New System.Drawing.Point(5, 120)
+        Me.chk_style_inside.Location = New System.Drawing.Point(5, 145)
         Me.chk_style_inside.Name = "chk_style_inside"
         Me.chk_style_inside.Size = New System.Drawing.Size(240, 20)
         '
@@ -71,7 +84,7 @@ Partial Class dialog_text
         '
         Me.chk_style_outside._controltag = "aussen"
         Me.chk_style_outside._sprachtag = "chk_style_outside"
-        Me.chk_style_outside.Location = New System.Drawing.Point(5, 140)
+        Me.chk_style_outside.Location = New System.Drawing.Point(5, 165)
         Me.chk_style_outside.Name = "chk_style_outside"
         Me.chk_style_outside.Size = New System.Drawing.Size(240, 20)
         '
@@ -79,7 +92,7 @@ Partial Class dialog_text
         '
         Me.chk_style_pocket._controltag = "ausschnitt"
         Me.chk_style_pocket._sprachtag = "chk_style_pocket"
-        Me.chk_style_pocket.Location = New System.Drawing.Point(5, 160)
+        Me.chk_style_pocket.Location = New System.Drawing.Point(5, 185)
         Me.chk_style_pocket.Name = "chk_style_pocket"
         Me.chk_style_pocket.Size = New System.Drawing.Size(240, 20)
         '
@@ -87,7 +100,7 @@ Partial Class dialog_text
         '
         Me.chk_style_carve._controltag = "vcarve"
         Me.chk_style_carve._sprachtag = "chk_style_carve"
-        Me.chk_style_carve.Location = New System.Drawing.Point(5, 180)
+        Me.chk_style_carve.Location = New System.Drawing.Point(5, 205)
         Me.chk_style_carve.Name = "chk_style_carve"
         Me.chk_style_carve.Size = New System.Drawing.Size(240, 20)
         '
@@ -96,15 +109,16 @@ Partial Class dialog_text
         Me.btn_ok._controltag = "ok"
         Me.btn_ok._resourcefile = "img_yes"
         Me.btn_ok._sprachtag = "btn_ok"
-        Me.btn_ok.Location = New System.Drawing.Point(5, 205)
+        Me.btn_ok.Location = New System.Drawing.Point(5, 230)
         Me.btn_ok.Name = "btn_ok"
         Me.btn_ok.Size = New System.Drawing.Size(140, 30)
         '
         'dialog_text
         '
-        Me.ClientSize = New System.Drawing.Size(250, 240)
+        Me.ClientSize = New System.Drawing.Size(250, 265)
         Me.Controls.Add(Me.edt_text)
         Me.Controls.Add(Me.ud_text_height)
+        Me.Controls.Add(Me.lst_font)
         Me.Controls.Add(Me.chk_style_engraving)
         Me.Controls.Add(Me.chk_style_inside)
         Me.Controls.Add(Me.chk_style_outside)
@@ -118,6 +132,7 @@ Partial Class dialog_text
     End Sub
     Friend WithEvents edt_text As Calleza.my_textbox
     Friend WithEvents ud_text_height As Calleza.my_ud
+    Friend WithEvents lst_font As Calleza.my_dropdown
     Friend WithEvents chk_style_engraving As Calleza.my_checkbox
     Friend WithEvents chk_style_inside As Calleza.my_checkbox
     Friend WithEvents chk_style_outside As Calleza.my_checkbox

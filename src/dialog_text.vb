@@ -1,5 +1,5 @@
 ''' <summary>
-''' Text tool: the text and height of the current text object (aktuellertext) and its style.
+''' Text tool: the text, height and font of the current text object (aktuellertext) and its style.
 ''' </summary>
 Public Class dialog_text
 
@@ -23,12 +23,27 @@ Public Class dialog_text
         init.updating = True
         edt_text.Text = aktuellertext.text
         ud_text_height.value = aktuellertext.schrifthöhe
+        If lst_font.count = 0 Then update_schriftliste()
+        lst_font.set_str_tag(aktuellertext.schriftart)
         chk_style_engraving.checked = (aktuellertext.stil = schrifttypen.schriftstil.gravur)
         chk_style_inside.checked = (aktuellertext.stil = schrifttypen.schriftstil.innen)
         chk_style_outside.checked = (aktuellertext.stil = schrifttypen.schriftstil.aussen)
         chk_style_pocket.checked = (aktuellertext.stil = schrifttypen.schriftstil.ausschnitt)
         chk_style_carve.checked = (aktuellertext.stil = schrifttypen.schriftstil.vcarve)
         init.updating = False
+    End Sub
+
+    ''' <summary>
+    ''' The fonts a text can take: the built-in engraving font and the installed TrueType fonts,
+    ''' which schriftklasse traces.
+    ''' </summary>
+    Public Sub update_schriftliste()
+        lst_font.clear()
+        lst_font.add("Calleza Gravur 1", , "Calleza Gravur 1")
+        For Each familie As FontFamily In FontFamily.Families
+            If Not lst_font.str_tag_exists(familie.Name) Then lst_font.add(familie.Name, , familie.Name)
+        Next
+        lst_font.sortieren()
     End Sub
 
     ''' <summary>
@@ -47,10 +62,11 @@ Public Class dialog_text
         neuzeichnen()
     End Sub
 
-    Private Sub werte_changed(ByVal info As eventinfo) Handles ud_text_height.changed, chk_style_engraving.Changed, chk_style_inside.Changed, chk_style_outside.Changed, chk_style_pocket.Changed, chk_style_carve.Changed, btn_ok.changed
+    Private Sub werte_changed(ByVal info As eventinfo) Handles ud_text_height.changed, lst_font.changed, chk_style_engraving.Changed, chk_style_inside.Changed, chk_style_outside.Changed, chk_style_pocket.Changed, chk_style_carve.Changed, btn_ok.changed
         If aktuellertext Is Nothing Then Exit Sub
         Select Case info.controltag
             Case "height" : aktuellertext.schrifthöhe = ud_text_height.value
+            Case "font" : aktuellertext.schriftart = info.str_tag
             Case "ok"
                 ' The text's items stay in the drawing, and a new text joins the list.
                 fräsobjekte.untemporary_all()

@@ -381,6 +381,33 @@ Public Class ProgrammTests
     End Sub
 
     ''' <summary>
+    ''' Eine TrueType-Schrift aus der Liste des Textdialogs schreibt den Text mit ihren Umrissen: das
+    ''' I der Liberation Serif (mit Serifen) ist so breit im Verhältnis zur Höhe wie in der Schrift
+    ''' selbst.
+    ''' </summary>
+    <Fact>
+    Public Sub truetype_schrift_aus_dem_textdialog()
+        Dim fenster As mainwindow = fenster_mit_bahnen()
+        Dim vorher As Integer = objekte.items.Count
+        klicken(fenster.btn_text)
+        klick(fenster, 40, 10)
+        Dim dialog As dialog_text = CType(standardinstanz("dialog_text"), dialog_text)
+        dialog.edt_text.Text = "I"
+        dialog.lst_font.auswahl(dialog.lst_font.liste.Items.IndexOf("Liberation Serif"))
+        klicken(dialog.btn_ok)
+        modus_objekte = e_objektmodus.none
+
+        Dim umriss = objekte.items.Skip(vorher).ToList
+        Assert.Equal("Liberation Serif", aktuellertext.schriftart)
+        Assert.Single(umriss)
+        Dim pfad As New Drawing2D.GraphicsPath
+        pfad.AddString("I", New FontFamily("Liberation Serif"), 0, 100, New Point(0, 0), StringFormat.GenericDefault)
+        Dim soll As RectangleF = pfad.GetBounds(), ist As minmax = umriss(0).get_area()
+        Assert.InRange(ist.Delta.x / ist.Delta.y, soll.Width / soll.Height * 0.9, soll.Width / soll.Height * 1.1)
+        Assert.Matches("G01 Z-1\.000", vorschau(fenster))
+    End Sub
+
+    ''' <summary>
     ''' Bild: ein dunkles Feld im hellen Bild wird gerastert; Datei › CNC-Programm speichern schreibt
     ''' das Programm des Halftoners (mit einem 90°-Stichel statt des flachen Fräsers, wie die Abfrage
     ''' vorschlägt).
