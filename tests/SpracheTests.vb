@@ -25,6 +25,27 @@ Public Class SpracheTests
     End Sub
 
     <Fact>
+    Public Sub Listen_aus_der_Tabelle_im_Hauptfenster()
+        ' Each list offers the values its code handles (g_code programmstart/programmende,
+        ' explain_controller_layout), named in the table; a choice acts.
+        Dim fenster As mainwindow = starten()
+        Assert.Equal(2, fenster.lst_cut_direction.count)
+        Assert.Equal(2, fenster.lst_z_zero.count)
+        Assert.Equal(6, fenster.lst_start.count)
+        Assert.Equal(3, fenster.lst_end.count)
+        Assert.Equal(6, fenster.lst_pin_layout.count)
+        Assert.Equal(New c_sprache(sprache.code).translate("lst_end_2"), fenster.lst_end.liste.Items(2).ToString)
+        Assert.DoesNotContain(fenster.lst_feed_unit_calleza.liste.Items.Cast(Of Object), Function(o) o.ToString.Trim("/"c, " "c) = "")
+        Dim ende As Integer = endstrategie
+        Try
+            fenster.lst_end.auswahl(2)
+            Assert.Equal(2, endstrategie)
+        Finally
+            fenster.lst_end.auswahl(ende)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Fehlende_ID_faellt_zurueck()
         leeres_datenverzeichnis()
         sprache = New c_sprache("de")
