@@ -46,6 +46,24 @@ Public Class SpracheTests
     End Sub
 
     <Fact>
+    Public Sub Ids_des_Codes_in_beiden_Tabellen()
+        ' The ids the code passes as text to its messages, questions, status lines and translate,
+        ' and the toolpath type names (kt_ & the type's name), are in both base tables.
+        leeres_datenverzeichnis()
+        Dim src As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(GetType(SpracheTests).Assembly.Location), "..", "..", "..", "..", "src")
+        Dim muster As New System.Text.RegularExpressions.Regex("\b(translate|hinweisbox|Hinweis|ts_hinweisbox|yesnobox|infobox|wertabfragen|textabfrage|add_statusline|update_statusline|shutdown|ud3d)\(""([^""]+)""\s*[,)]")
+        Dim ids As New List(Of String)(From n In [Enum].GetNames(GetType(enumerationen.kt)) Select "kt_" & n)
+        For Each datei As String In System.IO.Directory.GetFiles(src, "*.vb")
+            For Each m As System.Text.RegularExpressions.Match In muster.Matches(System.IO.File.ReadAllText(datei))
+                ids.Add(m.Groups(2).Value)
+            Next
+        Next
+        Dim de As New c_sprache("de"), en As New c_sprache("en")
+        Assert.True(ids.Count > 100)
+        Assert.Empty(ids.Where(Function(id) de.get_index(id) = -1 OrElse en.get_index(id) = -1))
+    End Sub
+
+    <Fact>
     Public Sub Fehlende_ID_faellt_zurueck()
         leeres_datenverzeichnis()
         sprache = New c_sprache("de")
