@@ -20,8 +20,6 @@ Public Class dialog_tip
         Me.BackColor = Color.LightYellow
         Me.AutoSize = True
         Me.AutoSizeMode = AutoSizeMode.GrowAndShrink
-        lbl.AutoSize = True
-        lbl.MaximumSize = New Size(400, 0)
         lbl.Font = font_9_bold
         lbl.Padding = New Padding(4)
         Me.Controls.Add(lbl)
@@ -35,6 +33,9 @@ Public Class dialog_tip
 
     Public Sub zeigen(ByVal text As String, ByVal ort As Point)
         lbl.Text = text
+        ' The label is sized to the text wrapped at 400 pixels (Mono's label does not wrap at its
+        ' MaximumSize, so a long tip was cut after one line).
+        lbl.Size = TextRenderer.MeasureText(text, lbl.Font, New Size(400, 0), TextFormatFlags.WordBreak) + New Size(lbl.Padding.Horizontal, lbl.Padding.Vertical)
         Me.Location = ort
         If Not Me.Visible Then Me.Show()
     End Sub
