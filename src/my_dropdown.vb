@@ -19,6 +19,7 @@ Public Class my_dropdown
     Dim sprachtag As String = ""
     Dim typ As e_dropdown = e_dropdown.regular
     Dim breite As Integer = 120
+    Dim standarditems As Boolean = False
 
     Friend WithEvents lbl As New Label
     Friend WithEvents liste As New ComboBox
@@ -91,7 +92,9 @@ Public Class my_dropdown
 
     Private Sub Translation() Handles translationevent.Translation_Event
         lbl.Text = sprachtag_text(sprachtag, Me.Name, lbl.Text)
-        If typ <> Global.Calleza.e_dropdown.presets Then Exit Sub
+        ' Lists filled from the language entries (presets, or add_standarditems called by code)
+        ' take the new language's texts.
+        If typ <> Global.Calleza.e_dropdown.presets AndAlso Not standarditems Then Exit Sub
         Dim index As Integer = liste.SelectedIndex
         add_standarditems()
         set_index(index)
@@ -117,6 +120,7 @@ Public Class my_dropdown
     ''' </summary>
     Public Sub add_standarditems()
         clear()
+        standarditems = True
         Dim i As Integer = 0
         While englisch.get_index(sprachkey() & "_" & i) > -1
             add(sprache.translate(sprachkey() & "_" & i, Nothing, True, True), , "", i)

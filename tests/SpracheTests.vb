@@ -64,6 +64,25 @@ Public Class SpracheTests
     End Sub
 
     <Fact>
+    Public Sub Tip_am_Knopf_und_F1_schaltet_ab()
+        Dim fenster As mainwindow = starten()
+        Dim tip As dialog_tip = CType(standardinstanz("dialog_tip"), dialog_tip)
+        Try
+            aufrufen(fenster.btn_outside, "OnMouseEnter", EventArgs.Empty)
+            Assert.True(tip.Visible)
+            Assert.Equal(sprache.translate("btn_outside_tip"), tip.lbl.Text)
+            aufrufen(fenster.btn_outside, "OnMouseLeave", EventArgs.Empty)
+            Assert.False(tip.Visible)
+            fenster.mainwindow_KeyDown(fenster, New KeyEventArgs(Keys.F1))
+            aufrufen(fenster.btn_outside, "OnMouseEnter", EventArgs.Empty)
+            Assert.False(tip.Visible)
+        Finally
+            tip.block_tip = False
+            tip_hide()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Fehlende_ID_faellt_zurueck()
         leeres_datenverzeichnis()
         sprache = New c_sprache("de")
@@ -100,6 +119,7 @@ Public Class SpracheTests
             Dim menue_de As String = fenster.mnu_register.Text
             Dim meldung_en As String = waehlen(fenster, "en")
             Assert.Equal("Register", fenster.mnu_register.Text)
+            Assert.Equal(englisch.translate("lst_end_2"), fenster.lst_end.liste.Items(2).ToString)
             Assert.NotEqual(menue_de, fenster.mnu_register.Text)
             Assert.NotEqual(meldung_de, meldung_en)
             Assert.Equal(meldung_de, waehlen(fenster, "de"))
