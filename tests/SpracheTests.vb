@@ -25,6 +25,64 @@ Public Class SpracheTests
     End Sub
 
     <Fact>
+    Public Sub Listen_aus_der_Tabelle_im_Hauptfenster()
+        ' Each list offers the values its code handles (g_code programmstart/programmende,
+        ' explain_controller_layout), named in the table; a choice acts.
+        Dim fenster As mainwindow = starten()
+        Assert.Equal(2, fenster.lst_cut_direction.count)
+        Assert.Equal(2, fenster.lst_z_zero.count)
+        Assert.Equal(6, fenster.lst_start.count)
+        Assert.Equal(3, fenster.lst_end.count)
+        Assert.Equal(6, fenster.lst_pin_layout.count)
+        Assert.Equal(New c_sprache(sprache.code).translate("lst_end_2"), fenster.lst_end.liste.Items(2).ToString)
+        Assert.DoesNotContain(fenster.lst_feed_unit_calleza.liste.Items.Cast(Of Object), Function(o) o.ToString.Trim("/"c, " "c) = "")
+        Dim ende As Integer = endstrategie
+        Try
+            fenster.lst_end.auswahl(2)
+            Assert.Equal(2, endstrategie)
+        Finally
+            fenster.lst_end.auswahl(ende)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Ids_des_Codes_in_beiden_Tabellen()
+        ' The ids the code passes as text to its messages, questions, status lines and translate,
+        ' and the toolpath type names (kt_ & the type's name), are in both base tables.
+        leeres_datenverzeichnis()
+        Dim src As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(GetType(SpracheTests).Assembly.Location), "..", "..", "..", "..", "src")
+        Dim muster As New System.Text.RegularExpressions.Regex("\b(translate|hinweisbox|Hinweis|ts_hinweisbox|yesnobox|infobox|wertabfragen|textabfrage|add_statusline|update_statusline|shutdown|ud3d)\(""([^""]+)""\s*[,)]")
+        Dim ids As New List(Of String)(From n In [Enum].GetNames(GetType(enumerationen.kt)) Select "kt_" & n)
+        For Each datei As String In System.IO.Directory.GetFiles(src, "*.vb")
+            For Each m As System.Text.RegularExpressions.Match In muster.Matches(System.IO.File.ReadAllText(datei))
+                ids.Add(m.Groups(2).Value)
+            Next
+        Next
+        Dim de As New c_sprache("de"), en As New c_sprache("en")
+        Assert.True(ids.Count > 100)
+        Assert.Empty(ids.Where(Function(id) de.get_index(id) = -1 OrElse en.get_index(id) = -1))
+    End Sub
+
+    <Fact>
+    Public Sub Tip_am_Knopf_und_F1_schaltet_ab()
+        Dim fenster As mainwindow = starten()
+        Dim tip As dialog_tip = CType(standardinstanz("dialog_tip"), dialog_tip)
+        Try
+            aufrufen(fenster.btn_outside, "OnMouseEnter", EventArgs.Empty)
+            Assert.True(tip.Visible)
+            Assert.Equal(sprache.translate("btn_outside_tip"), tip.lbl.Text)
+            aufrufen(fenster.btn_outside, "OnMouseLeave", EventArgs.Empty)
+            Assert.False(tip.Visible)
+            fenster.mainwindow_KeyDown(fenster, New KeyEventArgs(Keys.F1))
+            aufrufen(fenster.btn_outside, "OnMouseEnter", EventArgs.Empty)
+            Assert.False(tip.Visible)
+        Finally
+            tip.block_tip = False
+            tip_hide()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Fehlende_ID_faellt_zurueck()
         leeres_datenverzeichnis()
         sprache = New c_sprache("de")
@@ -61,6 +119,7 @@ Public Class SpracheTests
             Dim menue_de As String = fenster.mnu_register.Text
             Dim meldung_en As String = waehlen(fenster, "en")
             Assert.Equal("Register", fenster.mnu_register.Text)
+            Assert.Equal(englisch.translate("lst_end_2"), fenster.lst_end.liste.Items(2).ToString)
             Assert.NotEqual(menue_de, fenster.mnu_register.Text)
             Assert.NotEqual(meldung_de, meldung_en)
             Assert.Equal(meldung_de, waehlen(fenster, "de"))
