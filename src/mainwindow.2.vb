@@ -346,6 +346,8 @@ Partial Public Class mainwindow
                 If m_transform.modus_selektion = m_transform.e_selektionsmodus.toolpath Then objekte.mirror_selected(-1, 1)
             Case am.transform_tile
                 If m_transform.transform_id = "Item -1" AndAlso Not shiftkey() Then arbeitsmodusstarten(am.transform_tile)
+                ' The copies shown so far give way to the new ones (Enter tiles again before it keeps them).
+                objekte.delete_temporary()
                 If objekte.count_selected > 0 Then
                     ' Tile spacing is the selection's extent plus three tool diameters. For
                     ' example, a 50 wide part with a 6 diameter tool gives 68. This overwrites any

@@ -9,9 +9,10 @@ Public Class ProgrammTests
 
     Private gestartet As mainwindow
 
-    ' Wer das Programm nach diesen Tests startet, sieht es wie frisch gestartet.
+    ' Wer das Programm nach diesen Tests startet, sieht es wie frisch gestartet (auch die Felder, die das Kacheln füllt).
     Public Sub Dispose() Implements IDisposable.Dispose
         If gestartet IsNot Nothing Then dialoge_schliessen(Sub() gestartet.Close())
+        m_dialog_transforms.set_transformvalues(0, 0, 0, 100)
     End Sub
 
     Private Sub zeichnung()
@@ -578,6 +579,56 @@ Public Class ProgrammTests
         Assert.Contains("PU1600,400;", text)
         Assert.Matches("PD-\d+,\d+;", text)
         Assert.DoesNotContain("G0", text)
+    End Sub
+
+    ' --- Transformieren: Kacheln, Stempeln, Kopieren/Einfügen/Entf ---
+
+    '''<summary>
+    ''' Kacheln in zwei Spalten: Auswahlgruppe, Kacheln, ein Klick auf die Außenkontur des Quadrats (um den
+    ''' Fräserradius neben der Linie) zeigt seine Kopie.
+    '''</summary>
+    Private Function quadrat_kacheln() As mainwindow
+        Dim fenster As mainwindow = fenster_mit_bahnen()
+        klicken(fenster.btn_group_select)
+        klicken(fenster.btn_transform_tile)
+        Dim dlg As dialog_transforms = CType(standardinstanz("dialog_transforms"), dialog_transforms)
+        dlg.ud_transform_copy_x.value = 2
+        dlg.ud_transform_copy_y.value = 1
+        klick(fenster, 20 + tools.g(enumerationen.te.radius, objekte.items(0).werkzeug), 10)
+        Return fenster
+    End Function
+
+    '''<summary>Enter behält die Kopie einmal, Teilbreite + 3 Fräserdurchmesser neben dem Quadrat.</summary>
+    <Fact>
+    Public Sub kacheln_und_enter_behalten_einen_satz_kopien()
+        Dim fenster As mainwindow = quadrat_kacheln()
+        aufrufen(fenster, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+
+        Dim teile = objekte.items.Where(Function(i) i.typ = enumerationen.kt.teil).Select(Function(i) New minmax(i.original).min.x).ToArray
+        Assert.Equal({0.0, 20 + 3 * tools.g(e_tp.diameter, "")}, teile)
+        Assert.DoesNotContain(objekte.items, Function(i) i.temporary)
+    End Sub
+
+    '''<summary>
+    ''' Stempeln mit „Zeichnung“: der Klick auf den gezeichneten Kreis wählt ihn, der nächste setzt seine
+    ''' Linien und den Kreis mit der Mitte auf den Klickpunkt.
+    '''</summary>
+    <Fact>
+    Public Sub stempel_setzt_die_zeichnung_an_den_klickpunkt()
+        Dim fenster As mainwindow = fenster_mit_bahnen()
+        klicken(fenster.btn_group_select)
+        klicken(fenster.btn_drawing)
+        klicken(fenster.btn_transform_stamp)
+        Dim kreislinien As Integer = dxf.lines.Take(dxf.z_lines).Count(Function(l) l.ellipse = 0)
+        klick(fenster, 45, 10)
+        klick(fenster, 100, 50)
+
+        Assert.Equal(2, dxf.ellipsen.Count)
+        Assert.Equal(100.0, dxf.ellipsen(1).p.x, 3)
+        Assert.Equal(50.0, dxf.ellipsen(1).p.y, 3)
+        Assert.Equal(kreislinien, dxf.lines.Take(dxf.z_lines).Count(Function(l) l.ellipse = 1 AndAlso Math.Abs(abstand_2d(l.p1, dxf.ellipsen(1).p) - 5) < 0.01))
+        ' Wieder Fräsbahnen wählen, wie die anderen Tests es erwarten.
+        klicken(fenster.btn_toolpath)
     End Sub
 
 End Class
