@@ -180,10 +180,11 @@ Public Module Arbeitsmodusmodul
 
     ''' <summary>
     ''' After the selection is deleted nothing is left to transform: the transform modes fall
-    ''' back to selecting, every other mode stays.
+    ''' back to selecting and drop the copies they showed (tile, stamp), every other mode stays.
     ''' </summary>
     Public Sub arbeitsmodus_nach_löschen()
         If nach_löschen(arbeitsmodus) <> arbeitsmodus Then
+            objekte.delete_temporary()
             arbeitsmodusstarten(am.selektieren, False)
         Else
             mainwindow.update_steuerelemente()

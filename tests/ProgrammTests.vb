@@ -631,4 +631,20 @@ Public Class ProgrammTests
         klicken(fenster.btn_toolpath)
     End Sub
 
+    '''<summary>
+    ''' Beim Kacheln legt Bearbeiten › Kopieren und Einfügen die Kopie auf das Quadrat und wählt nur sie; Entf
+    ''' löscht sie und verlässt das Kacheln ohne dessen Kopie: es bleiben Quadrat und Bohrung.
+    '''</summary>
+    <Fact>
+    Public Sub entf_nach_einfuegen_loescht_die_gewaehlte_kopie()
+        Dim fenster As mainwindow = quadrat_kacheln()
+        dialoge_schliessen(Sub() fenster.mnu_copy.PerformClick())
+        dialoge_schliessen(Sub() fenster.mnu_paste.PerformClick())
+        Assert.Equal({False, False, False, True}, objekte.items.Select(Function(i) i.selected).ToArray)
+
+        aufrufen(fenster, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+        Assert.Equal({enumerationen.kt.teil, enumerationen.kt.bohrung}, objekte.items.Select(Function(i) CType(i.typ, enumerationen.kt)).ToArray)
+        Assert.Equal(Arbeitsmodusmodul.am.selektieren, Arbeitsmodusmodul.arbeitsmodus)
+    End Sub
+
 End Class
