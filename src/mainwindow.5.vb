@@ -81,9 +81,9 @@ Partial Public Class mainwindow
                                 End If
                                 neuzeichnen()
                                 arbeitsmodusstarten(am.selektieren)
-                            ' Escape in tile mode discards the temporary copies. Enter instead
-                            ' keeps them through untemporary_all.
-                            Case am.transform_tile
+                            ' Escape in tile and stamp mode discards the temporary copies (Enter in
+                            ' tile mode keeps them through untemporary_all).
+                            Case am.transform_tile, am.transform_stamp
                                 objekte.delete_temporary()
                                 neuzeichnen()
                                 arbeitsmodusstarten(am.selektieren)

@@ -692,6 +692,19 @@ Public Class ProgrammTests
         klicken(fenster.btn_toolpath)
     End Sub
 
+    '''<summary>Esc beim Stempeln der Fräsbahn verwirft die Vorschau an der Maus: sie kommt nicht ins Programm.</summary>
+    <Fact>
+    Public Sub esc_beim_stempeln_verwirft_die_vorschau()
+        Dim fenster As mainwindow = fenster_mit_bahnen()
+        klicken(fenster.btn_group_select)
+        klicken(fenster.btn_transform_stamp)
+        klick(fenster, 20 + tools.g(enumerationen.te.radius, objekte.items(0).werkzeug), 10)
+        aufrufen(fenster.Anzeige, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, CInt(x2screen(100)), CInt(y2screen(50)), 0))
+        Assert.Contains(objekte.items, Function(i) i.temporary)
+        aufrufen(fenster, "OnKeyDown", New KeyEventArgs(Keys.Escape))
+        Assert.DoesNotContain(objekte.items, Function(i) i.temporary)
+    End Sub
+
     '''<summary>
     ''' Beim Kacheln legt Bearbeiten › Kopieren und Einfügen die Kopie auf das Quadrat und wählt nur sie; Entf
     ''' löscht sie und verlässt das Kacheln ohne dessen Kopie: es bleiben Quadrat und Bohrung.
