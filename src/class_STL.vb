@@ -470,7 +470,7 @@ Public Class class_stl
     End Sub
 
     Public Sub g01(ByVal p As punktstruktur)
-        gcode.g01(p, (gesamthöhe - p.z))
+        gcode.g01(p, gesamthöhe - p.z, True)
     End Sub
 
     Public Sub g01eben(ByVal p As punktstruktur)
