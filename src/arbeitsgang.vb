@@ -45,7 +45,7 @@ Public Class arbeitsgang
         If previewpräzision <> 0 Then
             Return previewpräzision
         End If
-        Return dialog_3d_3.ud_präzision.value
+        Return dialog_3d_parameters.ud_precision.value
     End Function
 
     Public Sub New()

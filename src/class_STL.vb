@@ -355,16 +355,9 @@ Public Class class_stl
             gcode.t = New writetext(dlg_file_save.FileName, encoders.ASCII)
             gcode.reset()
 
-            ' 0, 1 and 2 put the origin at the low edge, the centre or the high edge of the model.
-            If dialog_3d_3.nullpunkt_x = 0 Then nullpunkt.x = 0
-            If dialog_3d_3.nullpunkt_x = 1 Then nullpunkt.x = stl.size.x / 2.0
-            If dialog_3d_3.nullpunkt_x = 2 Then nullpunkt.x = stl.size.x
-            If dialog_3d_3.nullpunkt_y = 0 Then nullpunkt.y = 0
-            If dialog_3d_3.nullpunkt_y = 1 Then nullpunkt.y = stl.size.y / 2.0
-            If dialog_3d_3.nullpunkt_y = 2 Then nullpunkt.y = stl.size.y
-
-            If dialog_3d_3.nullpunkt_z = 0 Then gcode.nullpunkt_z = 0
-            If dialog_3d_3.nullpunkt_z = 1 Then gcode.nullpunkt_z = gesamthöhe
+            ' X and Y start from the main window's nullpunkt (set in STL_ZERO). With Z zero on the
+            ' machine table, Z counts from the stock's bottom, gesamthöhe below its top.
+            If gcode.setup.nullpunkt_maschinentisch Then gcode.nullpunkt_z = gesamthöhe
 
             Dim fräser As stl_fräser
             Dim bmp As stl_bitmap

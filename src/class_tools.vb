@@ -137,7 +137,6 @@ Public Class class_tools
         ' No range check here; callers must pass a valid index.
         aktuelleswerkzeug = tool
         dialog_werkzeugliste.cancel_input()
-        If dialog_3d_3.Visible Then dialog_3d_3.update_values()
         controller.toolupdate()
     End Sub
 

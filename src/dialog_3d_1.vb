@@ -86,8 +86,8 @@ Public Class dialog_3d_preview
         Dim faktor As Single = ud_stl_scale_x.value / stl.size.x
         If faktor <> 1 Then stl.scale(faktor, faktor, faktor)
 
-        dialog_3d_3.Show(mainwindow)
         Me.Close()
+        modus_start(progmode.STL_FREI)
 
     End Sub
 

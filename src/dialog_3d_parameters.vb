@@ -22,8 +22,6 @@ Public Class dialog_3d_parameters
 
         update_strategiebuttons()
 
-        stl.create_preview(True)
-
     End Sub
 
 
@@ -49,7 +47,7 @@ Public Class dialog_3d_parameters
         For Each btn As my_checkbox In {chk_rectangular, chk_shape, chk_mask}
             ' Exactly the checkbox whose tag equals the current area name is checked, so the three
             ' behave like radio buttons.
-            btn.checked = (btn._controltag = stl.arbeitsbereich.ToString)
+            btn.checked = (btn._controltag = CType(stl.arbeitsbereich, e_stl_bereich).ToString)
         Next
     End Sub
 
@@ -143,6 +141,7 @@ Public Class dialog_3d_parameters
         set_arbeitsbereich()
         ud_margin.value = stl.border
         update_strategiebuttons()
+        stl.create_preview(True)
     End Sub
 
     Sub start_zero(ByVal complete As Boolean)

@@ -256,41 +256,71 @@ Public Class ProgrammTests
     End Sub
 
     ''' <summary>
-    ''' 3D: ein STL-Dach geht über die Vorschau (Weiter) in die Bearbeitungsdaten; deren Weiter schreibt
-    ''' Schruppen und Schlichten in die gewählte Datei.
+    ''' 3D: ein STL-Dach (First längs Y bei X 10, 5 hoch) geht über Datei › Öffnen und die Vorschau
+    ''' (Weiter) in die 3D-Parameter; der Nullpunkt an der Modellecke (20, 20) führt dorthin zurück,
+    ''' und deren Programmknopf schreibt Schruppen und Schlichten in die gewählte Datei. Schruppen
+    ''' bleibt über dem Modell, das Schlichten folgt der Höhe, die der 3-mm-Flachfräser dort hat.
     ''' </summary>
     <Fact>
     Public Sub stl_modell_schruppen_und_schlichten()
         Dim fenster As mainwindow = starten()
         gestartet = fenster
-        Dim facette As Func(Of String, String) = Function(ecken) "facet normal 0 0 1" & vbLf & "outer loop" & vbLf & ecken & "endloop" & vbLf & "endfacet" & vbLf
+        Dim facette As Func(Of String, String) = Function(ecken) "facet normal 0 0 1" & vbLf & "outer loop" & ecken.Replace(";", vbLf & "vertex ") & vbLf & "endloop" & vbLf & "endfacet" & vbLf
         Dim modell As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".stl")
         ' Doppelt: als Text gilt eine STL erst mit mehr als fünf Facetten.
         System.IO.File.WriteAllText(modell, "solid dach" & vbLf & String.Concat(Enumerable.Repeat(
-            facette("vertex 0 0 0" & vbLf & "vertex 20 0 0" & vbLf & "vertex 20 10 5" & vbLf) &
-            facette("vertex 0 0 0" & vbLf & "vertex 20 10 5" & vbLf & "vertex 0 10 5" & vbLf) &
-            facette("vertex 0 10 5" & vbLf & "vertex 20 10 5" & vbLf & "vertex 20 20 0" & vbLf) &
-            facette("vertex 0 10 5" & vbLf & "vertex 20 20 0" & vbLf & "vertex 0 20 0" & vbLf), 2)) & "endsolid dach" & vbLf)
-        dialoge_schliessen(Sub() fenster.open_file(modell))
+            facette(";0 0 0;10 0 5;10 20 5") & facette(";0 0 0;10 20 5;0 20 0") &
+            facette(";10 0 5;20 0 0;20 20 0") & facette(";10 0 5;20 20 0;10 20 5"), 2)) & "endsolid dach" & vbLf)
+        dialoge_schliessen(Sub() fenster.mnu_open.PerformClick(), datei_im_dialog(modell, "Open"))
         System.IO.File.Delete(modell)
+        aufrufen(CType(standardinstanz("dialog_3d_preview"), dialog_3d_preview).nrm_weiter, "OnClick", EventArgs.Empty)
+        Dim daten As dialog_3d_parameters = CType(standardinstanz("dialog_3d_frei"), dialog_3d_parameters)
+        Assert.True(daten.Visible)
+        daten.mnu_zero_from_edges.PerformClick()
+        Assert.Equal(progmode.STL_ZERO, m_modus.modus)
+        warten(600)
+        klick(fenster, 20, 20)
+        Assert.True(m_modus.modus = progmode.STL_FREI AndAlso daten.Visible)
 
         Dim ziel As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".nc")
-        aufrufen(CType(standardinstanz("dialog_3d_preview"), dialog_3d_preview).nrm_weiter, "OnClick", EventArgs.Empty)
-        Dim daten As dialog_3d_3 = CType(standardinstanz("dialog_3d_3"), dialog_3d_3)
-        Assert.True(daten.Visible)
-        daten.ud_zustellung.value = 1
-        Dim gesehen As List(Of String) = dialoge_schliessen(Sub() aufrufen(daten.nrm_weiter, "OnClick", EventArgs.Empty), datei_im_dialog(ziel))
-
-        Assert.Contains("DialogForm", gesehen)
-        Dim text As String = System.IO.File.ReadAllText(ziel)
+        Assert.Contains("DialogForm", dialoge_schliessen(Sub() klicken(daten.btn_stl_prog), datei_im_dialog(ziel)))
+        Dim zeilen() As String = System.IO.File.ReadAllLines(ziel)
         System.IO.File.Delete(ziel)
-        ' Im Format des Postprozessors (drei Stellen); Schruppen je Zustellung (1 mm) eine Ebene
-        ' tiefer, nie unter den Boden des 5 mm hohen Dachs.
-        Dim ebenen = System.Text.RegularExpressions.Regex.Matches(text, "(?m)^G01 Z(-\d+\.\d{3})\s*$").Cast(Of System.Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value).Distinct
-        Assert.True(ebenen.Count >= 4, String.Join(" ", ebenen))
-        For Each m As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(text, "Z(-?[\d.]+)")
-            Assert.InRange(Double.Parse(m.Groups(1).Value, Globalization.CultureInfo.InvariantCulture), -5.0, 5.0)
+
+        ' Höchste Modellhöhe unter dem Fräser (Radius 1,5) an der Stelle x, y.
+        Dim höhe As Func(Of Double, Double, Double) = Function(x, y)
+                                                            Dim dy As Double = Math.Max(0, Math.Abs(y - 10) - 10)
+                                                            If dy > 1.5 Then Return 0
+                                                            Dim dx As Double = Math.Sqrt(1.5 ^ 2 - dy ^ 2)
+                                                            If x + dx < 0 OrElse x - dx > 20 Then Return 0
+                                                            Return 5 - Math.Max(0, Math.Abs(x - 10) - dx) / 2
+                                                        End Function
+        Dim wert As Func(Of String, String, Double, Double) = Function(zeile, achse, bisher)
+                                                                  Dim m = System.Text.RegularExpressions.Regex.Match(zeile, achse & "(-?[\d.]+)")
+                                                                  Return If(m.Success, Double.Parse(m.Groups(1).Value, Globalization.CultureInfo.InvariantCulture), bisher)
+                                                              End Function
+        ' Fahrten längs X (Y bleibt) alle 0,1 mm geprüft, Koordinaten ab dem Nullpunkt (20, 20), Z
+        ' ab der Oberkante (5).
+        Dim px, py, pz As Double, schlichten As Boolean, geprüft As Integer
+        For Each zeile As String In zeilen
+            schlichten = schlichten OrElse zeile.Contains("T2")
+            Dim x As Double = wert(zeile, "X", px), y As Double = wert(zeile, "Y", py), z As Double = wert(zeile, "Z", pz)
+            If zeile.StartsWith("G01") AndAlso y = py AndAlso x <> px Then
+                For i As Integer = 0 To CInt(Math.Abs(x - px) * 10)
+                    Dim t As Double = px + Math.Sign(x - px) * i * 0.1
+                    Dim soll As Double = höhe(t + 20, y + 20)
+                    Dim ist As Double = pz + (z - pz) * (t - px) / (x - px) + 5
+                    If Not schlichten Then
+                        Assert.True(ist >= soll + 0.25, String.Format("Schruppen X{0} Y{1}: Z{2}, Modell {3}", t, y, ist - 5, soll))
+                    ElseIf soll > 0.5 AndAlso Math.Abs(y + 10) < 8 Then
+                        Assert.InRange(ist, soll - 0.25, soll + 0.25)
+                        geprüft += 1
+                    End If
+                Next
+            End If
+            px = x : py = y : pz = z
         Next
+        Assert.True(geprüft > 100, geprüft.ToString)
     End Sub
 
     ''' <summary>
