@@ -88,14 +88,15 @@ Public Module Arbeitsmodusmodul
 
     ''' <summary>
     ''' The switch itself, without the window: returns False while the mode is blocked. With
-    ''' zurücksetzen the unfinished work of the old mode (temporary contour, collected points,
-    ''' creation mode) is dropped; without it the mode changes and that work stays.
+    ''' zurücksetzen the unfinished work of the old mode (temporary contour, collected points, its
+    ''' step, creation mode) is dropped; without it the mode changes and that work stays.
     ''' </summary>
     Public Function arbeitsmodus_setzen(ByVal modus As am, Optional ByVal zurücksetzen As Boolean = True) As Boolean
         If am_blockieren Then Return False
         If zurücksetzen Then
             tk.clear()
             punktsammler.reset()
+            arbeitsschritt = 0
         End If
         untermodi_setzen(modus)
         If zurücksetzen Then Erzeugungsmodus = erzeugungsmodus_von(modus_objekte)

@@ -115,6 +115,9 @@ Public Class DateiTests
     <Fact>
     Public Sub einstellungen_gleich_zurueck()
         Dim datei As String = tempdatei()
+        ' Die Werte des Programms kommen danach zurück: der nächste Start und die anderen Tests lesen sie.
+        Dim alt As String = tempdatei()
+        einstellungen_speichern(alt)
         modul_einstellungen.steuerung = "pp_GRBL_de"
         modul_einstellungen.gleichlauf = False
         modul_einstellungen.startstrategie = 2
@@ -135,6 +138,8 @@ Public Class DateiTests
         Assert.Equal(1, modul_einstellungen.endstrategie)
         Assert.Equal(0.05, modul_einstellungen.kreisauflösung)
         System.IO.File.Delete(datei)
+        einstellungen_laden(alt)
+        System.IO.File.Delete(alt)
     End Sub
 
     <Fact>

@@ -722,7 +722,10 @@ Public Class ProgrammTests
         klicken(fenster.btn_toolpath)
     End Sub
 
-    '''<summary>Esc beim Stempeln der Fräsbahn verwirft die Vorschau an der Maus: sie kommt nicht ins Programm.</summary>
+    '''<summary>
+    ''' Esc beim Stempeln der Fräsbahn verwirft die Vorschau an der Maus (sie käme sonst ins Programm),
+    ''' und der zweite Schritt des Stempelns bleibt nicht für den nächsten Modus stehen.
+    '''</summary>
     <Fact>
     Public Sub esc_beim_stempeln_verwirft_die_vorschau()
         Dim fenster As mainwindow = fenster_mit_bahnen()
@@ -733,6 +736,10 @@ Public Class ProgrammTests
         Assert.Contains(objekte.items, Function(i) i.temporary)
         aufrufen(fenster, "OnKeyDown", New KeyEventArgs(Keys.Escape))
         Assert.DoesNotContain(objekte.items, Function(i) i.temporary)
+        ' Der nächste Modus beginnt mit seinem ersten Schritt: Kacheln zeigt die Kopie.
+        klicken(fenster.btn_transform_tile)
+        klick(fenster, 20 + tools.g(enumerationen.te.radius, objekte.items(0).werkzeug), 10)
+        Assert.Contains(objekte.items, Function(i) i.temporary)
     End Sub
 
     '''<summary>
