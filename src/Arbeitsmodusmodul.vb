@@ -116,6 +116,7 @@ Public Module Arbeitsmodusmodul
                                   am.transform_scale, am.transform_align, am.transform_tile, am.transform_stamp}.Contains(modus)
         modus_text = wahl(modus = am.text, modus_text, e_textmodus.rectangular)
         modus_objekte = wahl(modus = am.outside OrElse modus = am.inside OrElse modus = am.engraving OrElse modus = am.carve OrElse
+                             modus = am.stl_select_area OrElse modus = am.stl_deselect_area OrElse
                              modus_text = e_textmodus.shape, modus_objekte, e_objektmodus.auto)
         modus_gravur = wahl(modus = am.engraving, modus_gravur, e_gravurmodus.direct)
         m_transform.modus_selektion = wahl(auswahl, m_transform.modus_selektion, m_transform.e_selektionsmodus.toolpath)
@@ -154,7 +155,8 @@ Public Module Arbeitsmodusmodul
 
     ''' <summary>
     ''' The contour type a tool button's mode creates; other modes keep the current one (text sets
-    ''' its own).
+    ''' its own). A 3D mask's selected area is an inside contour (milled within), a deselected
+    ''' area an outside one (kept); stl_bitmap.add_maske reads them so.
     ''' </summary>
     Public Function konturtyp_von(ByVal modus As am, ByVal bisher As enumerationen.kt) As enumerationen.kt
         Select Case modus
@@ -174,6 +176,10 @@ Public Module Arbeitsmodusmodul
                 Return enumerationen.kt.thread
             Case am.code
                 Return enumerationen.kt.halt
+            Case am.stl_select_area
+                Return enumerationen.kt.loch
+            Case am.stl_deselect_area
+                Return enumerationen.kt.teil
         End Select
         Return bisher
     End Function

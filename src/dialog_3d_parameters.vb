@@ -15,8 +15,6 @@ Public Class dialog_3d_parameters
         btn_stl_cancel.Visible = False
         btn_stl_back.Visible = True
 
-        mnu_mask_edit.Enabled = objekte.items.Count > 0
-
         set_arbeitsbereich()
         ud_margin.value = stl.border
 
@@ -135,9 +133,11 @@ Public Class dialog_3d_parameters
 
 
     ''' <summary>
-    ''' Shows the model's current work area, margin and strategies each time the mode starts.
+    ''' Shows the model's current work area, margin, strategies and whether a mask can be edited
+    ''' each time the mode starts (the dialog is hidden between, so Load runs only once).
     ''' </summary>
     Public Sub init_me()
+        mnu_mask_edit.Enabled = objekte.items.Count > 0
         set_arbeitsbereich()
         ud_margin.value = stl.border
         update_strategiebuttons()

@@ -322,6 +322,8 @@ Public Class stl_bitmap
                 If arbeitsgang.bezeichnung <> "preview" Then add_rand(0.8)
             Case stlmodul.e_arbeitsbereich.innen
                 remove_top()
+            Case e_stl_bereich.mask
+                add_maske()
         End Select
 
     End Sub
@@ -511,6 +513,34 @@ ende:
         Next
 
     End Sub
+    ''' <summary>
+    ''' Mask area (drawn in STL_MASK): the rectangle, kept only inside the mask's selected areas
+    ''' (inside contours) and outside its deselected ones (outside contours); every other pixel is
+    ''' emptied. The mask's zero point (maskennullpunkt) lies on the model's (nullpunkt).
+    ''' </summary>
+    Public Sub add_maske()
+        add_rechteck()
+        Dim verschiebung As punktstruktur = punkt_minus(maskennullpunkt, nullpunkt)
+        For x = 0 To lx - 1
+            For y = 0 To ly - 1
+                Dim p As punktstruktur = punkt_create((x - rand) * Präzision + verschiebung.x, (y - rand) * Präzision + verschiebung.y)
+                If Not fräsobjekte.items.Exists(Function(i) i.typ = kt.loch AndAlso innerhalb(i.original, p)) OrElse
+                   fräsobjekte.items.Exists(Function(i) i.typ = kt.teil AndAlso innerhalb(i.original, p)) Then
+                    bmp(x)(y) = Single.MinValue
+                    bm2(x)(y) = Single.MinValue
+                End If
+            Next
+        Next
+    End Sub
+    ''' <summary>
+    ''' Even-odd rule: a ray from p towards +x crosses the closed contour k an odd number of times.
+    ''' </summary>
+    Private Function innerhalb(ByVal k As class_konturen, ByVal p As punktstruktur) As Boolean
+        For i = 0 To k.count - 1
+            Dim a As punktstruktur = k.get_punkt(i - 1), b As punktstruktur = k.get_punkt(i)
+            If (a.y > p.y) <> (b.y > p.y) AndAlso p.x < a.x + (p.y - a.y) * (b.x - a.x) / (b.y - a.y) Then innerhalb = Not innerhalb
+        Next
+    End Function
     Public Function is_top_randpixel(ByVal x As Int32, ByVal y As Int32) As Boolean
         ' A top pixel, within 0.025 of size.z, that has a lower 8-neighbour.
         If bmp(x)(y) <= stl.size.z - 0.025 Then Return False

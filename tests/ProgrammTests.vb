@@ -266,17 +266,7 @@ Public Class ProgrammTests
     Public Sub stl_modell_schruppen_und_schlichten()
         Dim fenster As mainwindow = starten()
         gestartet = fenster
-        Dim facette As Func(Of String, String) = Function(ecken) "facet normal 0 0 1" & vbLf & "outer loop" & ecken.Replace(";", vbLf & "vertex ") & vbLf & "endloop" & vbLf & "endfacet" & vbLf
-        Dim modell As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".stl")
-        ' Doppelt: als Text gilt eine STL erst mit mehr als fünf Facetten.
-        System.IO.File.WriteAllText(modell, "solid dach" & vbLf & String.Concat(Enumerable.Repeat(
-            facette(";0 0 0;10 0 5;10 20 5") & facette(";0 0 0;10 20 5;0 20 0") &
-            facette(";10 0 5;20 0 0;20 20 0") & facette(";10 0 5;20 20 0;10 20 5"), 2)) & "endsolid dach" & vbLf)
-        dialoge_schliessen(Sub() fenster.mnu_open.PerformClick(), datei_im_dialog(modell, "Open"))
-        System.IO.File.Delete(modell)
-        aufrufen(CType(standardinstanz("dialog_3d_preview"), dialog_3d_preview).nrm_weiter, "OnClick", EventArgs.Empty)
-        Dim daten As dialog_3d_parameters = CType(standardinstanz("dialog_3d_frei"), dialog_3d_parameters)
-        Assert.True(daten.Visible)
+        Dim daten As dialog_3d_parameters = dach_oeffnen(fenster)
         daten.mnu_zero_from_edges.PerformClick()
         Assert.Equal(progmode.STL_ZERO, m_modus.modus)
         warten(600)
@@ -296,10 +286,6 @@ Public Class ProgrammTests
                                                             If x + dx < 0 OrElse x - dx > 20 Then Return 0
                                                             Return 5 - Math.Max(0, Math.Abs(x - 10) - dx) / 2
                                                         End Function
-        Dim wert As Func(Of String, String, Double, Double) = Function(zeile, achse, bisher)
-                                                                  Dim m = System.Text.RegularExpressions.Regex.Match(zeile, achse & "(-?[\d.]+)")
-                                                                  Return If(m.Success, Double.Parse(m.Groups(1).Value, Globalization.CultureInfo.InvariantCulture), bisher)
-                                                              End Function
         ' Fahrten längs X (Y bleibt) alle 0,1 mm geprüft, Koordinaten ab dem Nullpunkt (20, 20), Z
         ' ab der Oberkante (5).
         Dim px, py, pz As Double, schlichten As Boolean, geprüft As Integer
@@ -322,6 +308,68 @@ Public Class ProgrammTests
             px = x : py = y : pz = z
         Next
         Assert.True(geprüft > 100, geprüft.ToString)
+    End Sub
+
+    ''' <summary>
+    ''' Das STL-Dach (20 × 20, First längs Y bei X 10, 5 hoch) über Datei › Öffnen und die Vorschau
+    ''' (Weiter) in die 3D-Parameter.
+    ''' </summary>
+    Private Function dach_oeffnen(ByVal fenster As mainwindow) As dialog_3d_parameters
+        Dim facette As Func(Of String, String) = Function(ecken) "facet normal 0 0 1" & vbLf & "outer loop" & ecken.Replace(";", vbLf & "vertex ") & vbLf & "endloop" & vbLf & "endfacet" & vbLf
+        Dim modell As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".stl")
+        ' Doppelt: als Text gilt eine STL erst mit mehr als fünf Facetten.
+        System.IO.File.WriteAllText(modell, "solid dach" & vbLf & String.Concat(Enumerable.Repeat(
+            facette(";0 0 0;10 0 5;10 20 5") & facette(";0 0 0;10 20 5;0 20 0") &
+            facette(";10 0 5;20 0 0;20 20 0") & facette(";10 0 5;20 20 0;10 20 5"), 2)) & "endsolid dach" & vbLf)
+        dialoge_schliessen(Sub() fenster.mnu_open.PerformClick(), datei_im_dialog(modell, "Open"))
+        System.IO.File.Delete(modell)
+        aufrufen(CType(standardinstanz("dialog_3d_preview"), dialog_3d_preview).nrm_weiter, "OnClick", EventArgs.Empty)
+        dach_oeffnen = CType(standardinstanz("dialog_3d_frei"), dialog_3d_parameters)
+        Assert.True(dach_oeffnen.Visible)
+    End Function
+
+    ''' <summary>Der Wert der Achse in der Programmzeile, sonst der bisherige.</summary>
+    Private Function wert(ByVal zeile As String, ByVal achse As String, ByVal bisher As Double) As Double
+        Dim m = System.Text.RegularExpressions.Regex.Match(zeile, achse & "(-?[\d.]+)")
+        Return If(m.Success, Double.Parse(m.Groups(1).Value, Globalization.CultureInfo.InvariantCulture), bisher)
+    End Function
+
+    ''' <summary>
+    ''' 3D-Maske: Neue Maske von Zeichnung öffnet eine DXF (Modellumriss 0..20, darin das Quadrat
+    ''' 5..15); Bereich auswählen und ein Klick auf das Quadrat, dann OK, führen mit dem
+    ''' Arbeitsbereich Maske in die 3D-Parameter zurück, deren Programm nur im Quadrat fräst.
+    ''' </summary>
+    <Fact>
+    Public Sub stl_maske_aus_zeichnung()
+        Dim fenster As mainwindow = starten()
+        gestartet = fenster
+        Dim daten As dialog_3d_parameters = dach_oeffnen(fenster)
+        Dim maske As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".dxf")
+        Dim linie As Func(Of Integer, Integer, Integer, Integer, String) = Function(x1, y1, x2, y2) String.Format("{0}0{0}LINE{0}8{0}0{0}10{0}{1}{0}20{0}{2}{0}11{0}{3}{0}21{0}{4}", vbLf, x1, y1, x2, y2)
+        Dim zeichnung As String = "0" & vbLf & "SECTION" & vbLf & "2" & vbLf & "ENTITIES"
+        For Each a As Integer In {0, 5}
+            zeichnung &= linie(a, a, 20 - a, a) & linie(20 - a, a, 20 - a, 20 - a) & linie(20 - a, 20 - a, a, 20 - a) & linie(a, 20 - a, a, a)
+        Next
+        System.IO.File.WriteAllText(maske, zeichnung & vbLf & "0" & vbLf & "ENDSEC" & vbLf & "0" & vbLf & "EOF")
+        dialoge_schliessen(Sub() daten.mnu_mask_new.PerformClick(), datei_im_dialog(maske, "Open"))
+        System.IO.File.Delete(maske)
+        Assert.True(m_modus.modus = progmode.STL_MASK AndAlso arbeitsmodus = am.stl_select_area)
+        warten(600)
+        klick(fenster, 5, 10)
+        klicken(fenster.btn_stl_ok)
+        Assert.True(m_modus.modus = progmode.STL_FREI AndAlso daten.Visible AndAlso daten.chk_mask.checked AndAlso daten.mnu_mask_edit.Enabled)
+
+        Dim ziel As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".nc")
+        dialoge_schliessen(Sub() klicken(daten.btn_stl_prog), datei_im_dialog(ziel))
+        Dim x, y As Double, xs As New List(Of Double), ys As New List(Of Double)
+        For Each zeile As String In System.IO.File.ReadAllLines(ziel)
+            x = wert(zeile, "X", x) : y = wert(zeile, "Y", y)
+            If zeile.StartsWith("G01") Then xs.Add(x) : ys.Add(y)
+        Next
+        System.IO.File.Delete(ziel)
+        ' Der Nullpunkt liegt nach dem Öffnen der Zeichnung an der Modellecke, wie der der Maske.
+        Assert.InRange(xs.Min, 5.0, 5.5) : Assert.InRange(xs.Max, 14.0, 15.0)
+        Assert.InRange(ys.Min, 5.0, 6.0) : Assert.InRange(ys.Max, 14.0, 15.0)
     End Sub
 
     ''' <summary>
