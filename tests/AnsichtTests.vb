@@ -56,6 +56,7 @@ Public Class AnsichtTests
 
         ' Die Außenkontur um den Kreis (Fräser 3 mm: Mitte 1,5 mm außen) ist zu sehen.
         Assert.True(weiß(41.5, 30))
+        klicken(fenster.btn_outside)
         ' Die Bewegung zählt nur von einem anderen Punkt aus (ein Test davor kann hier geendet haben).
         maus("OnMouseMove", MouseButtons.None, 45, 30)
         maus("OnMouseMove", MouseButtons.None, 40, 30)
