@@ -398,6 +398,20 @@ Public Class ProgrammTests
     End Sub
 
     ''' <summary>
+    ''' Klick an die Stelle öffnet den Textdialog; der Text wird getippt, wahl trifft die übrigen
+    ''' Angaben, OK schreibt ihn.
+    ''' </summary>
+    Private Sub text_schreiben(ByVal fenster As mainwindow, ByVal x As Double, ByVal y As Double, ByVal text As String, Optional ByVal wahl As Action(Of dialog_text) = Nothing)
+        klick(fenster, x, y)
+        Dim dialog As dialog_text = CType(standardinstanz("dialog_text"), dialog_text)
+        Assert.True(dialog.Visible)
+        dialog.edt_text.Text = text
+        If wahl IsNot Nothing Then wahl(dialog)
+        klicken(dialog.btn_ok)
+        modus_objekte = e_objektmodus.none
+    End Sub
+
+    ''' <summary>
     ''' Text: Textknopf, Klick an die Stelle, Text tippen und OK schreiben ihn in der eingebauten
     ''' Gravurschrift als Gravuren (I aus drei Strichen, O ein Zug); die Vorschau fräst sie in der
     ''' Gravurtiefe des Textes.
@@ -407,12 +421,7 @@ Public Class ProgrammTests
         Dim fenster As mainwindow = fenster_mit_bahnen()
         Dim vorher As Integer = objekte.items.Count
         klicken(fenster.btn_text)
-        klick(fenster, 40, 10)
-        Dim dialog As dialog_text = CType(standardinstanz("dialog_text"), dialog_text)
-        Assert.True(dialog.Visible)
-        dialog.edt_text.Text = "IO"
-        klicken(dialog.btn_ok)
-        modus_objekte = e_objektmodus.none
+        text_schreiben(fenster, 40, 10, "IO")
 
         Dim text = objekte.items.Skip(vorher).ToList
         Assert.Equal(4, text.Count)
@@ -445,12 +454,7 @@ Public Class ProgrammTests
         Dim vorher As Integer = objekte.items.Count
         klicken(fenster.btn_text)
         klicken(fenster.btn_shape)
-        klick(fenster, 50, 0)
-        Dim dialog As dialog_text = CType(standardinstanz("dialog_text"), dialog_text)
-        Assert.True(dialog.Visible)
-        dialog.edt_text.Text = "TEXT AN DER KANTE"
-        klicken(dialog.btn_ok)
-        modus_objekte = e_objektmodus.none
+        text_schreiben(fenster, 50, 0, "TEXT AN DER KANTE")
 
         Assert.True(schrift.measurestring(aktuellertext.text, aktuellertext.schrifthöhe) > 250)
         Dim punkte = objekte.items.Skip(vorher).SelectMany(Function(i) i.original.punkte.Take(i.original.count)).ToList
@@ -469,12 +473,7 @@ Public Class ProgrammTests
         Dim fenster As mainwindow = fenster_mit_bahnen()
         Dim vorher As Integer = objekte.items.Count
         klicken(fenster.btn_text)
-        klick(fenster, 40, 10)
-        Dim dialog As dialog_text = CType(standardinstanz("dialog_text"), dialog_text)
-        dialog.edt_text.Text = "I"
-        dialog.lst_font.auswahl(dialog.lst_font.liste.Items.IndexOf("Liberation Serif"))
-        klicken(dialog.btn_ok)
-        modus_objekte = e_objektmodus.none
+        text_schreiben(fenster, 40, 10, "I", Sub(d) d.lst_font.auswahl(d.lst_font.liste.Items.IndexOf("Liberation Serif")))
 
         Dim umriss = objekte.items.Skip(vorher).ToList
         Assert.Equal("Liberation Serif", aktuellertext.schriftart)
