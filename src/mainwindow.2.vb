@@ -138,7 +138,7 @@ Partial Public Class mainwindow
         If lst_pin_layout.selected_tag_int = 5 Then
             ct_cnc_overview._document = sprache.translate("info_ramps", Nothing, True, True)
         Else
-            ct_cnc_overview._document = sprache.translate("tab_cnc_overview_tip", strs, True, True)
+            ct_cnc_overview._document = sprache.translate("tab_cnc_overview_tip", New List(Of String) From {String.Join(vbNewLine, strs)}, True, True)
         End If
 
         If userchange Then
@@ -202,7 +202,7 @@ Partial Public Class mainwindow
                 ' nothing.
                 If is_different(int_2_bool(e.index), gleichlauf) Then
                     objekte.anbindungen_umdrehen()
-                    objekte.neuberechnen(True, True, True, False, "")
+                    objekte.neuberechnen(True, True, True, False, -1)
                 End If
             Case "z zero"
                 nullpunkt_maschinentisch = int_2_bool(e.index)

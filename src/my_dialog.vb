@@ -20,10 +20,11 @@ Public Class my_dialog
     End Sub
 
     ''' <summary>
-    ''' Controls created after the last language switch take their texts when their dialog loads.
+    ''' Controls created after the last language switch take their texts when their dialog loads;
+    ''' those of other windows keep the texts the code set.
     ''' </summary>
     Private Sub my_dialog_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Calleza.Events.Translation_Events.Translate()
+        Calleza.Events.Translation_Events.Translate(Me)
     End Sub
 
     Private Sub Translation() Handles translationevent.Translation_Event

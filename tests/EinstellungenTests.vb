@@ -133,6 +133,46 @@ Public Class EinstellungenTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A pin layout chosen in the main window's controller tab (2: GRBL, Spindel an D12; 4: GRBL Laser).
+    ''' </summary>
+    Private Shared Function pinbelegung_wählen(ByVal fenster As mainwindow, ByVal index As Integer) As List(Of String)
+        Return dialoge_schliessen(Sub() fenster.lst_pin_layout.auswahl(index))
+    End Function
+
+    <Fact>
+    Public Sub Eingaenge_behalten_die_Pins_nach_der_GRBL_Warnung()
+        Dim fenster As mainwindow = starten()
+        Dim vorher As Integer = fenster.lst_pin_layout.selected_index
+        Try
+            Assert.Equal({"dialog_hinweis"}, pinbelegung_wählen(fenster, 2))
+            For i As Integer = 0 To 7
+                Assert.Equal(sprache.translate(controller.Inputpins_GRBL(i)), fenster.input_labels()(i).Text)
+            Next
+            Assert.Equal("D9", fenster.lbl_in0.Text)
+        Finally
+            fenster.lst_pin_layout.set_index(vorher)
+            fenster.explain_controller_layout(False)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Uebersicht_zeigt_die_Pins_der_Belegung()
+        Dim fenster As mainwindow = starten()
+        Dim vorher As Integer = fenster.lst_pin_layout.selected_index
+        Try
+            pinbelegung_wählen(fenster, 4)
+            Dim text As String = fenster.ct_cnc_overview._document
+            For Each zeile As String In controller.Layout_GRBL_Laser
+                Assert.NotEqual("", sprache.translate(zeile))
+                Assert.Contains(sprache.translate(zeile), text)
+            Next
+        Finally
+            fenster.lst_pin_layout.set_index(vorher)
+            fenster.explain_controller_layout(False)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Webcam_startet_das_Programm_und_schliesst_mit_ihm()
         Dim fenster As mainwindow = starten()

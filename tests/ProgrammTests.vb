@@ -532,6 +532,22 @@ Public Class ProgrammTests
         CType(standardinstanz("dialog_vorschau"), Form).Close()
     End Function
 
+    ''' <summary>
+    ''' Grundeinstellungen › Fräsrichtung mit Bahnen: die Bahnen werden neu berechnet, die Bögen an
+    ''' den Ecken der Außenkontur drehen (G02 im einen Eintrag, G03 im anderen).
+    ''' </summary>
+    <Fact>
+    Public Sub fraesrichtung_dreht_die_boegen()
+        Dim fenster As mainwindow = fenster_mit_bahnen()
+        Dim vorher As Integer = fenster.lst_cut_direction.selected_index
+        Dim bögen As New List(Of String)
+        For Each eintrag As Integer In {1 - vorher, vorher}
+            fenster.lst_cut_direction.auswahl(eintrag)
+            bögen.Add(String.Join(" ", System.Text.RegularExpressions.Regex.Matches(vorschau(fenster), "G0[23]").Cast(Of System.Text.RegularExpressions.Match).Select(Function(m) m.Value).Distinct))
+        Next
+        Assert.Equal({"G02", "G03"}, bögen.OrderBy(Function(b) b).ToArray)
+    End Sub
+
     <Fact>
     Public Sub haltesteg_und_startpunkt_aus_dem_eigenschaftendialog()
         Dim fenster As mainwindow = fenster_mit_bahnen()
