@@ -85,9 +85,10 @@ Public Class class_stl
     Public progkonturen As New List(Of class_konturen)
 
     ''' <summary>
-    ''' Rand des Arbeitsbereichs (ud_margin in dialog_3d_parameters).
+    ''' Rand des Arbeitsbereichs in mm (ud_margin in dialog_3d_parameters, Standard 6): so weit
+    ''' reicht das Band um den Umriss (stl_bitmap.add_rand).
     ''' </summary>
-    Public border As Single = 0
+    Public border As Single = 6
     Public preview As stl_vorschau
     ''' <summary>
     ''' Haltestege am Block, Modellpunkte aus Klicks im Modus STL_BLOCK.
@@ -652,7 +653,8 @@ Public Class class_stl
             i += 1
             ud3d("stat_3d_prog_rough", i)
             If abbrechen Then Exit Sub
-            prevlevel = limit2(prevlevel - schruppen.tiefenzustellung, bitmap.Minlevel)
+            ' The floor's cutter height is Minlevel plus the allowance (bm2), so the last level is there.
+            prevlevel = limit2(prevlevel - schruppen.tiefenzustellung, bitmap.Minlevel + bitmap.Aufmass)
             bitmap.extract_schrupplevel(prevlevel, schruppen.Schrittweite)
             Dim kontur As class_konturen = find_nearest_rohkontur(False)
             While Not (kontur Is Nothing)
@@ -664,7 +666,7 @@ Public Class class_stl
                 kontur.count = 0
                 kontur = find_nearest_rohkontur(False)
             End While
-            If (prevlevel = bitmap.Minlevel) Then Exit While
+            If (prevlevel = bitmap.Minlevel + bitmap.Aufmass) Then Exit While
         End While
         gcode.ausfahren()
     End Sub

@@ -5,11 +5,6 @@
 ''' </summary>
 Public Class stl_bitmap
     ''' <summary>
-    ''' Multiplies Fräser.mitte to give the radius of the border ring in add_rand. At 6 it stays
-    ''' below rand, which is mitte*8.
-    ''' </summary>
-    Public Const randfaktor As Single = 6.0
-    ''' <summary>
     ''' Highest surface z per pixel, as bmp(x)(y).
     ''' </summary>
     Public bmp()() As Single
@@ -288,8 +283,9 @@ Public Class stl_bitmap
         Me.Aufmass = arbeitsgang.aufmass
 
         ' Margin in pixels. It leaves room for the cutter footprint and the border ring around the
-        ' model.
+        ' model (stl.border in mm, two cutter radii more than the ring).
         rand = Fräser.mitte * 8
+        If stl.arbeitsbereich = stlmodul.e_arbeitsbereich.mit_rand Then rand = larger(rand, Fräser.mitte * 2 + ceiling(stl.border / Präzision))
 
         ' With size.x 100, Präzision 0.1 and mitte 10: 1000 + 160 = 1160 pixels.
         lx = ceiling(stl.size.x / Präzision) + rand * 2
@@ -317,7 +313,8 @@ Public Class stl_bitmap
             Case stlmodul.e_arbeitsbereich.rechteck
                 add_rechteck()
             Case stlmodul.e_arbeitsbereich.mit_rand
-                add_rand(randfaktor)
+                ' The ring's radius is the margin, stl.border / Präzision pixels.
+                add_rand(stl.border / Präzision / Fräser.mitte)
             Case stlmodul.e_arbeitsbereich.ohne_rand
                 If arbeitsgang.bezeichnung <> "preview" Then add_rand(0.8)
             Case stlmodul.e_arbeitsbereich.innen
@@ -717,7 +714,7 @@ ende:
         bmp_counter += 1
     End Sub
     ''' <summary>
-    ''' Marks the pixels whose cutter height is below z, meaning material to remove at this level,
+    ''' Marks the pixels whose cutter height is at or below z, meaning material to remove at this level,
     ''' then clears them ring by ring from the outside in.
     ''' </summary>
     Public Sub extract_schrupplevel(ByVal z As Single, ByVal seitenzustellung As Single)
@@ -727,7 +724,7 @@ ende:
 
         For i As Int32 = Fräser.mitte To lx - Fräser.mitte - 1
             For j As Int32 = Fräser.mitte To ly - Fräser.mitte - 1
-                If bm2(i)(j) < z AndAlso bm2(i)(j) > Single.MinValue Then levelbmp.bmp(i)(j) = 128
+                If bm2(i)(j) <= z AndAlso bm2(i)(j) > Single.MinValue Then levelbmp.bmp(i)(j) = 128
             Next
         Next
 

@@ -311,16 +311,15 @@ Public Class ProgrammTests
     End Sub
 
     ''' <summary>
-    ''' Das STL-Dach (20 × 20, First längs Y bei X 10, 5 hoch) über Datei › Öffnen und die Vorschau
-    ''' (Weiter) in die 3D-Parameter.
+    ''' Das STL-Dach (20 × 20, First längs Y bei X 10, 5 hoch), oder ein Modell aus den gegebenen
+    ''' Dreiecken, über Datei › Öffnen und die Vorschau (Weiter) in die 3D-Parameter.
     ''' </summary>
-    Private Function dach_oeffnen(ByVal fenster As mainwindow) As dialog_3d_parameters
+    Private Function dach_oeffnen(ByVal fenster As mainwindow, Optional ByVal dreiecke() As String = Nothing) As dialog_3d_parameters
         Dim facette As Func(Of String, String) = Function(ecken) "facet normal 0 0 1" & vbLf & "outer loop" & ecken.Replace(";", vbLf & "vertex ") & vbLf & "endloop" & vbLf & "endfacet" & vbLf
         Dim modell As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".stl")
+        If dreiecke Is Nothing Then dreiecke = {";0 0 0;10 0 5;10 20 5", ";0 0 0;10 20 5;0 20 0", ";10 0 5;20 0 0;20 20 0", ";10 0 5;20 20 0;10 20 5"}
         ' Doppelt: als Text gilt eine STL erst mit mehr als fünf Facetten.
-        System.IO.File.WriteAllText(modell, "solid dach" & vbLf & String.Concat(Enumerable.Repeat(
-            facette(";0 0 0;10 0 5;10 20 5") & facette(";0 0 0;10 20 5;0 20 0") &
-            facette(";10 0 5;20 0 0;20 20 0") & facette(";10 0 5;20 20 0;10 20 5"), 2)) & "endsolid dach" & vbLf)
+        System.IO.File.WriteAllText(modell, "solid dach" & vbLf & String.Concat(Enumerable.Repeat(String.Concat(dreiecke.Select(facette)), 2)) & "endsolid dach" & vbLf)
         dialoge_schliessen(Sub() fenster.mnu_open.PerformClick(), datei_im_dialog(modell, "Open"))
         System.IO.File.Delete(modell)
         aufrufen(CType(standardinstanz("dialog_3d_preview"), dialog_3d_preview).nrm_weiter, "OnClick", EventArgs.Empty)
@@ -332,6 +331,18 @@ Public Class ProgrammTests
     Private Function wert(ByVal zeile As String, ByVal achse As String, ByVal bisher As Double) As Double
         Dim m = System.Text.RegularExpressions.Regex.Match(zeile, achse & "(-?[\d.]+)")
         Return If(m.Success, Double.Parse(m.Groups(1).Value, Globalization.CultureInfo.InvariantCulture), bisher)
+    End Function
+
+    ''' <summary>Die Werte der Achse in den Vorschubfahrten (G01, auch modal, mit oder ohne Satznummer).</summary>
+    Private Function vorschub(ByVal zeilen As IEnumerable(Of String), ByVal achse As String) As List(Of Double)
+        Dim v As Double, g01 As Boolean
+        vorschub = New List(Of Double)
+        For Each zeile As String In zeilen
+            Dim g = System.Text.RegularExpressions.Regex.Match(zeile, "\bG0?([0-3])\b")
+            If g.Success Then g01 = g.Groups(1).Value = "1"
+            v = wert(zeile, achse, v)
+            If g01 Then vorschub.Add(v)
+        Next
     End Function
 
     ''' <summary>
@@ -370,6 +381,54 @@ Public Class ProgrammTests
         ' Der Nullpunkt liegt nach dem Öffnen der Zeichnung an der Modellecke, wie der der Maske.
         Assert.InRange(xs.Min, 5.0, 5.5) : Assert.InRange(xs.Max, 14.0, 15.0)
         Assert.InRange(ys.Min, 5.0, 6.0) : Assert.InRange(ys.Max, 14.0, 15.0)
+    End Sub
+
+    ''' <summary>
+    ''' 3D-Arbeitsbereich Umriss: der Rand (ud_margin) ist die Breite des Bands um das Dach (20 breit);
+    ''' mit 3 und mit 10 reicht das Programm so weit über beide Seiten.
+    ''' </summary>
+    <Fact>
+    Public Sub stl_umriss_mit_rand()
+        Dim fenster As mainwindow = starten()
+        gestartet = fenster
+        Dim breite As Func(Of String, Double) = Function(rand)
+                                                   Dim daten As dialog_3d_parameters = dach_oeffnen(fenster)
+                                                   aufrufen(daten.chk_shape, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                                                   daten.ud_margin.textbox.Text = rand
+                                                   aufrufen(daten.ud_margin.textbox, "OnKeyUp", New KeyEventArgs(Keys.Return))
+                                                   Dim ziel As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".nc")
+                                                   dialoge_schliessen(Sub() klicken(daten.btn_stl_prog), datei_im_dialog(ziel))
+                                                   Dim xs As List(Of Double) = vorschub(System.IO.File.ReadAllLines(ziel), "X")
+                                                   System.IO.File.Delete(ziel)
+                                                   Return xs.Max - xs.Min
+                                               End Function
+        Assert.InRange(breite("3"), 25.0, 27.0)
+        Assert.InRange(breite("10"), 39.0, 41.0)
+    End Sub
+
+    ''' <summary>
+    ''' 3D-Schruppen in Z: eine Pyramide (20 × 20, 15 hoch) mit 5 mm je Zustellung und 0,5 Aufmaß
+    ''' schruppt bis auf den Boden plus Aufmaß (Z-14,5), wie Schruppen in X und Y.
+    ''' </summary>
+    <Fact>
+    Public Sub stl_schruppen_z_bis_zum_boden()
+        Dim fenster As mainwindow = starten()
+        gestartet = fenster
+        Dim daten As dialog_3d_parameters = dach_oeffnen(fenster, {";0 0 0;20 0 0;10 10 15", ";20 0 0;20 20 0;10 10 15", ";20 20 0;0 20 0;10 10 15", ";0 20 0;0 0 0;10 10 15"})
+        Dim zustellung As Double = daten.ud_depth_per_pass.value, aufmass As Double = daten.ud_allowance.value
+        Dim ziel As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".nc")
+        Try
+            klicken(daten.btn_roughing_z)
+            daten.ud_depth_per_pass.value = 5
+            daten.ud_allowance.value = 0.5
+            dialoge_schliessen(Sub() klicken(daten.btn_stl_prog), datei_im_dialog(ziel))
+        Finally
+            klicken(daten.btn_roughing_x)
+            daten.ud_depth_per_pass.value = zustellung : daten.ud_allowance.value = aufmass
+        End Try
+        Dim schruppen As List(Of Double) = vorschub(System.IO.File.ReadAllLines(ziel).TakeWhile(Function(l) Not l.Contains("T2")), "Z")
+        System.IO.File.Delete(ziel)
+        Assert.Equal(-14.5, schruppen.Min, 2)
     End Sub
 
     ''' <summary>
