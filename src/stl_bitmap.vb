@@ -485,6 +485,8 @@ ende:
     ''' its own, so the ring has no gaps. Filled pixels are never overwritten.
     ''' </summary>
     Public Sub drawkreis(ByVal p As punktstruktur, ByVal r As Int32, ByVal wert As Single)
+        ' Radius 0 (a margin of 0) draws nothing, as a negative one does; acos(0/0) would overflow.
+        If r = 0 Then Exit Sub
         Dim last As Int32 = 0
         For x As Int32 = r To 0 Step -1
             Dim winkel As Single = acos(x / r)

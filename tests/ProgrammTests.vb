@@ -385,7 +385,7 @@ Public Class ProgrammTests
 
     ''' <summary>
     ''' 3D-Arbeitsbereich Umriss: der Rand (ud_margin) ist die Breite des Bands um das Dach (20 breit);
-    ''' mit 3 und mit 10 reicht das Programm so weit über beide Seiten.
+    ''' mit 3 und mit 10 reicht das Programm so weit über beide Seiten, mit 0 bleibt es auf dem Dach.
     ''' </summary>
     <Fact>
     Public Sub stl_umriss_mit_rand()
@@ -404,6 +404,7 @@ Public Class ProgrammTests
                                                End Function
         Assert.InRange(breite("3"), 25.0, 27.0)
         Assert.InRange(breite("10"), 39.0, 41.0)
+        Assert.InRange(breite("0"), 19.0, 21.0)
     End Sub
 
     ''' <summary>
