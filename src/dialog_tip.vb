@@ -37,6 +37,8 @@ Public Class dialog_tip
         ' MaximumSize, so a long tip was cut after one line).
         lbl.Size = TextRenderer.MeasureText(text, lbl.Font, New Size(400, 0), TextFormatFlags.WordBreak) + New Size(lbl.Padding.Horizontal, lbl.Padding.Vertical)
         Me.Location = ort
-        If Not Me.Visible Then Me.Show()
+        ' Mono ignores ShowWithoutActivation: Show focuses the form unless it is disabled, so the tip
+        ' is shown disabled and leaves the keyboard focus where it was.
+        If Not Me.Visible Then Me.Enabled = False : Me.Show() : Me.Enabled = True
     End Sub
 End Class

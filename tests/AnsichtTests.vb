@@ -96,4 +96,18 @@ Public Class AnsichtTests
         Assert.True(weiß(80, 8))
     End Sub
 
+    ''' <summary>Der Tipp des Knopfs Außen nimmt der Zeichnung den Tastaturfokus nicht (Strg+A, Entf, Esc kommen an).</summary>
+    <Fact>
+    Public Sub Tipp_laesst_den_Fokus_in_der_Zeichnung()
+        fenster = starten()
+        tip_hide()
+        fenster.Anzeige.Focus()
+        Assert.True(fenster.Anzeige.Focused)
+        aufrufen(fenster.btn_outside, "OnMouseEnter", EventArgs.Empty)
+        Assert.True(CType(standardinstanz("dialog_tip"), Form).Visible)
+        Assert.True(fenster.Anzeige.Focused)
+        aufrufen(fenster.btn_outside, "OnMouseLeave", EventArgs.Empty)
+        Assert.True(fenster.Anzeige.Focused)
+    End Sub
+
 End Class
