@@ -9,6 +9,8 @@ gcc -shared -fPIC -O2 -o stubs/controller/libserialshim.so stubs/controller/seri
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 export MONO_IOMAP=all
+# A folder of the run's own for the tests' files (Mono's file dialog hung on thumbnails of other files in /tmp).
+export TMPDIR=$(mktemp -d)
 export LD_PRELOAD=$PWD/stubs/controller/libserialshim.so
 xvfb-run -a mono "$runner" tests/bin/Debug/net48/Calleza.Tests.dll -noshadow -parallel none | tee /tmp/calleza-tests.log
 status=${PIPESTATUS[0]}
