@@ -134,22 +134,16 @@ Public Class EinstellungenTests
     End Sub
 
     ''' <summary>
-    ''' A pin layout chosen in the main window's controller tab (2: GRBL, Spindel an D12; 4: GRBL Laser).
+    ''' A pin layout chosen in the main window's controller tab (2: GRBL, Spindel an D12; 4: GRBL Laser);
+    ''' prüfen gets the window and the dialogs the choice opened, then the layout before is put back.
     ''' </summary>
-    Private Shared Function pinbelegung_wählen(ByVal fenster As mainwindow, ByVal index As Integer) As List(Of String)
-        Return dialoge_schliessen(Sub() fenster.lst_pin_layout.auswahl(index))
-    End Function
-
-    <Fact>
-    Public Sub Eingaenge_behalten_die_Pins_nach_der_GRBL_Warnung()
+    Private Shared Sub mit_pinbelegung(ByVal index As Integer, ByVal prüfen As Action(Of mainwindow, List(Of String)))
         Dim fenster As mainwindow = starten()
         Dim vorher As Integer = fenster.lst_pin_layout.selected_index
+        ' A message still open (not modal) would take the warning's place.
+        infobox_close()
         Try
-            Assert.Equal({"dialog_hinweis"}, pinbelegung_wählen(fenster, 2))
-            For i As Integer = 0 To 7
-                Assert.Equal(sprache.translate(controller.Inputpins_GRBL(i)), fenster.input_labels()(i).Text)
-            Next
-            Assert.Equal("D9", fenster.lbl_in0.Text)
+            prüfen(fenster, dialoge_schliessen(Sub() fenster.lst_pin_layout.auswahl(index)))
         Finally
             fenster.lst_pin_layout.set_index(vorher)
             fenster.explain_controller_layout(False)
@@ -157,20 +151,24 @@ Public Class EinstellungenTests
     End Sub
 
     <Fact>
+    Public Sub Eingaenge_behalten_die_Pins_nach_der_GRBL_Warnung()
+        mit_pinbelegung(2, Sub(fenster, gesehen)
+                               Assert.Equal({"dialog_hinweis"}, gesehen)
+                               For i As Integer = 0 To 7
+                                   Assert.Equal(sprache.translate(controller.Inputpins_GRBL(i)), fenster.input_labels()(i).Text)
+                               Next
+                               Assert.Equal("D9", fenster.lbl_in0.Text)
+                           End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Uebersicht_zeigt_die_Pins_der_Belegung()
-        Dim fenster As mainwindow = starten()
-        Dim vorher As Integer = fenster.lst_pin_layout.selected_index
-        Try
-            pinbelegung_wählen(fenster, 4)
-            Dim text As String = fenster.ct_cnc_overview._document
-            For Each zeile As String In controller.Layout_GRBL_Laser
-                Assert.NotEqual("", sprache.translate(zeile))
-                Assert.Contains(sprache.translate(zeile), text)
-            Next
-        Finally
-            fenster.lst_pin_layout.set_index(vorher)
-            fenster.explain_controller_layout(False)
-        End Try
+        mit_pinbelegung(4, Sub(fenster, gesehen)
+                               For Each zeile As String In controller.Layout_GRBL_Laser
+                                   Assert.NotEqual("", sprache.translate(zeile))
+                                   Assert.Contains(sprache.translate(zeile), fenster.ct_cnc_overview._document)
+                               Next
+                           End Sub)
     End Sub
 
     <Fact>
