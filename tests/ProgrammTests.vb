@@ -333,6 +333,14 @@ Public Class ProgrammTests
         Return If(m.Success, Double.Parse(m.Groups(1).Value, Globalization.CultureInfo.InvariantCulture), bisher)
     End Function
 
+    ''' <summary>Der Programmknopf der 3D-Parameter schreibt in eine neue Datei; deren Zeilen.</summary>
+    Private Function stl_programm(ByVal daten As dialog_3d_parameters) As String()
+        Dim ziel As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".nc")
+        dialoge_schliessen(Sub() klicken(daten.btn_stl_prog), datei_im_dialog(ziel))
+        stl_programm = System.IO.File.ReadAllLines(ziel)
+        System.IO.File.Delete(ziel)
+    End Function
+
     ''' <summary>Die Werte der Achse in den Vorschubfahrten (G01, auch modal, mit oder ohne Satznummer).</summary>
     Private Function vorschub(ByVal zeilen As IEnumerable(Of String), ByVal achse As String) As List(Of Double)
         Dim v As Double, g01 As Boolean
@@ -370,14 +378,11 @@ Public Class ProgrammTests
         klicken(fenster.btn_stl_ok)
         Assert.True(m_modus.modus = progmode.STL_FREI AndAlso daten.Visible AndAlso daten.chk_mask.checked AndAlso daten.mnu_mask_edit.Enabled)
 
-        Dim ziel As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".nc")
-        dialoge_schliessen(Sub() klicken(daten.btn_stl_prog), datei_im_dialog(ziel))
         Dim x, y As Double, xs As New List(Of Double), ys As New List(Of Double)
-        For Each zeile As String In System.IO.File.ReadAllLines(ziel)
+        For Each zeile As String In stl_programm(daten)
             x = wert(zeile, "X", x) : y = wert(zeile, "Y", y)
             If zeile.StartsWith("G01") Then xs.Add(x) : ys.Add(y)
         Next
-        System.IO.File.Delete(ziel)
         ' Der Nullpunkt liegt nach dem Öffnen der Zeichnung an der Modellecke, wie der der Maske.
         Assert.InRange(xs.Min, 5.0, 5.5) : Assert.InRange(xs.Max, 14.0, 15.0)
         Assert.InRange(ys.Min, 5.0, 6.0) : Assert.InRange(ys.Max, 14.0, 15.0)
@@ -396,10 +401,7 @@ Public Class ProgrammTests
                                                    aufrufen(daten.chk_shape, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
                                                    daten.ud_margin.textbox.Text = rand
                                                    aufrufen(daten.ud_margin.textbox, "OnKeyUp", New KeyEventArgs(Keys.Return))
-                                                   Dim ziel As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".nc")
-                                                   dialoge_schliessen(Sub() klicken(daten.btn_stl_prog), datei_im_dialog(ziel))
-                                                   Dim xs As List(Of Double) = vorschub(System.IO.File.ReadAllLines(ziel), "X")
-                                                   System.IO.File.Delete(ziel)
+                                                   Dim xs As List(Of Double) = vorschub(stl_programm(daten), "X")
                                                    Return xs.Max - xs.Min
                                                End Function
         Assert.InRange(breite("3"), 25.0, 27.0)
@@ -417,18 +419,17 @@ Public Class ProgrammTests
         gestartet = fenster
         Dim daten As dialog_3d_parameters = dach_oeffnen(fenster, {";0 0 0;20 0 0;10 10 15", ";20 0 0;20 20 0;10 10 15", ";20 20 0;0 20 0;10 10 15", ";0 20 0;0 0 0;10 10 15"})
         Dim zustellung As Double = daten.ud_depth_per_pass.value, aufmass As Double = daten.ud_allowance.value
-        Dim ziel As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "h2_" & Guid.NewGuid.ToString("N") & ".nc")
+        Dim zeilen() As String
         Try
             klicken(daten.btn_roughing_z)
             daten.ud_depth_per_pass.value = 5
             daten.ud_allowance.value = 0.5
-            dialoge_schliessen(Sub() klicken(daten.btn_stl_prog), datei_im_dialog(ziel))
+            zeilen = stl_programm(daten)
         Finally
             klicken(daten.btn_roughing_x)
             daten.ud_depth_per_pass.value = zustellung : daten.ud_allowance.value = aufmass
         End Try
-        Dim schruppen As List(Of Double) = vorschub(System.IO.File.ReadAllLines(ziel).TakeWhile(Function(l) Not l.Contains("T2")), "Z")
-        System.IO.File.Delete(ziel)
+        Dim schruppen As List(Of Double) = vorschub(zeilen.TakeWhile(Function(l) Not l.Contains("T2")), "Z")
         Assert.Equal(-14.5, schruppen.Min, 2)
     End Sub
 
