@@ -70,7 +70,7 @@ Module umrechnungen
             ' The visible margin is widened by the point's radius in pixels, so a tool circle
             ' centred just off screen can still count. Exit Function returns the default False.
             Dim Abstand As Integer = p.R * SCR.zoom
-            If (point.X < -Abstand OrElse point.X >= SCR.width + Abstand) AndAlso (point.Y < -Abstand OrElse point.Y >= SCR.height + Abstand) Then Exit Function
+            If (point.X < -Abstand OrElse point.X >= SCR.width + Abstand) OrElse (point.Y < -Abstand OrElse point.Y >= SCR.height + Abstand) Then Exit Function
         End With
         Return True
     End Function
