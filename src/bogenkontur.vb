@@ -53,6 +53,7 @@ Public Module bogenkontur
 
             bogen_teilstück.endwinkel = bogen_teilstück.startwinkel + reststrecke / bogen_teilstück.länge * bogenwinkel
             If bogen_teilstück.endwinkel < 0 Then bogen_teilstück.endwinkel = 360 + bogen_teilstück.endwinkel
+            If bogen_teilstück.endwinkel > 360 Then bogen_teilstück.endwinkel = bogen_teilstück.endwinkel - 360
             bogen_teilstück.endpunkt = punkt_winkel_abstand(bogen_teilstück.mittelpunkt, bogen_teilstück.endwinkel, bogen_teilstück.radius)
         Else
             bogen_teilstück.endpunkt = punkt_interpolate_position(bogen.startpunkt, bogen.endpunkt, reststrecke)
