@@ -12,7 +12,7 @@ Public Class bytebitmap
 
 	Public Function räumbahnen(ByVal zustellung As Double) As List(Of linienstruktur)
 		Dim result As New List(Of linienstruktur)
-		zustellung = min(zustellung / auflösung, 1)
+		zustellung = Math.Max(zustellung / auflösung, 1)
 		Dim vonX As Integer = -1
 		Dim indiziert As Integer = 0
 		' The first pass row is shifted by bereich.min.y in pixels modulo the step, so pass rows
@@ -421,7 +421,7 @@ weitery2:
 		redim_2d_bytearray(bmp, lx - 1, ly - 1)
 
 		Dim data As BitmapData = _
-			b.LockBits(New Rectangle(0, 0, b.Width, b.Height), ImageLockMode.ReadOnly, b.PixelFormat)
+			b.LockBits(New Rectangle(0, 0, b.Width, b.Height), ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
 
 		Dim stride As Integer = data.Stride
 
@@ -466,8 +466,8 @@ weitery2:
 		Dim gemacht As Integer
 		Do
 			gemacht = 0
-			For x As Integer = 2 To lx - 2
-				For y As Integer = 2 To ly - 2
+			For x As Integer = 2 To bmp.Length - 3
+				For y As Integer = 2 To bmp(x).Length - 3
 
 					If bmp(x)(y) = 0 Then 'China Muster am besten mit x y 2 4 5 
 
