@@ -38,8 +38,8 @@ Public Class c_arbeitsgang
         gravierfräserabsatz = tools.r2z(tool, durchmesser / 2)
         ' Stepover is a percentage of the tool diameter; 40 on a 6 mm cutter gives 2.4 mm.
         Schrittweite = stepover / 100 * durchmesser
-        ' Uses the precision argument, not the value set below; 2.4 mm at 0.1 gives 24 cells.
-        intschrittweite = Schrittweite / precision
+        ' Matches the precision set below: at least two cells; 2.4 mm at 0.1 gives 24 cells.
+        intschrittweite = Math.Max(Schrittweite / precision, 2)
         tiefenzustellung = tools.g(e_tp.depth_per_pass, tool)
         Me.aufmass = aufmass
         ' Precision is the smaller of the argument and half the stepover, so one step spans at
