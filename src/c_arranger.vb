@@ -22,7 +22,7 @@ Public Class c_arranger
 
         If schrift Is Nothing Then schrift = New c_schrift
 
-        f = fontinfo
+        f = fontinfo.copy()
         schriftgröße = startgröße
 
         text = New List(Of c_buchstabe)
@@ -31,13 +31,17 @@ Public Class c_arranger
         ' empty lines. The appended CR LF ensures the last line ends with a CR and gets closed.
         str = searchreplace(str) & vbCrLf
 
-        If kontur.Count > 1 Then breite = kontur.Länge
+        If kontur.Count > 1 AndAlso Not inside_table Then breite = kontur.Länge
 
         'Fonts und Textgrößen genestet:
         Dim fonts As New List(Of String)
-        fonts.Add("Arial")
+        fonts.Add(f.font)
         Dim textgröße As New List(Of Double)
         textgröße.Add(startgröße)
+        Dim umbruchf As c_fontinfo = f.copy()
+        Dim umbruchgröße As Double = schriftgröße
+        Dim umbruchfonts As New List(Of String)(fonts)
+        Dim umbruchgrößen As New List(Of Double)(textgröße)
         Dim in_table As Boolean = False
         For pointer As Integer = 0 To str.Length - 1
             If str(pointer) = "<" Then
@@ -169,7 +173,13 @@ Public Class c_arranger
                         End If
                 End Select
             Else
-                If str(pointer) = Chr(32) Then umbruchpos = text.Count
+                If str(pointer) = Chr(32) Then
+                    umbruchpos = text.Count
+                    umbruchf = f.copy()
+                    umbruchgröße = schriftgröße
+                    umbruchfonts = New List(Of String)(fonts)
+                    umbruchgrößen = New List(Of Double)(textgröße)
+                End If
                 Dim c As c_buchstabe = schrift.get_buchstabenkopie(str(pointer), f, schriftgröße)
                 c.schriftgröße = schriftgröße
                 ' Kerning pairs the previous glyph with this one and is skipped at a line start.
@@ -188,6 +198,10 @@ Public Class c_arranger
                             ' after it, so the space is dropped and the words behind it are laid
                             ' out again on the new line.
                             If umbruchpos < text.Count Then pointer = text(umbruchpos).index
+                            f = umbruchf.copy()
+                            schriftgröße = umbruchgröße
+                            fonts = New List(Of String)(umbruchfonts)
+                            textgröße = New List(Of Double)(umbruchgrößen)
                             text.RemoveRange(umbruchpos, text.Count - umbruchpos)
                         End If
                         pos.X = einrückung()
@@ -403,7 +417,8 @@ Public Class c_arranger
     Private Sub write_str(ByRef text As List(Of c_buchstabe), ByVal s As String, ByVal p As s_punkt)
         p.X -= measurestring(s)
         For i As Integer = 0 To s.Count - 1
-            Dim c As c_buchstabe = schrift.get_buchstabenkopie(s(i), f, 1)
+            Dim c As c_buchstabe = schrift.get_buchstabenkopie(s(i), f, schriftgröße)
+            c.schriftgröße = schriftgröße
             If i > 0 Then p.X += schrift.return_kerning(text.Last, c) * c.schriftgröße
             c.zusatzinfo(i, schriftgröße, ausrichtung, z_zeilen, p)
             p.X += c.schriftbreite
