@@ -125,8 +125,9 @@ Public Class c_linienmatrix
         Dim radius = 400
 
         Do
+            nahe_linien.Clear()
             For Each i As Integer In get_liste(p)
-                If klick_gültig(abstand_punkt_linie(dxf.lines(i), p), 400) Then nahe_linien.Add(dxf.lines(i))
+                If klick_gültig(abstand_punkt_linie(dxf.lines(i), p), radius) Then nahe_linien.Add(dxf.lines(i))
                 If nahe_linien.Count > 25 Then Exit For
             Next
             If nahe_linien.Count <= 25 OrElse radius <= 20 Then Exit Do
