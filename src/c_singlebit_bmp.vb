@@ -13,7 +13,7 @@ Public Class c_singlebit_bmp
         Dim xx As Integer = x >> 3
         Dim yy As Integer = y >> 3
         ' The bit index is x mod 8 plus 8 times y mod 8; (3,2) is bit 19.
-        bmp(xx)(yy) = bmp(xx)(yy) Or CULng(CLng(2 ^ ((x And 7) + ((y And 7) << 3))))
+        bmp(xx)(yy) = bmp(xx)(yy) Or (1UL << ((x And 7) + ((y And 7) << 3)))
     End Sub
 
     Public Function getvalue(x As Integer, y As Integer) As Integer
