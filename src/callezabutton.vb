@@ -31,12 +31,22 @@ Public Class callezabutton
         ' A non-empty alternativtext takes precedence over the translation.
         If alternativtext <> "" Then displaytext = alternativtext
 
+        Dim alt_bilder() As Bitmap = {img_aktiv, img_inaktiv, img_highlight, img_deaktiviert}
+
         img_aktiv = create_image(blaubrush, Pens.DarkGray, renderer, displaytext, True, False)
         img_inaktiv = create_image(graubrush, Pens.Silver, renderer, displaytext, False, False)
         img_highlight = create_image(highlightbrush, Pens.DarkGray, renderer, displaytext, True, False)
         img_deaktiviert = create_image(graubrush, Pens.Silver, renderer, displaytext, False, True)
 
+        graubrush.Dispose()
+        blaubrush.Dispose()
+        highlightbrush.Dispose()
+
         set_pic()
+
+        For Each alt_bild As Bitmap In alt_bilder
+            If alt_bild IsNot Nothing Then alt_bild.Dispose()
+        Next
     End Sub
 
 
@@ -61,6 +71,7 @@ Public Class callezabutton
         g.FillPath(brush, pfad)
         Dim pen As New Pen(stift.Color, drawscale)
         g.DrawPath(pen, pfad)
+        pen.Dispose()
 
         renderer.render(g, h, drawscale, my_aktiv, my_rotation, is_deaktiviert)
         g.Dispose()
@@ -69,6 +80,7 @@ Public Class callezabutton
         Dim foo_g As Graphics = Graphics.FromImage(ausgabebitmap)
         foo_g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
         foo_g.DrawImage(rendered_bitmap, New Rectangle(0, 0, ausgabebitmap.Width, ausgabebitmap.Height), New Rectangle(0, 0, rendered_bitmap.Width, rendered_bitmap.Height), GraphicsUnit.Pixel)
+        rendered_bitmap.Dispose()
 
         ' The text is drawn on the final bitmap at normal size, not scaled down.
         Dim stringsize As PointF = foo_g.MeasureString(text, font_9_bold, 1000)
