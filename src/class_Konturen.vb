@@ -488,6 +488,7 @@ Public Class class_konturen
                 s.EndCap = Drawing2D.LineCap.Round
                 s.StartCap = Drawing2D.LineCap.Round
                 drawline(g, s, punkte(i), punkte(i + 1))
+                s.Dispose()
             End If
         Next
     End Sub
@@ -544,7 +545,7 @@ Public Class class_konturen
         Dim i As Integer = 0
         Dim n As Integer = i + 3
 
-        While n <= count - 10
+        While n <= count - 1
 
             Dim simple As Boolean = True
             Dim linie As linienstruktur = linie_create(punkte(i), punkte(n))
@@ -612,7 +613,7 @@ Public Class class_konturen
     ''' </summary>
     Sub shiftback_scalexy(ByVal shift As punktstruktur, ByVal scale As Single)
         For i = 0 To count - 1
-            punkte(i) = punkt_minus(punkt_multiply(punkte(i), 1 / scale), shift)
+            punkte(i) = punkt_minus(punkt_multiply_xy(punkte(i), 1 / scale), shift)
         Next
     End Sub
 
@@ -776,7 +777,7 @@ Public Class class_konturen
         If kollision Then
             gcode.ausfahren()
             gcode.anfahren(first)
-            gcode.g00z(last_z - einstellungen.abbremshöhe)
+            gcode.g00z(last_z + einstellungen.abbremshöhe)
             If direkteintauchen = False Then
                 gcode.g01(z, False)
             End If
