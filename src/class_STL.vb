@@ -146,7 +146,7 @@ Public Class class_stl
         ' Only the last three tokens are used, so leading keywords such as "vertex" or "facet
         ' normal" are skipped. Because s is ByRef, the caller's string is changed too.
         s = s.Trim.Replace("  ", " ")
-        Dim split() As String = s.Split(" ")
+        Dim split() As String = s.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
         Dim sup As Integer = split.GetUpperBound(0)
         ' With fewer than four tokens the point is punkt_create(0).
         If sup < 3 Then Return punkt_create(0)
@@ -169,6 +169,7 @@ Public Class class_stl
                 .p1 = rm.rotate(.p1)
                 .p2 = rm.rotate(.p2)
                 .p3 = rm.rotate(.p3)
+                .n = punkt_minus(rm.rotate(.n), rm.rotate(punkt_create(0, 0, 0)))
             End With
         Next
         normalisieren()
@@ -267,7 +268,7 @@ Public Class class_stl
             ' triangle count in the header is not read; it comes from the file size.
             If (filesize - 84) Mod 50 = 0 Then
                 Dim count As Integer = (filesize - 84) / 50
-                Dim filestreamreader As New System.IO.FileStream(dateiname, System.IO.FileMode.Open)
+                Dim filestreamreader As New System.IO.FileStream(dateiname, System.IO.FileMode.Open, System.IO.FileAccess.Read)
                 Dim binreader As New System.IO.BinaryReader(filestreamreader)
                 For i As Integer = 1 To 84
                     binreader.ReadByte()
