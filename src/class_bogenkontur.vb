@@ -79,7 +79,7 @@ Public Class class_bogenkontur
             create_line(basiskontur.get_punkt(start - 1), basiskontur.get_punkt(ende))
         ElseIf start = 1 AndAlso ende = basiskontur.count - 1 Then
             Dim a As Integer = CInt(basiskontur.count * (1 / 6)), b As Integer = CInt(basiskontur.count * (1 / 3)), c As Integer = CInt(basiskontur.count * 0.5), d As Integer = CInt(basiskontur.count * (2 / 3)), e As Integer = CInt(basiskontur.count * (5 / 6))
-            create_bogen(basiskontur.first, basiskontur.second, basiskontur.get_punkt(b), basiskontur.get_punkt(1))
+            create_bogen(basiskontur.first, basiskontur.get_punkt(a), basiskontur.get_punkt(b), basiskontur.get_punkt(1))
             create_bogen(basiskontur.get_punkt(b), basiskontur.get_punkt(c), basiskontur.get_punkt(d), basiskontur.get_punkt(b + 1))
             create_bogen(basiskontur.get_punkt(d), basiskontur.get_punkt(e), basiskontur.last, basiskontur.get_punkt(d + 1))
         Else
@@ -96,9 +96,11 @@ Public Class class_bogenkontur
         bogen.mittelpunkt = punkt_kreismittelpunkt(p1, p2, p3)
         bogen.radius = abstand_3d(bogen.mittelpunkt, p3)
 
-        ' A NaN radius means no circle could be fitted. Then nothing at all is added for this
-        ' span.
-        If Single.IsNaN(bogen.radius) Then Return
+        ' A NaN radius means no circle could be fitted. Then the span is stored as a line.
+        If Single.IsNaN(bogen.radius) Then
+            create_line(p1, p3)
+            Return
+        End If
 
         bogen.startwinkel = linienwinkel(bogen.mittelpunkt, p1)
         bogen.endwinkel = linienwinkel(bogen.mittelpunkt, p3)
@@ -123,7 +125,7 @@ Public Class class_bogenkontur
         If abs(mittelwinkel - bogen.startwinkel) > 180 Then bogen.uhrzeigersinn = Not bogen.uhrzeigersinn
 
         bogenwinkel = abs(bogen.endwinkel - bogen.startwinkel)
-        If bogenwinkel > 180 Then bogenwinkel = bogenwinkel - 180
+        If bogenwinkel > 180 Then bogenwinkel = 360 - bogenwinkel
 
         bogen.länge = umfang(bogen.radius) * (bogenwinkel / 360)
 
@@ -206,6 +208,7 @@ Public Class class_bogenkontur
                                     Exit Do
                                 End If
                             Next
+                            akt_punkt = akt_punkt + 1
                         Else                                                                            'Wenn länge zu groß
                             'Ist ein Zwischenpunkt Ausgehend vom vorheigen Punkt wurde kein Bogen gebildet
                             create_bogen(w1, akt_punkt)
