@@ -657,6 +657,7 @@ Public Class class_controller
             If line.Substring(0, 3) = ":00" Then Continue While
             ' Padding with F ensures 32 hex digits follow even on a short record; the missing
             ' bytes become 0xFF.
+            line = line.Substring(0, 9 + Convert.ToInt32(line.Substring(1, 2), 16) * 2)
             line &= New String("F"c, 32)
             ' The index is the record address with its last hex digit dropped, times 16. Every
             ' record is therefore placed on a 16-byte boundary, and exactly 16 bytes are copied.
@@ -675,12 +676,16 @@ Public Class class_controller
             For adr = limit2(address - 127, 0, Single.MaxValue) To address + 127
                 If firmware(adr) <> 0 Then
                     If Not set_address(address) Then
-                        Exit For
+                        Me.add_statusline("fehlgeschlagen")
+                        hex.close()
+                        Exit Sub
                     End If
                     If write_page(address) Then
                         Exit For
                     Else
-                        Exit For
+                        Me.add_statusline("fehlgeschlagen")
+                        hex.close()
+                        Exit Sub
                     End If
                 End If
             Next
@@ -730,7 +735,7 @@ Public Class class_controller
         Me.add_statusline("setup_bootloader_connect")
         Dim success As Boolean = hardware_reset()
         Me.add_statusline(bool2str(success, "erfolgreich", "fehlgeschlagen"))
-        If Not success Then Exit Sub
+        If Not success Then usb.Close() : Exit Sub
 
         Me.add_statusline("setup_bootloader_version")
         Dim version As Single
@@ -748,7 +753,7 @@ Public Class class_controller
         Me.add_statusline("setup_progmode")
         success = Me.enter_prog_mode()
         Me.add_statusline(bool2str(success, "erfolgreich", "fehlgeschlagen"))
-        If Not success Then Exit Sub
+        If Not success Then usb.Close() : Exit Sub
 
         Me.add_statusline("setup_device")
         Dim device As String
@@ -757,6 +762,7 @@ Public Class class_controller
             Me.add_statusline("setup_device_ok", strlist(device, "", ""))
         Else
             Me.add_statusline("setup_device_nok", strlist(device, "", ""))
+            usb.Close()
             Exit Sub
         End If
 
@@ -764,7 +770,7 @@ Public Class class_controller
         Me.add_statusline("setup_progmode_leave")
         success = leave_prog_mode()
         Me.add_statusline(bool2str(success, "erfolgreich", "fehlgeschlagen"))
-        If Not success Then Exit Sub
+        If Not success Then usb.Close() : Exit Sub
         ' The port is closed and given 500 ms before init opens it again for the new firmware.
         usb.Close()
         schlafen(500)
@@ -1161,10 +1167,10 @@ Public Class class_controller
     Sub singlestep(ByVal dir As dir)
         send_command(cmd.Singlestep)
         If dir = dir.forward Then
-            send_byte(stepbits(last_hauptachse) + dirbits_back(last_hauptachse))
+            send_byte(stepbits(last_hauptachse) + dirbits_for(last_hauptachse))
             pos.dp(last_hauptachse) += 1
         Else
-            send_byte(stepbits(last_hauptachse))
+            send_byte(stepbits(last_hauptachse) + dirbits_back(last_hauptachse))
             pos.dp(last_hauptachse) -= 1
         End If
     End Sub
@@ -2094,10 +2100,10 @@ Public Class class_controller
     ''' Marks where the machine has to brake. A line brakes before a halt or a change of F or S. It
     ''' also brakes when a following line within the look-ahead distance differs on some axis by
     ''' more than ramp_jump_allowance permits. The last line always brakes, which fahre_segment
-    ''' relies on. With fewer than three lines, nothing is marked.
+    ''' relies on. An empty program is left unmarked.
     ''' </summary>
     Sub calc_breakpositions()
-        If nc_data.Count < 3 Then Exit Sub
+        If nc_data.Count = 0 Then Exit Sub
         Dim first As c_nc_data
         Dim cnt As Integer
         Dim gesamtdistanz As Integer
@@ -2128,7 +2134,7 @@ Public Class class_controller
                         GoTo skip_checks
                     End If
                 Next
-                gesamtdistanz += first.steps
+                gesamtdistanz += nc_data(cnt).steps
                 cnt += 1
             End While
 skip_checks:
@@ -2147,7 +2153,7 @@ skip_checks:
         Else
             zone = abstand.fern
         End If
-        If Math.Abs(hz_neu - hz_alt) < ramp_jump_allowance(Achse, hz2ramp_cnc(hz_alt), zone) Then Return False
+        If Math.Abs(hz_neu - hz_alt) < ramp_jump_allowance(Achse, hz2ramp_cnc(Math.Abs(hz_alt)), zone) Then Return False
         Return True
     End Function
 
@@ -2186,12 +2192,12 @@ skip_checks:
             With nc_data(i)
                 .pos.p = rotationsmatrix.rotate(.pos.p)
                 bereich.check(.pos.p)
-                .F = f_check(.F, .delta)
                 For Each a As axis In [Enum].GetValues(GetType(axis))
                     .delta.dp(a) = mm2steps(.pos.dp(a)) - mm2steps(nc_data(i - 1).pos.dp(a))
                 Next
                 .steps = vektorlänge(.delta.p)
                 .steps_save = .steps
+                .F = f_check(.F, .delta)
                 For Each a As axis In [Enum].GetValues(GetType(axis))
                     .hz(a) = feed2hz(.delta.dp(a) / .steps * .F)
                 Next
@@ -2588,7 +2594,9 @@ skip_checks:
 
         alle_nullen()
 
-        bereits_erledigt = InputBox("Bereits erledigt?", "", CStr(0), -1, -1)
+        Dim eingabe As String = InputBox("Bereits erledigt?", "", CStr(0), -1, -1)
+        If eingabe = "" Then Exit Sub
+        bereits_erledigt = eingabe
         ' Reads three characters, ending three before the end of the path, as a number: 'a045.nc'
         ' gives 45.
         länge_dateiname = datei.Substring(datei.Length - 6, 3)
@@ -2800,8 +2808,9 @@ skip_checks:
 
     Function get_kommandorest() As Integer
         wait_data(cmd.Get_Kommandorest, 1)
+        Dim rest As Integer = Me.byte1
         Me.unlock(False, True)
-        Return Me.byte1
+        Return rest
     End Function
 
     ''' <summary>
