@@ -24,6 +24,7 @@ Public Class class_dxf
     Public importeinheit As Byte
 
     Public Sub create_rectangle(ByVal x As Double, ByVal y As Double, ByVal rx As Double, ByVal ry As Double, ByVal width As Double, ByVal height As Double)
+        If rx = 0.0# Then rx = ry
         ry = rx
         Call add_line(x + rx, y, x + width - rx, y)
         If rx > 0.0# Then
@@ -134,6 +135,7 @@ Public Class class_dxf
                 End If
             End If
         Next i
+        objektnummer = -1
     End Sub
 
     Public Sub add_transforms(ByVal s As String)
@@ -243,6 +245,9 @@ Public Class class_dxf
         tag = tag.ToLower()
         parameter &= "="
         temp = tag.IndexOf(parameter)
+        Do While temp > 0 AndAlso Not Char.IsWhiteSpace(tag(temp - 1))
+            temp = tag.IndexOf(parameter, temp + 1)
+        Loop
         If temp = -1 Then Return standard
         s = tag.Substring(temp + parameter.Length)
         para = extract_number(s, standard)
@@ -280,6 +285,9 @@ Public Class class_dxf
                 Case "."c
                     If istfloating Then Exit For
                     istfloating = True
+                    reststring &= s(i)
+                Case "-"c
+                    If istfloating OrElse reststring.Length > 0 Then Exit For
                     reststring &= s(i)
                 Case Else
                     If istfloating Then Exit For
@@ -565,7 +573,7 @@ Public Class class_dxf
                 Next
             End If
         Else
-            Call unuse_all()
+            Call deselect_all()
         End If
         mainwindow.Refresh()
     End Sub
@@ -751,6 +759,7 @@ weiter:
                         tk.clear()
                         draw = False
                         Call objektende(currentobjekt)
+                        currentobjekt.startindex = z_lines
                     Case "PD"
                         draw = True
                     Case "CI"
@@ -786,6 +795,7 @@ weiter:
         inserts.Clear()
 
         z_lines = 0
+        objektnummer = -1
         problemdxf = False
         ellipsen.Clear()
         polylinesignaturen.Clear()
@@ -930,6 +940,7 @@ weiter:
         End If
 
 
+        Dim anfangsindex As Integer = z_lines
         For i As Integer = 0 To liste_1.Count - 2
             If liste_1(i).r <> 0.0# Then
                 If abstand_2d(liste_1(i), liste_1(i + 1)) > 0.0001 Then
@@ -950,7 +961,7 @@ weiter:
             End If
         Next i
 
-        Call check_double_polylines(z_lines)
+        Call check_double_polylines(anfangsindex)
     End Sub
 
     Sub create_kreissegment(ByVal x As Single, ByVal y As Single, ByVal r As Single, ByVal startwinkel As Single, ByVal endwinkel As Single, ByVal layer As Integer)
