@@ -61,6 +61,7 @@ Public Class class_halftoner
         Dim g2 As Graphics = System.Drawing.Graphics.FromImage(scaled)
         g2.DrawImage(original, 0, 0, bmp.Width, bmp.Height)
         g2.Dispose()
+        bmp.Dispose()
 
 
         abbild = New bytebitmap(scaled, True)
@@ -186,8 +187,8 @@ Public Class class_halftoner
                             Next
                     End Select
                 Next
-                If kontur.count > 0 Then konturliste.Add(kontur)
             End If
+            If kontur.count > 0 Then konturliste.Add(kontur)
         Next
     End Sub
 
@@ -259,6 +260,7 @@ Public Class class_halftoner
     End Sub
 
     Sub prog_punkte()
+        If punktliste.Count = 0 Then Exit Sub
         gcode.anfahren(punktliste.Item(0))
         Dim i As Integer
         For i = 0 To punktliste.Count - 2
