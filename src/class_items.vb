@@ -954,10 +954,11 @@ Public Class class_items
 
     ''' <summary>
     ''' Bisection between a valid startpunkt and an invalid endpunkt until they are 0.0005 apart. A
-    ''' midpoint counts as valid within 0.00025 of the radius. The last tested midpoint is returned.
+    ''' midpoint counts as valid within 0.00025 of the radius. The last tested midpoint is returned,
+    ''' or startpunkt when none is tested.
     ''' </summary>
     Private Function iterate_endpunkt(ByVal lmatrix As struct_linie.linematrix, ByVal startpunkt As stuct_punkt.punktstruktur, ByVal endpunkt As stuct_punkt.punktstruktur, ByVal radius As Single) As stuct_punkt.punktstruktur
-        Dim a3 As stuct_punkt.punktstruktur
+        Dim a3 As stuct_punkt.punktstruktur = startpunkt
         Do While stuct_punkt.abstand_2d(startpunkt, endpunkt) > 0.0005
             a3 = stuct_punkt.punkt_mittelpunkt(startpunkt, endpunkt)
             If lmatrix.abstand(a3, radius) - radius >= -0.00025 Then
