@@ -96,8 +96,8 @@ Public Class class_punktsammler
                 punkte(schritt) = dxf.matrix.nearest_point(p)
                 overlayzeichnen()
         End Select
-        ' For every mode except none, validity is recomputed here from the distance to the cursor.
-        punkt_gültig = klick_gültig(abstand_2d(p, punkt), 25)
+        ' For the contour point mode, validity is recomputed here from the distance to the cursor.
+        If modus = pm.konturpunkt Then punkt_gültig = klick_gültig(abstand_2d(p, punkt), 25)
 
         If modus = pm.konturpunkt Then
             If tk.count > 0 Then
@@ -129,6 +129,7 @@ Public Class class_punktsammler
             Case pm.dreipunkt
                 punkte(schritt) = dxf.matrix.nearest_point(p)
                 schritt += 1
+                punkt_gültig = False
                 ' After the third point, the point becomes the centre of the circle through all
                 ' three, with the radius in r, and collection starts over.
                 If schritt = 3 Then
@@ -144,6 +145,7 @@ Public Class class_punktsammler
                 linien(schritt).p1 = punkt_interpolate_position(linie.p1, linie.p2, -100)
                 linien(schritt).p2 = punkt_interpolate_position(linie.p2, linie.p1, -100)
                 schritt += 1
+                punkt_gültig = False
                 If schritt = 2 Then
                     schritt = 0
                     punkt = gerade_schnittpunkt(linien(0), linien(1)).punkt
