@@ -17,7 +17,7 @@ Public Class class_segmente
 
 
     ''' <summary>
-    ''' Only slots 0..count-1 are filled. The extra slot stays empty.
+    ''' Slots 0..count-1 are read. The extra slot holds a new empty open segment.
     ''' </summary>
     Public Sub read(sr As readfile, maxsize As Integer)
         count = sr.readint32
@@ -29,6 +29,8 @@ Public Class class_segmente
             bogenkonturen(i) = New class_bogenkontur
             bogenkonturen(i).read(sr)
         Next
+        konturen(count) = New class_konturen
+        bogenkonturen(count) = New class_bogenkontur
     End Sub
 
     Public Sub write(bw As writefile)
