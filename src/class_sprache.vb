@@ -72,6 +72,7 @@ Public Class c_sprache
         tabelle.Clear()
         ' The table is already cleared, so a failed check leaves it empty.
         If Not versioncheck(f, 1000, False) Then
+            f.close()
             Exit Sub
         End If
         f.io(version)
