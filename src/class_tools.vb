@@ -152,8 +152,8 @@ Public Class class_tools
             If item.werkzeug > tool Then item.werkzeug = item.werkzeug - 1
         Next
         tools.RemoveAt(tool)
-        ' The current tool moves one index down, never below 0.
-        aktuelleswerkzeug -= 1
+        ' The current tool moves one index down if it was at or above the removed one, never below 0.
+        If aktuelleswerkzeug >= tool Then aktuelleswerkzeug -= 1
         If aktuelleswerkzeug < 0 Then aktuelleswerkzeug = 0
     End Sub
 
