@@ -73,7 +73,11 @@ Public Class class_transform
                     t.neuberechnen(False, True, False)
                     'räumlinien und räumkoords verschieben
                     For Each l As struct_linie.linienstruktur In .räumlinien
-                        t.räumlinien.Add(linie_create(punkt_plus(l.p1, verschiebung), punkt_plus(l.p2, verschiebung)))
+                        If rm Is Nothing Then
+                            t.räumlinien.Add(linie_create(punkt_plus(l.p1, verschiebung), punkt_plus(l.p2, verschiebung)))
+                        Else
+                            t.räumlinien.Add(linie_create(rm.rotate(punkt_plus(l.p1, verschiebung)), rm.rotate(punkt_plus(l.p2, verschiebung))))
+                        End If
                     Next
                     fräsobjekte.items.Add(t)
                 End If
@@ -147,8 +151,8 @@ Public Class class_transform
             ' Works directly on the selected originals, with no temporary copies, and cannot be
             ' undone with abbrechen.
             item.original.mirror_scale(mitte, x, y)
-            ' A negative factor mirrors the shape; the contour is then reversed with umdrehen.
-            If x < 0 OrElse y < 0 Then item.original = item.original.umdrehen
+            ' Exactly one negative factor mirrors the shape; the contour is then reversed with umdrehen.
+            If (x < 0) Xor (y < 0) Then item.original = item.original.umdrehen
         Next
         fräsobjekte.neuberechnen(True, True, True, True, -1)
         arbeitsmodus = am.selektieren
