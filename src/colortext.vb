@@ -20,7 +20,9 @@ Public Class colortext
 
             ' Every assignment renders again at once, so appending text line by line costs one
             ' render per line.
-            abmessungen = Renderer.render(Me.CreateGraphics, Brushes.White, Me.Width, Me.Height, my_text, True, 0, 0, 1)
+            Using g As Graphics = Me.CreateGraphics
+                abmessungen = Renderer.render(g, Brushes.White, Me.Width, Me.Height, my_text, True, 0, 0, 1)
+            End Using
             Me.Refresh()
         End Set
     End Property
@@ -33,7 +35,7 @@ Public Class colortext
         ' The search starts before the final line break, so it finds the break ending the previous
         ' line. For example, "a\r\nb\r\n" gives i = 1, which keeps "a\r\n". With a single line
         ' nothing is cut, and s is appended.
-        Dim i As Integer = document.LastIndexOf(vbNewLine, document.Length - 2)
+        Dim i As Integer = If(document.Length < 2, -1, document.LastIndexOf(vbNewLine, document.Length - 2))
 
         If i > -1 Then document = document.Substring(0, i + 2)
         addline(s)
@@ -48,8 +50,10 @@ Public Class colortext
         If my_scrollbar Then
             ' The text width is the control width minus 30, which leaves room for the 20-pixel
             ' scrollbar. The second call draws at an offset of minus the scroll value.
-            abmessungen = Renderer.render(e.Graphics, New SolidBrush(Me.BackColor), Me.Width - 30, abmessungen.y, my_text, True, 0, 0, 1)
-            Renderer.render(e.Graphics, New SolidBrush(Me.BackColor), Me.Width - 30, abmessungen.y, my_text, False, 0, -scrollbar.Value, 1)
+            Using back As New SolidBrush(Me.BackColor)
+                abmessungen = Renderer.render(e.Graphics, back, Me.Width - 30, abmessungen.y, my_text, True, 0, 0, 1)
+                Renderer.render(e.Graphics, back, Me.Width - 30, abmessungen.y, my_text, False, 0, -scrollbar.Value, 1)
+            End Using
 
             If abmessungen.y > Me.Height Then
                 ' For example, text 500 high in a control 210 high gives a maximum of 350.
@@ -62,7 +66,9 @@ Public Class colortext
 
 
         Else
-            abmessungen = Renderer.render(e.Graphics, New SolidBrush(Me.BackColor), abmessungen.x, abmessungen.y, my_text, False, 0, 0, 1)
+            Using back As New SolidBrush(Me.BackColor)
+                abmessungen = Renderer.render(e.Graphics, back, abmessungen.x, abmessungen.y, my_text, False, 0, 0, 1)
+            End Using
 
             scrollbar.Value = 0
             scrollbar.Visible = False
