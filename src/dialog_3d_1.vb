@@ -30,8 +30,10 @@ Public Class dialog_3d_preview
 
     Sub create_preview()
 
+        Dim alt As System.Drawing.Image = stl.vorschau
         stl.vorschau = stl.preview_bmp(mainwindow.Anzeige.Width * 0.8, mainwindow.Anzeige.Height * 0.8)
         mainwindow.Anzeige.BackgroundImage = stl.vorschau
+        If alt IsNot Nothing AndAlso alt IsNot stl.vorschau Then alt.Dispose()
 
         ud_stl_scale_x.value = stl.size.x
         ud_stl_scale_y.value = stl.size.y
@@ -94,8 +96,10 @@ Public Class dialog_3d_preview
     Private Sub llst_arbeitsbereich_SelectedIndexChanged(ByVal info As Object) Handles lst_arbeitsbereich.indexchanged
 
         stl.arbeitsbereich = info.index
+        Dim alt As System.Drawing.Image = stl.vorschau
         stl.vorschau = stl.preview_bmp(mainwindow.Anzeige.Width * 0.8, mainwindow.Anzeige.Height * 0.8)
         mainwindow.Anzeige.BackgroundImage = stl.vorschau
+        If alt IsNot Nothing AndAlso alt IsNot stl.vorschau Then alt.Dispose()
 
     End Sub
 End Class
