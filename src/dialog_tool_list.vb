@@ -188,13 +188,13 @@ Public Class dialog_tool_list
             If spalte = e_spalte.delete Then
                 '###############################################################################
                 arbeitsmodusstarten(am.selektieren)
-                tools.delete(guid)
+                If trow < tools.count Then tools.delete(guid)
                 anzeige.Refresh()
                 send_tool_event()
                 Exit Sub
             End If
             ' A click on a row past the last tool appends one tool before selecting.
-            If trow >= tools.count Then new_tool()
+            If trow >= tools.count Then new_tool() : guid = tools.index2guid(trow)
             tools.select_index(trow)
             '###############################################################################
             'If it is on the search symbol then search the item in
