@@ -107,6 +107,7 @@ Public Class dialog_translatorservice
     End Sub
 
     Private Sub lst_sprache2_indexchanged(ByVal info As updown.ud_info) Handles lst_sprache2.indexchanged
+        sprache.change(aktuelle_id, edt_code.Text, True)
         sprache.wechseln(info)
         prepare_translation()
     End Sub
