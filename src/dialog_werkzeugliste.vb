@@ -141,7 +141,7 @@ Public Class dialog_werkzeugliste
         ' tool.
         If spalte = te.löschen Then
             Arbeitsmodusmodul.arbeitsmodusstarten(Arbeitsmodusmodul.am.selektieren, False)
-            delete_tool(werkzeug)
+            If werkzeug < tools.count Then delete_tool(werkzeug)
             Exit Sub
         End If
         ' The only clickable row below the list is the blank one at index tools.count. new_tool
@@ -370,7 +370,7 @@ Public Class dialog_werkzeugliste
             scrollbar.Value = 0
             scrollbar.Maximum = 0
         Else
-            anzeige.Height = 10 * 20 + 1
+            anzeige.Height = (max_tools_visible + 1) * 20 + 1
             ' With LargeChange 1 the user can scroll Value up to Maximum itself.
             scrollbar.Maximum = tools.count - max_tools_visible + 1
         End If
