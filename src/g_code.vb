@@ -782,9 +782,9 @@ Public Class g_code
 
         p = punkt_winkel_abstand(mittelpunkt, endwinkel, radius)
         If setup.kreise_verwenden = True AndAlso flooping = False Then
-            sim_add(CSng(p.x), CSng(p.y), z)
+            sim_add(CSng(p.x), CSng(p.y), z_end)
         Else
-            g01(p, z, schnell)
+            g01(p, z_end, schnell)
         End If
     End Sub
 
@@ -881,7 +881,8 @@ Public Class g_code
         If item.p.z = -99999.9F Then Exit Sub
 
         If item.g00 = True Then
-            g00(floop_punkt(item.p), CSng(floop_punkt(item.p).z))
+            Dim fp As stuct_punkt.punktstruktur = floop_punkt(item.p)
+            g00(fp, CSng(fp.z))
         Else
             floop_g1(floop_punkt(item.p), item.schnell)
         End If
@@ -1088,6 +1089,7 @@ Public Class g_code
         Dim g As Graphics
         Dim rotationsmatrix As New stuct_punkt.rotationsmatrix(scr.rotation, punkt_mittelpunkt(simbereich_min, simbereich_max))
         maxpos = CSng(dialog_vorschau.ud_position.value)
+        nextpunkt = If(maxpos > 0, sim(sim.Count - 1).p, sim(0).p)
 
         If fräsobjekte.items.Count > 0 Then
             Me.sim_paint_startpos = 0
@@ -1114,7 +1116,10 @@ Public Class g_code
         If maxpos > 0 Then
             For i = 1 To Me.sim.Count - 1
                 Dim item As struct_misc.simpunktstruktur = sim(i)
-                If item.pos <= last_sim_paint_pos OrElse item.pos < sim_paint_startpos Then Continue For
+                If item.pos <= last_sim_paint_pos OrElse item.pos < sim_paint_startpos Then
+                    If item.pos >= maxpos AndAlso Me.sim(i - 1).pos < maxpos Then nextpunkt = punkt_interpolate_position(Me.sim(i - 1).p, item.p, item.länge - (item.pos - maxpos))
+                    Continue For
+                End If
 
                 Dim alterpunkt As struct_misc.simpunktstruktur = Me.sim(i - 1)
 
