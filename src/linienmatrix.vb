@@ -132,6 +132,7 @@ Public Class class_linienmatrix
     Public Const size As Integer = 50
     Public matrix As List(Of Integer)(,)
     Public raster_x, raster_y, suchabstand As Double
+    Private bereich_min As punktstruktur
     ''' <summary>
     ''' Cells stay Nothing until get_liste first asks for them. aktualisiere_block then fills each
     ''' one once.
@@ -140,6 +141,7 @@ Public Class class_linienmatrix
         ReDim matrix(size, size)
 
         Dim bereich = dxf.get_dxf_bereich()
+        bereich_min = bereich.min
         raster_x = bereich.Delta.x / size
         raster_y = bereich.Delta.y / size
         ' suchabstand is a full cell diagonal. Example: raster 2 x 1 gives about 2.236.
@@ -149,9 +151,8 @@ Public Class class_linienmatrix
     Public Sub aktualisiere_block(x As Integer, y As Integer)
         Dim m As punktstruktur
         matrix(x, y) = New List(Of Integer)
-        ' The cell centre is measured from 0,0, not from the drawing minimum, the same origin
-        ' get_liste uses.
-        m = punkt_create((x + 0.5) * raster_x, (y + 0.5) * raster_y, 0, 0)
+        ' The cell centre is measured from the drawing minimum, the same origin get_liste uses.
+        m = punkt_create(bereich_min.x + (x + 0.5) * raster_x, bereich_min.y + (y + 0.5) * raster_y, 0, 0)
         For i = 0 To dxf.z_lines - 1
             If abstand_punkt_linie(dxf.lines(i), m) < suchabstand Then
                 matrix(x, y).Add(i)
@@ -164,8 +165,8 @@ Public Class class_linienmatrix
         Dim my As Integer
 
         ' Points outside the grid are clamped to the edge cells 0..size.
-        mx = limit2(floor(p.x / raster_x), 0, size)
-        my = limit2(floor(p.y / raster_y), 0, size)
+        mx = limit2(floor((p.x - bereich_min.x) / raster_x), 0, size)
+        my = limit2(floor((p.y - bereich_min.y) / raster_y), 0, size)
         If matrix(mx, my) Is Nothing Then
             aktualisiere_block(mx, my)
         End If
@@ -249,7 +250,7 @@ Public Class class_linienmatrix
 
                     End If
                     m = abstand_2d(tk.last, .p2)
-                    If m < lückentoleranz Then
+                    If m <= lückentoleranz Then
 
                         fräsobjekte.add_alternative(snis(.p1, .p2, i, m, -1))
 
