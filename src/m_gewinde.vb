@@ -51,8 +51,8 @@ Module m_gewinde
                         Next
                         dialog_tool_list.Refresh()
                         dialog_threads.update_listen()
-                        ' Assumes the file held at least one thread.
-                        dialog_threads.set_fields(gewindeliste.Item(0))
+                        ' Fields are only set when the file held at least one thread.
+                        If gewindeliste.Count > 0 Then dialog_threads.set_fields(gewindeliste.Item(0))
                         dialog_threads.Visible = True
 
                         ' After an import, the list is written to f_th without tools.
