@@ -49,7 +49,10 @@ Module m_postprozessor
 
     Public Function postprozessor_öffnen(f As readfile, calleza As Boolean) As Boolean
         Dim a As String = ""
-        If Not versioncheck(f, 6000, False) Then Exit Function
+        If Not versioncheck(f, 6000, False) Then
+            f.close()
+            Exit Function
+        End If
 
         With mainwindow
             f.io(pp.txt_start)
@@ -85,12 +88,13 @@ Module m_postprozessor
         pp.set_steuerelemente()
         mainwindow.set_einstellungen()
         f.close()
+        Return True
     End Function
 
     Public Function postprozessor_öffnen(dateiname As String) As Boolean
         If System.IO.File.Exists(dateiname) = False Then Exit Function
 
-        postprozessor_öffnen(New readfile(dateiname), False)
+        Return postprozessor_öffnen(New readfile(dateiname), False)
     End Function
 
     Function list_resources(prefix As String) As List(Of String)
