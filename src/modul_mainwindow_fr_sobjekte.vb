@@ -580,7 +580,7 @@ Public Class class_fräsobjekte
         For i = 0 To items.Count - 1
             If items(i).selected Then index = i
         Next
-        If items(index).is_insel_of > -1 Then index = items(index).is_insel_of
+        If index > -1 AndAlso items(index).is_insel_of > -1 Then index = items(index).is_insel_of
         Return index
     End Function
 
@@ -993,6 +993,7 @@ L20:
         pen = New Pen(einstellungen.farbe_temporär, einstellungen.tempkonturdicke)
         ' In automatic mode a trace drawn in red is still open; engravings are never drawn red.
         If Erzeugungsmodus = enumerationen.em.auto Then
+            pen.Dispose()
             If tk.geschlossen(0.1) OrElse konturtyp = enumerationen.kt.gravur Then
                 pen = New Pen(einstellungen.farbe_temporär, 2)
             Else
@@ -1032,6 +1033,8 @@ L20:
 
 
         End If
+
+        pen.Dispose()
 
     End Sub
 
@@ -1447,7 +1450,7 @@ L0:
         Dim mitte As punktstruktur = get_selektionsmitte()
         For Each item As class_items In get_selected()
             item.original.mirror_scale(mitte, CSng(x), CSng(y))
-            If x < 0 OrElse y < 0 Then item.original = item.original.umdrehen
+            If (x < 0) Xor (y < 0) Then item.original = item.original.umdrehen
             item.anfahrpunkt = punkt_mirror_scale(item.anfahrpunkt, mitte, x, y)
         Next
         neuberechnen(True, True, True, True)
