@@ -288,7 +288,7 @@ thenbreakvcarving:
         ' find_mitte returns r -1 when it fails.
         If mitte.r > 0 Then
             Dim punkt As punktstruktur = suche_abzweigungen(mitte, Nothing)
-            If Not linienabbild.doppelkontur_gründlich(punkt) Then
+            If punkt.r > 0 AndAlso Not linienabbild.doppelkontur_gründlich(punkt) Then
                 follow_chain(mitte, punkt)
             End If
         End If
