@@ -79,7 +79,9 @@ Public Class my_adc : Inherits c_PicBase
         Dim P_Marker_Max = Position(Marker_Max) + 3
 
         e.Graphics.FillPath(iftrue(in_range(_Value, OK_Min, OK_Max), brush_callezablau, brush_callezarot), round_box(P_OK_Min, 0, P_OK_Max - P_OK_Min, Me.Height - 1, 3))
-        e.Graphics.FillPath(New SolidBrush(Color.FromArgb(64, 0, 0, 0)), round_box(P_Marker_Min, 0, P_Marker_Max - P_Marker_Min, Me.Height - 1, 6))
+        Using Marker_Brush As New SolidBrush(Color.FromArgb(64, 0, 0, 0))
+            e.Graphics.FillPath(Marker_Brush, round_box(P_Marker_Min, 0, P_Marker_Max - P_Marker_Min, Me.Height - 1, 6))
+        End Using
 
         e.Graphics.DrawPath(Pens.Black, round_box(0, 0, Me.Width - 1, Me.Height - 1, 3))
 
