@@ -34,7 +34,7 @@ Public Class readfile
 
                 If c2 = 178 Then
                     co = New GZipStream(fs, CompressionMode.Decompress)
-                    br = New BinaryReader(co)
+                    br = New BinaryReader(puffer(co))
                 Else
                     br = New BinaryReader(fs)
                 End If
@@ -48,7 +48,14 @@ Public Class readfile
 #End Region
 #Region " eof? "
     Public Function eof() As Boolean
-        eof = (Me.fs.Position = Me.fs.Length)
+        eof = (br.BaseStream.Position = br.BaseStream.Length)
+    End Function
+
+    Private Shared Function puffer(ByVal quelle As Stream) As MemoryStream
+        Dim ziel As New MemoryStream()
+        quelle.CopyTo(ziel)
+        ziel.Position = 0
+        Return ziel
     End Function
 #End Region
 
@@ -56,11 +63,11 @@ Public Class readfile
     Public Sub New(ByVal stream As Byte())
         ms = New MemoryStream(stream)
         co = New GZipStream(ms, CompressionMode.Decompress)
-        br = New BinaryReader(co)
+        br = New BinaryReader(puffer(co))
     End Sub
     Public Sub New(ByVal ms As MemoryStream)
         co = New GZipStream(ms, CompressionMode.Decompress)
-        br = New BinaryReader(co)
+        br = New BinaryReader(puffer(co))
     End Sub
 #End Region
 
