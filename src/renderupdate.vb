@@ -15,6 +15,7 @@ Module renderupdate
 
     Sub save_vektorimage(dateiname As String)
         Dim w As New writefile(dateiname)
+        If w.invalid Then Exit Sub
         w.io(objekte.items.Count)
         For Each ci As c_item In objekte.items
             ci.renderinfo.opensave(Nothing, w)
