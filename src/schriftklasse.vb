@@ -552,6 +552,7 @@ Public Class schriftklasse
             winkellinie.p1 = winkelpunkt
             Call drawline(g, p, winkellinie)
 
+            p.Dispose()
             Exit Sub
         End If
 
@@ -566,6 +567,7 @@ Public Class schriftklasse
             begrenzung(2) = linie_create(p1, punkt_create(p2.x, p1.y, 0, 0))
             begrenzung(3) = linie_create(p2, punkt_create(p1.x, p2.y, 0, 0))
         End With
+        p.Dispose()
     End Sub
 
 
@@ -676,6 +678,7 @@ Public Class schriftklasse
         g = Graphics.FromImage(gb)
         g.FillRectangle(Brushes.White, 0, 0, gb.Width, gb.Height)
         g.DrawString(Chr(ascii), f, Brushes.Black, 0, 0)
+        g.Dispose()
 
         b = New bytebitmap(gb, False)
         rp = b.get_räumrandpixelliste()
@@ -794,7 +797,6 @@ Public Class schriftklasse
             Else
                 buchstaben(J).breite = mm_buchstabe.max.x + 0.2
             End If
-            buchstaben(J).breite = mm.Delta.x / m + 0.2
         Next
 
         save_gravurschrift(New writefile("j:\Calleza Gravur 5.esd"))
