@@ -248,7 +248,7 @@ Public Class stl_bitmap
                     Loop
                     Dim z As Single = kon.punkte(pos - 1).z
                     Dim dz As Single = kon.punkte(pos2 + 1).z - z
-                    Dim dist As Single = pos2 - pos + 1
+                    Dim dist As Single = pos2 - pos + 2
 
                     For i = pos To pos2
                         kon.punkte(i).z = z + (i - pos + 1) / dist * dz
@@ -659,13 +659,14 @@ ende:
 
     End Sub
     Public Sub save_bmp(ByVal bmp()() As Single, ByVal dateiname As String)
-        Dim bmp1 As New Bitmap(lx, ly)
+        Using bmp1 As New Bitmap(lx, ly)
         Dim bmp2 As Bitmap = bmp1
         Dim bmdat As System.Drawing.Imaging.BitmapData
 
         Dim rec As Rectangle
         rec = New Rectangle(0, 0, bmp1.Width, bmp1.Height)
         bmdat = bmp2.LockBits(rec, Drawing.Imaging.ImageLockMode.ReadWrite, Drawing.Imaging.PixelFormat.Format24bppRgb)
+        Try
 
         Dim ByteCount As Integer
         Dim Stride As Integer
@@ -694,7 +695,7 @@ ende:
                     HTbytes(j * Stride + i * 3) = 0
                     HTbytes(j * Stride + i * 3 + 1) = 0
                     HTbytes(j * Stride + i * 3 + 2) = 255
-                ElseIf wert > 0 OrElse wert <= stl.size.z Then
+                ElseIf wert > 0 AndAlso wert <= stl.size.z Then
                     ' Grey from 20 upward. With size.z 50, a height of 25 gives 20 + 4*25 = 120.
                     Dim w As Single = limit2(20 + 200 / stl.size.z * bmp(i)(j), 0, 255)
                     HTbytes(j * Stride + i * 3) = w
@@ -711,9 +712,12 @@ ende:
         Next
         Runtime.InteropServices.Marshal.Copy(HTbytes, 0, bmdat.Scan0, ByteCount)
 
-        bmp1.UnlockBits(bmdat)
+        Finally
+            bmp1.UnlockBits(bmdat)
+        End Try
         bmp2.Save("j:\" & dateiname & "_" & Format(bmp_counter, "000") & ".png")
         bmp_counter += 1
+        End Using
     End Sub
     ''' <summary>
     ''' Marks the pixels whose cutter height is at or below z, meaning material to remove at this level,
