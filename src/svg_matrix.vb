@@ -44,6 +44,10 @@ Public Class svg_matrix
                     m01 = -sin(.Item(0))
                     m10 = sin(.Item(0))
                     m11 = cos(.Item(0))
+                    If .Count > 2 Then
+                        m02 = .Item(1) - m00 * .Item(1) - m01 * .Item(2)
+                        m12 = .Item(2) - m10 * .Item(1) - m11 * .Item(2)
+                    End If
                 Case "scale"
                     m00 = .Item(0)
                     ' A single value scales both axes; for example, scale(2) doubles x and y.
