@@ -12,11 +12,13 @@ Public Module textfiles
         dp("!!! Datei nicht gefunden: " + name, "", "", "", "", "", "", "", "", "", "", "")
         Return ""
       End If
-      Dim fs As New IO.FileStream(name, FileMode.Open, FileAccess.Read)
-      Dim sr As New StreamReader(fs, Encoding.UTF8)
-      s = sr.ReadToEnd
-      sr.Close()
-      fs.Close()
+      Using fs As New IO.FileStream(name, FileMode.Open, FileAccess.Read)
+        Using sr As New StreamReader(fs, Encoding.UTF8)
+          s = sr.ReadToEnd
+          sr.Close()
+          fs.Close()
+        End Using
+      End Using
     Catch ex As Exception
       Hinweis("msg_file_error", strlist(name, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing), True)
     End Try
@@ -58,13 +60,15 @@ Public Module textfiles
   ''' </summary>
   Public Sub Write_Textdatei(name As String, zeilen As List(Of String), Optional encoder As e_encoder = e_encoder.UTF8, Optional modus As FileMode = FileMode.Create)
     Try
-      Dim fs As New IO.FileStream(name, modus)
-      Dim sw As New StreamWriter(fs, get_encoder(encoder))
-      For Each zeile As String In zeilen
-        sw.WriteLine(zeile)
-      Next
-      sw.Close()
-      fs.Close()
+      Using fs As New IO.FileStream(name, modus)
+        Using sw As New StreamWriter(fs, get_encoder(encoder))
+          For Each zeile As String In zeilen
+            sw.WriteLine(zeile)
+          Next
+          sw.Close()
+          fs.Close()
+        End Using
+      End Using
     Catch ex As Exception
       Hinweis("msg_file_error", strlist(name, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing), True)
     End Try
