@@ -35,7 +35,10 @@ Public Class c_sprache
 
     Public Sub read(ByVal f As binaryfile)
         ' Files that are invalid or have a version below 10000 are ignored entirely.
-        If f.Invalid OrElse f.Version < 10000 Then Exit Sub
+        If f.Invalid OrElse f.Version < 10000 Then
+            f.Close()
+            Exit Sub
+        End If
 
         For n As Integer = 0 To f.read_int32 - 1
             Dim i As New c_spracheintrag(f)
