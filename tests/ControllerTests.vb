@@ -126,6 +126,12 @@ Public Class ControllerTests
         Assert.Equal(controller.mm2steps(2), CInt(controller.pos.X))
         Assert.Equal(0, CInt(controller.pos.Y))
         Assert.Equal(0, controller.aktuelle_programmzeile)
+        ' Ein Programm aus zwei Zeilen bremst in seiner letzten und läuft ebenso zu Ende.
+        System.IO.File.WriteAllLines(datei, {"G0 X0 Y0 Z5", "G1 X5 Y5 F500"})
+        fenster.open_file(datei, False, False)
+        dialoge_schliessen(start)
+        Assert.Equal(controller.mm2steps(5), CInt(controller.pos.X))
+        Assert.Equal(controller.mm2steps(5), CInt(controller.pos.Y))
     End Sub
 
     ''' <summary>

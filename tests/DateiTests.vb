@@ -322,6 +322,31 @@ Public Class DateiTests
         Assert.Equal(anzahl, tools.items.Count)
     End Sub
 
+    ''' <summary>
+    ''' Werkzeugliste: das Löschkreuz der leeren Zeile unter der Liste löscht kein Werkzeug; das eines
+    ''' Werkzeugs unter dem gewählten lässt die Wahl beim gewählten.
+    ''' </summary>
+    <Fact>
+    Public Sub werkzeug_loeschen_laesst_die_wahl_stehen()
+        starten()
+        Dim liste As dialog_tool_list = CType(standardinstanz("dialog_tool_list"), dialog_tool_list)
+        Dim vorher As Integer = tools.count
+        While tools.count < 3
+            tools.items.Add(tools.items(0).add)
+        End While
+        Dim löschen As Action(Of Integer) = Sub(index) aufrufen(liste.anzeige, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, spalten(e_spalte.delete).links + 5, dialog_tool_list.headerhöhe + (index - liste.scrollbar.value) * dialog_tool_list.zeilenhöhe + 5, 0))
+        tools.select_index(1)
+        Dim gewählt As String = tools.tool
+        Dim anzahl As Integer = tools.count
+
+        löschen(anzahl)
+        Assert.Equal(anzahl, tools.count)
+        löschen(anzahl - 1)
+        Assert.Equal(anzahl - 1, tools.count)
+        Assert.Equal(gewählt, tools.tool)
+        If tools.count > vorher Then tools.items.RemoveRange(vorher, tools.count - vorher)
+    End Sub
+
     <Fact>
     Public Sub gewindeliste_aus_der_eingebauten_tabelle()
         gewindeliste.Clear()

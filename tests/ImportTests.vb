@@ -67,6 +67,20 @@ Public Class ImportTests
         System.IO.File.Delete(name)
     End Sub
 
+    ''' <summary>
+    ''' Ein Kreis links vom Ursprung behält sein Minus; ein Rechteck mit stroke-width vor width nimmt
+    ''' seine Breite. Die Zeichnung ist 35 breit und 25 hoch.
+    ''' </summary>
+    <Fact>
+    Public Sub svg_kreis_links_vom_ursprung_und_rechteck_mit_strichbreite()
+        Dim name As String = datei("svg", "<svg xmlns=""http://www.w3.org/2000/svg""><rect stroke-width=""3"" width=""10"" height=""20"" x=""0"" y=""0""/><circle cx=""-20"" cy=""0"" r=""5""/></svg>")
+        oeffnen(name)
+
+        Dim bereich As minmax = dxf.get_dxf_bereich()
+        Assert.InRange(bereich.Delta.x / bereich.Delta.y, 1.39, 1.41)
+        System.IO.File.Delete(name)
+    End Sub
+
     <Fact>
     Public Sub hpgl_linien_und_kreis()
         Dim name As String = datei("plt", "IN;PU0,0;PD400,0,400,400;PU;PU800,800;CI200;")

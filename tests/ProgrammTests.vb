@@ -581,6 +581,20 @@ Public Class ProgrammTests
         System.IO.File.Delete(ziel)
         Assert.Matches("G01 .*Z-\d", text)
         Assert.True(System.Text.RegularExpressions.Regex.Matches(text, "(?m)^G01 ").Count > 100)
+
+        ' Ein weißes Bild hat keinen Punkt: das Programm hat keine Tiefe.
+        Using b As New Bitmap(40, 40)
+            Using g As Graphics = Graphics.FromImage(b)
+                g.Clear(Color.White)
+            End Using
+            b.Save(name, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        dialoge_schliessen(Sub() fenster.open_file(name))
+        System.IO.File.Delete(name)
+        dialoge_schliessen(Sub() fenster.mnu_save_cnc.PerformClick(), datei_im_dialog(ziel))
+        tools.s(enumerationen.te.spitzenwinkel, winkel)
+        Assert.DoesNotMatch("Z-\d", System.IO.File.ReadAllText(ziel))
+        System.IO.File.Delete(ziel)
     End Sub
 
     ''' <summary>
