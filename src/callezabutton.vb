@@ -18,12 +18,12 @@ Public Class callezabutton
     ''' after changing the resource or text.
     ''' </summary>
     Public Sub init_pics()
-        Dim asd1 As New Point(0, 0)
-        Dim asd2 As New Point(0, Me.Height * drawscale)
+        Dim oben As New Point(0, 0)
+        Dim unten As New Point(0, Me.Height * drawscale)
 
-        Dim graubrush As LinearGradientBrush = New LinearGradientBrush(asd1, asd2, Color.White, Color.LightGray)
-        Dim blaubrush As LinearGradientBrush = New LinearGradientBrush(asd1, asd2, Color.DimGray, Color.DarkGray)
-        Dim highlightbrush As LinearGradientBrush = New LinearGradientBrush(asd1, asd2, Color.White, Color.SkyBlue)
+        Dim graubrush As LinearGradientBrush = New LinearGradientBrush(oben, unten, Color.White, Color.LightGray)
+        Dim blaubrush As LinearGradientBrush = New LinearGradientBrush(oben, unten, Color.DimGray, Color.DarkGray)
+        Dim highlightbrush As LinearGradientBrush = New LinearGradientBrush(oben, unten, Color.White, Color.SkyBlue)
 
         Dim renderer As New vectorrenderer(bilderliste.get_vectorimage(my_resourcefile), "")
         Dim displaytext As String = anzeigetext()
@@ -77,23 +77,23 @@ Public Class callezabutton
         g.Dispose()
 
         Dim ausgabebitmap As New Bitmap(Me.Width, Me.Height, Imaging.PixelFormat.Format32bppArgb)
-        Dim foo_g As Graphics = Graphics.FromImage(ausgabebitmap)
-        foo_g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-        foo_g.DrawImage(rendered_bitmap, New Rectangle(0, 0, ausgabebitmap.Width, ausgabebitmap.Height), New Rectangle(0, 0, rendered_bitmap.Width, rendered_bitmap.Height), GraphicsUnit.Pixel)
+        Dim ausgabe_g As Graphics = Graphics.FromImage(ausgabebitmap)
+        ausgabe_g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        ausgabe_g.DrawImage(rendered_bitmap, New Rectangle(0, 0, ausgabebitmap.Width, ausgabebitmap.Height), New Rectangle(0, 0, rendered_bitmap.Width, rendered_bitmap.Height), GraphicsUnit.Pixel)
         rendered_bitmap.Dispose()
 
         ' The text is drawn on the final bitmap at normal size, not scaled down.
-        Dim stringsize As PointF = foo_g.MeasureString(text, font_9_bold, 1000)
+        Dim stringsize As PointF = ausgabe_g.MeasureString(text, font_9_bold, 1000)
 
         ' Below 31 pixels high the text is centred. Taller buttons place it 17 pixels above the
         ' bottom, for example at y = 23 for a height of 40.
         If Me.Height < 31 Then
-            foo_g.DrawString(text, font_9_bold, Brushes.Black, (Me.Width / 2) - (stringsize.X / 2), (Me.Height / 2) - (stringsize.Y / 2))
+            ausgabe_g.DrawString(text, font_9_bold, Brushes.Black, (Me.Width / 2) - (stringsize.X / 2), (Me.Height / 2) - (stringsize.Y / 2))
         Else
-            foo_g.DrawString(text, font_9_bold, Brushes.Black, (Me.Width / 2) - (stringsize.X / 2), (Me.Height) - 17)
+            ausgabe_g.DrawString(text, font_9_bold, Brushes.Black, (Me.Width / 2) - (stringsize.X / 2), (Me.Height) - 17)
         End If
 
-        foo_g.Dispose()
+        ausgabe_g.Dispose()
 
         Return ausgabebitmap
     End Function
