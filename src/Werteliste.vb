@@ -6,14 +6,14 @@ Public Class Werteliste
     ''' <summary>
     ''' Add compares each new value against these starting values.
     ''' </summary>
-    Public Valie As Double = Double.MinValue, Str_Value As String = "xxxxxxxxxxx", Count As Integer = 0
+    Public Dbl_Value As Double = Double.MinValue, Str_Value As String = "xxxxxxxxxxx", Count As Integer = 0
 #End Region
 #Region "constructor"
 #End Region
 #Region "functions"
     Public Sub Add(v As Double)
         ' Each call adds at most one to Count.
-        If (Bedingungen.was_different_d(Valie, v)) Then Count += 1
+        If (Bedingungen.was_different_d(Dbl_Value, v)) Then Count += 1
     End Sub
     Public Sub Add(s As String)
         If (Stringfunktionen.Was_Different(Str_Value, s)) Then Count += 1
@@ -29,7 +29,7 @@ Public Class Werteliste
     ''' </summary>
     Public ReadOnly Property value As Double
         Get
-            Return Valie
+            Return Dbl_Value
         End Get
     End Property
 #End Region
