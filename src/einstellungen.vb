@@ -86,9 +86,8 @@ Public Class ja_nein_konverter
     ''' beside the two choices.
     ''' </summary>
     Public Overrides Function GetStandardValues(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.ComponentModel.TypeConverter.StandardValuesCollection
-        Dim foods() As String = New String() {"ja", "nein"}
-        Dim values As New System.ComponentModel.TypeConverter.StandardValuesCollection(New System.Collections.ArrayList(foods))
-        Return values
+        Dim ja_nein() As String = New String() {"ja", "nein"}
+        Return New System.ComponentModel.TypeConverter.StandardValuesCollection(New System.Collections.ArrayList(ja_nein))
     End Function
 
     ''' <summary>

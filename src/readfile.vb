@@ -27,7 +27,7 @@ Public Class readfile
             Else
                 'Compress
                 Dim c2 As Integer = 0 'Muss(!) über ints gehen da sonst stets overflow
-                For diegal = 0 To 3
+                For n = 0 To 3
                     c2 += fs.ReadByte
                 Next
                 fs.Seek(0, SeekOrigin.Begin)
