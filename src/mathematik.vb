@@ -243,7 +243,7 @@ Public Module offsetberechnung
 End Module
 
 ''' <summary>
-''' Wird von mainwindow.2 importiert; enthält nichts, was dort gebraucht wird.
+''' Wird von mainwindow.Einstellungen_Transformation importiert; enthält nichts, was dort gebraucht wird.
 ''' </summary>
 Public Module koord
 End Module
