@@ -574,8 +574,8 @@ Public Class dialog_tool_list
             '###############################################################################
             'Maximal max_tools_visible Zeilen anzeigen:
             scrollbar.Visible = True
-            ' 221 is the header plus max_tools_visible rows plus one pixel: 20 + 10 * 20 + 1.
-            anzeige.Height = 221
+            ' The header plus max_tools_visible rows plus one pixel: 20 + 10 * 20 + 1 = 221.
+            anzeige.Height = headerhöhe + max_tools_visible * zeilenhöhe + 1
             ' Allows scrolling one row past the last full screen, so the blank row for a new tool
             ' can also be reached. With 12 tools max is 12 - 10 + 1 = 3.
             scrollbar.max = tools.count - max_tools_visible + 1

@@ -327,7 +327,7 @@ Public Class dialog_werkzeugliste
     Function maus_2_zeile(ByVal y As Integer) As Integer
         ' The 20-pixel header yields -1, so callers treat a negative row as the header. Example: y
         ' = 45 gives row 1.
-        Return floor((y - 20) / 20.0)
+        Return floor((y - headerhöhe) / zeilenhöhe)
     End Function
 
     Sub strl(ByVal g As Graphics, ByVal werkzeug As Integer, ByVal eigenschaft As te)
@@ -366,11 +366,11 @@ Public Class dialog_werkzeugliste
         If tools.count < max_tools_visible Then
             ' This height covers the header, one row per tool, one blank row for adding a tool and
             ' the bottom line. For example, 5 tools give 7 * 20 + 1 = 141 pixels.
-            anzeige.Height = (tools.count + 2) * 20 + 1
+            anzeige.Height = (tools.count + 2) * zeilenhöhe + 1
             scrollbar.Value = 0
             scrollbar.Maximum = 0
         Else
-            anzeige.Height = (max_tools_visible + 1) * 20 + 1
+            anzeige.Height = headerhöhe + max_tools_visible * zeilenhöhe + 1
             ' With LargeChange 1 the user can scroll Value up to Maximum itself.
             scrollbar.Maximum = tools.count - max_tools_visible + 1
         End If
