@@ -15,8 +15,6 @@ Public Module textfiles
       Using fs As New IO.FileStream(name, FileMode.Open, FileAccess.Read)
         Using sr As New StreamReader(fs, Encoding.UTF8)
           s = sr.ReadToEnd
-          sr.Close()
-          fs.Close()
         End Using
       End Using
     Catch ex As Exception
@@ -65,8 +63,6 @@ Public Module textfiles
           For Each zeile As String In zeilen
             sw.WriteLine(zeile)
           Next
-          sw.Close()
-          fs.Close()
         End Using
       End Using
     Catch ex As Exception
