@@ -1,7 +1,7 @@
 Friend Module _0_konstanten_dateiversionen
     'Dateiversion der Projektdateien, beim Lesen abfragen, beim Schreiben setzen
     Public Const c_version_projekt_min As Integer = 5002   ' min. zu konvertierende Version
-    Public Const c_version_projekt As Integer = 7601
+    Public Const c_version_projekt As Integer = 7602
 
     Public Const c_version_einstellungen As Integer = 7619
     Public Const c_version_werkzeugtabelle As Integer = 7600

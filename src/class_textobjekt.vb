@@ -18,8 +18,8 @@ Public Class class_textobjekt
 
 
     ''' <summary>
-    ''' The order must match read. stil is not stored, so after read it keeps the constructor
-    ''' default gravur.
+    ''' The order must match read. stil is stored from version 7602 on; older files keep the
+    ''' constructor default gravur.
     ''' </summary>
     Public Sub write(ByVal f As writefile)
         f.io(id)
@@ -37,6 +37,7 @@ Public Class class_textobjekt
 
         f.io(is_italic)
         f.io(is_bold)
+        f.io(CInt(stil))
     End Sub
 
     Public Sub read(ByVal f As readfile, ByVal version As Integer)
@@ -58,6 +59,7 @@ Public Class class_textobjekt
             f.io(is_italic)
             f.io(is_bold)
         End If
+        If version >= 7602 Then stil = CType(f.readint32, schrifttypen.schriftstil)
     End Sub
 
     ''' <summary>
