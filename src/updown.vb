@@ -268,7 +268,7 @@ Public Class updown
             value = str2s(textbox.Text, my_unit, my_min)
         End If
         ' This is the value the arrows and clicks return to after automatic or empty text.
-        standards.set_key(Name & "_useredit", value)
+        If value <> 1.0E+08 Then standards.set_key(Name & "_useredit", value)
         wertänderung()
         edited = False
     End Sub

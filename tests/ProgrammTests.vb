@@ -648,6 +648,28 @@ Public Class ProgrammTests
     End Sub
 
     ''' <summary>
+    ''' Tiefe im Eigenschaftendialog: nach einer getippten Tiefe macht unlesbarer Text das Feld
+    ''' automatisch; der Pfeil nach oben zählt dann von der getippten Tiefe weiter.
+    ''' </summary>
+    <Fact>
+    Public Sub tiefe_pfeil_nach_unlesbarem_text()
+        fenster_mit_bahnen()
+        Dim kontur As class_items = objekte.items(0)
+        objekte.unselect_all()
+        kontur.selected = True
+        Dim feld As updown = CType(standardinstanz("dialog_properties"), dialog_properties).ud_tiefe
+        For Each text As String In {"2", "x"}
+            feld.textbox.Text = text
+            aufrufen(feld.textbox, "OnKeyUp", New KeyEventArgs(Keys.Return))
+        Next
+        Assert.Equal(100000000.0F, kontur.tiefe)
+
+        aufrufen(feld.up, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        aufrufen(feld.up, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Assert.Equal(2 + einheiten.inc(feld.a_unit), kontur.tiefe, 3)
+    End Sub
+
+    ''' <summary>
     ''' Bearbeiten › Reihenfolge: der Dialog erscheint, Klicks erst auf die Außenkontur, dann auf die
     ''' Bohrung legen die Reihenfolge fest, OK gibt den Auswahlmodus frei; das Programm fräst die
     ''' Kontur vor der Bohrung (ohne Vorgabe kämen die Löcher zuerst).
