@@ -53,7 +53,7 @@ Module internet
     Sub send_string(ByVal msg As String, ByVal targetscript As String)
         Try
             Dim client As New WebClient()
-            client.UploadStringAsync(New Uri(ds(host) & targetscript & "?version=" & Math.Round(c_build * 1000) & "&pass=" & CStr(pass * 3.ToString()) & "&msg=" & msg), "")
+            client.UploadStringAsync(New Uri(ds(host) & targetscript & "?version=" & Math.Round(c_build * 1000) & "&pass=" & CStr(pass * 3.ToString()) & "&msg=" & Uri.EscapeDataString(msg)), "")
 
         Catch ex As Exception
         End Try
