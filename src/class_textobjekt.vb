@@ -18,8 +18,8 @@ Public Class class_textobjekt
 
 
     ''' <summary>
-    ''' The order must match read. stil is stored from version 7602 on; older files keep the
-    ''' constructor default gravur.
+    ''' The order must match read. stil and kontur are stored from version 7602 on; older files
+    ''' keep the constructor default gravur and no contour.
     ''' </summary>
     Public Sub write(ByVal f As writefile)
         f.io(id)
@@ -38,6 +38,7 @@ Public Class class_textobjekt
         f.io(is_italic)
         f.io(is_bold)
         f.io(CInt(stil))
+        kontur.save(f)
     End Sub
 
     Public Sub read(ByVal f As readfile, ByVal version As Integer)
@@ -59,7 +60,10 @@ Public Class class_textobjekt
             f.io(is_italic)
             f.io(is_bold)
         End If
-        If version >= 7602 Then stil = CType(f.readint32, schrifttypen.schriftstil)
+        If version >= 7602 Then
+            stil = CType(f.readint32, schrifttypen.schriftstil)
+            kontur = New c_kontur(f)
+        End If
     End Sub
 
     ''' <summary>

@@ -203,7 +203,7 @@ Public Class ImportTests
         tk.add(punkt_create(20, 0), False)
         fräsobjekte.new_fräsobjekt(enumerationen.kt.gravur)
         fräsobjekte.neu(New c_kontur(punkt_create(10, 10)), enumerationen.kt.thread, 0, False).gewinde = New c_gewinde With {.name = "M4", .thread_pitch = 0.7}
-        fräsobjekte.texte.Add(New class_textobjekt(0) With {.schriftart = "DejaVu Sans", .stil = schrifttypen.schriftstil.aussen})
+        fräsobjekte.texte.Add(New class_textobjekt(New c_kontur(punkt_create(0, 30), punkt_create(20, 30))) With {.schriftart = "DejaVu Sans", .stil = schrifttypen.schriftstil.aussen})
         Dim name As String = datei("e8", "")
         projekt_is_saved = True
         projekt_aktuellerdateiname = name
@@ -217,6 +217,7 @@ Public Class ImportTests
         Assert.Equal(enumerationen.kt.gravur, fräsobjekte.items(0).typ)
         Assert.Equal("M4", fräsobjekte.items(1).gewinde.name)
         Assert.Equal(schrifttypen.schriftstil.aussen, fräsobjekte.texte.Last.stil)
+        Assert.Equal(20, fräsobjekte.texte.Last.kontur.länge, 3)
         Assert.Equal(progmode.DXF, m_modus.modus)
         Assert.True(projekt_is_saved)
         Assert.Equal(name, projekt_aktuellerdateiname)
