@@ -4,10 +4,18 @@
 ''' handlers open.
 ''' </summary>
 Public Class DialogTests
+    Implements IDisposable
 
     Public Sub New()
         ' No main window is shown here, so the dialogs' redraw requests are left out.
         scr.suppress_paint = True
+    End Sub
+
+    ''' <summary>
+    ''' The tests after these paint the drawing again (the view tests read its pixels).
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        scr.suppress_paint = False
     End Sub
 
     <Fact>
